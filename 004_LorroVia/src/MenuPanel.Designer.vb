@@ -1,0 +1,18 @@
+Partial Class MenuPanel
+	Inherits System.Windows.Forms.Panel
+
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing AndAlso Not (components Is Nothing) Then
+			components.Dispose()
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	Private components As System.ComponentModel.IContainer
+
+	<System.Diagnostics.DebuggerStepThrough()> _
+	Private Sub InitializeComponent()
+		Me.components = New System.ComponentModel.Container
+	End Sub
+
+End Class

@@ -1,0 +1,58 @@
+Option Strict On
+''' <summary>
+''' サイズによってフォントサイズを変更する事の出来るlabelの拡張クラス
+''' </summary>
+Public Class ResizeFontLabel
+    Inherits GradationLabel
+
+#Region "コンストラクタ"
+
+    Public Sub New()
+        MyBase.New()
+        ' フォーカスされない様にする
+        MyBase.SetStyle(ControlStyles.Selectable, False)
+    End Sub
+
+#End Region
+
+#Region "OnResize"
+
+    'サイズ変更時にフォントサイズも変更する
+    Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+
+        Dim pt As Single
+        ' The shorter side sets the size; a tall label uses its width and the horizontal DPI.
+        If Me.Height < Me.Width Then
+            pt = PixelsToPoints(Me.Height, True)
+        Else
+            pt = PixelsToPoints(Me.Width, False)
+        End If
+
+        ' The font is 70% of the side; e.g. 40 pixels wide at 96 DPI is 30 pt, giving 21 pt.
+        Me.Font = New Font(Me.Font.FontFamily, pt * 0.7F, Me.Font.Style)
+
+        MyBase.OnResize(e)
+    End Sub
+
+#End Region
+
+#Region "ピクセルをポイントに変換"
+
+    Private Function PixelsToPoints(ByVal Pixels As Single, ByVal fVertical As Boolean) As Single
+        Dim g As Graphics = Me.CreateGraphics()
+        Dim ldpi As Single
+        If fVertical = True Then
+            ldpi = g.DpiY
+        Else
+            ldpi = g.DpiX
+        End If
+
+        g.Dispose()
+
+        '・・・・・ポイントへの変換公式（pixels/ resolution * 72 pt/inch）
+        Return Pixels * 72 / ldpi
+    End Function
+
+#End Region
+
+End Class
