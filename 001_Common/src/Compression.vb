@@ -28,8 +28,6 @@ Public Class Compression
         ' that encoding.
         Zip = New ZipFile(System.Text.Encoding.GetEncoding(932))
 
-        '無圧縮に設定されていない場合
-        Zip.ForceNoCompression = False
         '圧縮レベルを設定する
         Zip.CompressionLevel = CompLv
 
