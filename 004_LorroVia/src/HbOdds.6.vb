@@ -391,8 +391,70 @@ Partial Public Class HbOdds
         End Try
     End Function
 
+    ''' <summary>
+    ''' t_ItakuDen / t_ItakuDenMei の委託伝票を、委託元倉庫から委託先倉庫への倉庫移動伝票として販売大臣に
+    ''' 追加する。金額は数量×単価。伝票が無ければ NothingDataException、キャンセルは CancelException
+    ''' （どちらも全件ロールバック）。
+    ''' </summary>
     Public Function HtItakuToHb(ByVal ds As DataSet) As Boolean
+        Dim dtDen As DataTable = ds.Tables("t_ItakuDen")
+        Dim dtMei As DataTable = ds.Tables("t_ItakuDenMei")
+        If dtDen Is Nothing OrElse dtDen.Rows.Count = 0 Then
+            Throw New NothingDataException("データが1件もありませんでした。")
+        End If
 
+        Dim sDenpyo As HBDENLib.Denpyo = HbObj.Souden
+        Try
+            Using cn As New JetDbAccess(SettingsMain.Setting().strConnectLink)
+                Using f As New frmProgress(_ProgressBaseForm)
+                    If _ShowProgressBar Then
+                        f.ShowCancelButton = True
+                        f.StatusText = "委託伝票を販売大臣に転送中です...."
+                        f.Show()
+                        f.Maximum = dtDen.Rows.Count
+                    End If
+
+                    Call BeginTrans()
+                    With sDenpyo
+                        For i As Integer = 0 To dtDen.Rows.Count - 1
+                            Dim row As DataRow = dtDen.Rows(i)
+                            .ClearBuffer()
+                            .lNo = 0
+                            .dateDenDate = Convert.ToDateTime(row("伝票日付"))
+                            .lTan = Convert.ToInt32(CommonUtil.NumConv(Convert.ToString(row("担当者コード"))))
+                            .lSouko = Convert.ToInt32(CommonUtil.NumConv(Convert.ToString(row("委託元コード"))))
+                            .lNyuSouko = Convert.ToInt32(CommonUtil.NumConv(Convert.ToString(row("委託先コード"))))
+                            .strTek = Convert.ToString(row("備考1"))
+                            .strDumBuf = Convert.ToString(row("備考2"))
+
+                            Dim mei As HBUJMEILib.UjmeiS = .Mei
+                            Dim line As Integer = 1
+                            For Each meiRow As DataRow In dtMei.Select("伝票登録番号=" & Convert.ToInt32(row("登録番号")), "行")
+                                Dim udMei As HBUJMEILib.Ujmei = mei.Item(line)
+                                udMei.lMshu = Convert.ToInt32(Nz(meiRow("明細区分"), 0))
+                                udMei.strSho = GetHbCode(cn, "MST_SYOHIN", "商品コード", Convert.ToString(meiRow("商品コード")))
+                                udMei.strName = Convert.ToString(meiRow("商品名"))
+                                udMei.dSuu = Convert.ToDouble(Nz(meiRow("数量"), 0))
+                                udMei.cyTank = Convert.ToDecimal(Nz(meiRow("単価"), 0))
+                                udMei.cyKg = udMei.cyTank * CDec(udMei.dSuu)
+                                udMei.strBikou = Convert.ToString(meiRow("備考"))
+                                line += 1
+                            Next
+                            .AddNew()
+
+                            f.Value = i + 1
+                            Application.DoEvents()
+                            If f.Canceled Then Throw New CancelException("キャンセルされました。")
+                        Next
+                    End With
+                    Call CommitTrans()
+                End Using
+            End Using
+            Return True
+        Catch ex As Exception
+            Call RollbackTrans()
+            Throw
+        End Try
     End Function
 
 End Class
