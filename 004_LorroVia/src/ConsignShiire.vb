@@ -62,7 +62,7 @@ Public Class ConsignShiire
         sql = sql & "#" & Now() & "#" & ","
         sql = sql & "#" & Now() & "#" & ")"
 
-        Using grdDB As New Common.JetDbAccess(dbPath)
+        Using grdDB As New LorroVia.JetDbAccess(dbPath)
 
             Try
                 '     sql文実行（sql文は上記で作成）
@@ -162,7 +162,7 @@ Public Class ConsignShiire
         sql = sql & "更新日=#" & nDate & "#"
         sql = sql & "WHERE 伝票番号 =" & Me.DenNo
 
-        Using grdDB As New Common.JetDbAccess(dbPath)
+        Using grdDB As New LorroVia.JetDbAccess(dbPath)
 
             Try
 
@@ -250,7 +250,7 @@ Public Class ConsignShiire
         Dim rtn As Boolean = True
 
         '接続
-        Using grdDB As New Common.JetDbAccess(dbPath)
+        Using grdDB As New LorroVia.JetDbAccess(dbPath)
 
             Try
                 'トランザクション開始
@@ -356,7 +356,7 @@ Public Class ConsignShiire
             sql = sql & " AND 仕入先コード='" & Replace(code, "'", "''") & "'"
         End If
 
-        Using grdDB As New Common.JetDbAccess(dbPath)
+        Using grdDB As New LorroVia.JetDbAccess(dbPath)
 
             Try
                 'データ読み込み
@@ -451,7 +451,7 @@ Public Class ConsignShiire
         ' Keyed by 登録番号, whereas Edit keys the header by 伝票番号.
         sql = sql & "WHERE 登録番号 =" & slipAppNo
 
-        Using grdDB As New Common.JetDbAccess(dbPath)
+        Using grdDB As New LorroVia.JetDbAccess(dbPath)
             'トランザクション開始
             Try
                 grdDB.BeginTransaction()

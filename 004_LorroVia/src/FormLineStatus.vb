@@ -131,7 +131,7 @@ Public Partial Class FormLineStatus
     Public Sub Rireki_Kaisi(ByVal sNumber As String, ByVal Index As Int32, ByVal pName As String, ByVal Kaisi As Integer)
         Dim sSQL As String
         Try
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 ' Single quotes are doubled so that text values stay inside the Jet string
                 ' literals. The date and time use the current culture's short formats inside #
                 ' delimiters.
@@ -233,7 +233,7 @@ Public Partial Class FormLineStatus
             ' This starts from a blank lookup state, so a number not found in T_変換 leaves iKubun
             ' at -1.
             sSQL = "SELECT * FROM T_変換 WHERE T_変換.RecvTEL='" & Replace(Gt_Chakusin(Index).sNumber, "'", "''") & "';"
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 If (DB.QueryAndRead(sSQL) = True) Then
                     Gt_Chakusin(Index).iKubun = DB.GetInt32("kubun")
                     Gt_Chakusin(Index).sCode = DB.GetValue("code")
@@ -264,7 +264,7 @@ Public Partial Class FormLineStatus
     Public Sub IdToTel_tokuisaki(ByVal Index As Int32)
         Try
             Dim sSQL As String
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 Gt_Chakusin(Index).iKubun = -1
                 Gt_Chakusin(Index).sCode = ""
                 Gt_Chakusin(Index).sName = ""
@@ -296,7 +296,7 @@ Public Partial Class FormLineStatus
         Dim cnt As String = ""
         Dim sSQL As String = ""
         Try
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 sSQL = "SELECT * FROM MST_TOKUI WHERE 得意先コード='" & Replace(sCode, "'", "''") & "'"
 
                 If (DB.QueryAndRead(sSQL) = True) Then
@@ -313,7 +313,7 @@ Public Partial Class FormLineStatus
     Public Sub IdToTel_Shiiresaki(ByVal Index As Int32)
         Try
             Dim sSQL As String
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 Gt_Chakusin(Index).iKubun = -1
                 Gt_Chakusin(Index).sCode = ""
                 Gt_Chakusin(Index).sName = ""
@@ -342,7 +342,7 @@ Public Partial Class FormLineStatus
         Dim cnt As String = ""
         Dim sSQL As String = ""
         Try
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 sSQL = "SELECT * FROM MST_SHIIRE WHERE 仕入先コード='" & Replace(sCode, "'", "''") & "'"
 
                 If (DB.QueryAndRead(sSQL) = True) Then
@@ -366,7 +366,7 @@ Public Partial Class FormLineStatus
         Dim tel2 = cInfo.tel2
         Dim tel3 = cInfo.tel3
         Try
-            Using DB As New Common.DatabaseAccess.JetDbAccess(DBPath)
+            Using DB As New LorroVia.JetDbAccess(DBPath)
                 ' Kubun is written as a quoted string. DataCode is always '001'. If the insert
                 ' fails, for example on a duplicate, the error is logged here and not passed on.
                 sSQL = "INSERT INTO T_変換(DataCode,Kubun,RecvTEL,Code) " & _

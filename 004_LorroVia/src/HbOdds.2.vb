@@ -2,7 +2,6 @@ Imports System.IO
 Imports Common
 Imports Microsoft.Win32
 Imports Common.SettingsBase(Of Common.SettingsMain)
-Imports Common.SettingsBase(Of Common.HbMstLastDate)
 Imports System.Data.OleDb
 Partial Public Class HbOdds
     Implements IDisposable

@@ -1,4 +1,4 @@
-Imports LorroVia.Common
+Imports Common
 #Region "履歴データ仕入(t_HtShi)"
 ''' <summary>
 ''' Data access for one purchase record table. Instance properties hold a single row: Add and Edit

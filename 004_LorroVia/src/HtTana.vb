@@ -1,4 +1,4 @@
-Imports LorroVia.Common
+Imports Common
 #Region "HtTana(t_HtTana)"
 ''' <summary>
 ''' Data access for one stock-count record table. Instance properties hold a single row: Add and

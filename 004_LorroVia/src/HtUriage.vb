@@ -5,7 +5,7 @@ Imports DatabaseAccess
 ''' </summary>
 Public Class HtUriage
     Implements IDisposable, IHtInterfase
-    Private db As DatabaseAccess.DbInterface
+    Private db As LorroVia.DbInterface
     ''' <summary>
     ''' The file name is appended directly, so DBFolder needs a trailing separator: "C:\data\" gives
     ''' "C:\data\LINK.dat".
@@ -20,7 +20,7 @@ Public Class HtUriage
 
     Public Sub New(type As TableType)
         ' The connection opens here and stays open until Close or Dispose.
-        db = New DatabaseAccess.JetDbAccess(dbPath)
+        db = New LorroVia.JetDbAccess(dbPath)
         ' Only TableType.Table selects t_HtUri; Temp selects TMP_URIAGE.
         If type = TableType.Table Then
             TableName = "t_HtUri"

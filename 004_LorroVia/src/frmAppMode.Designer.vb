@@ -24,8 +24,8 @@ Partial Class frmAppMode
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.btnNormal = New Common.RoundButton()
-        Me.btnDemo = New Common.RoundButton()
+        Me.btnNormal = New LorroVia.RoundButton()
+        Me.btnDemo = New LorroVia.RoundButton()
         Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -109,6 +109,6 @@ Partial Class frmAppMode
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents btnNormal As Common.RoundButton
-    Friend WithEvents btnDemo As Common.RoundButton
+    Friend WithEvents btnNormal As LorroVia.RoundButton
+    Friend WithEvents btnDemo As LorroVia.RoundButton
 End Class

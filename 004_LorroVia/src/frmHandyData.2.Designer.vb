@@ -24,21 +24,21 @@ Partial Class frmHandyData
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
-    Friend WithEvents LabelEx1 As Common.LabelEx
-    Friend WithEvents mtxtDate As Common.MaskedTextBoxEx
-    Friend WithEvents LabelEx2 As Common.LabelEx
-    Friend WithEvents cmbTanto As Common.ComboboxEx
-    Friend WithEvents lblTorihiki As Common.LabelEx
-    Friend WithEvents txtTorihikiCode As Common.TextBoxEx
-    Friend WithEvents lblTorihikiNm As Common.LabelEx
-    Friend WithEvents PanelEx1 As Common.PanelEx
-    Friend WithEvents gridShi As Common.DataGridViewEx
-    Friend WithEvents gridUri As Common.DataGridViewEx
+    Friend WithEvents LabelEx1 As LorroVia.LabelEx
+    Friend WithEvents mtxtDate As LorroVia.MaskedTextBoxEx
+    Friend WithEvents LabelEx2 As LorroVia.LabelEx
+    Friend WithEvents cmbTanto As LorroVia.ComboboxEx
+    Friend WithEvents lblTorihiki As LorroVia.LabelEx
+    Friend WithEvents txtTorihikiCode As LorroVia.TextBoxEx
+    Friend WithEvents lblTorihikiNm As LorroVia.LabelEx
+    Friend WithEvents PanelEx1 As LorroVia.PanelEx
+    Friend WithEvents gridShi As LorroVia.DataGridViewEx
+    Friend WithEvents gridUri As LorroVia.DataGridViewEx
     Friend WithEvents pnlTorihiki As System.Windows.Forms.Panel
-    Friend WithEvents gridFuri As Common.DataGridViewEx
-    Friend WithEvents gridTana As Common.DataGridViewEx
+    Friend WithEvents gridFuri As LorroVia.DataGridViewEx
+    Friend WithEvents gridTana As LorroVia.DataGridViewEx
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
-    Friend WithEvents gridItaku As Common.DataGridViewEx
+    Friend WithEvents gridItaku As LorroVia.DataGridViewEx
     Friend WithEvents clmItakuId As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmItakuInputDate As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmItakuTerminalId As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -49,9 +49,9 @@ Partial Class frmHandyData
         Me.ButtonF6 = New System.Windows.Forms.Button()
         Me.tabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.gridUri = New Common.DataGridViewEx()
+        Me.gridUri = New LorroVia.DataGridViewEx()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
-        Me.gridShi = New Common.DataGridViewEx()
+        Me.gridShi = New LorroVia.DataGridViewEx()
         Me.clmShiId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmShiInputDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmShiTerminalId = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -70,7 +70,7 @@ Partial Class frmHandyData
         Me.clmShiTank = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmShiKin = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
-        Me.gridFuri = New Common.DataGridViewEx()
+        Me.gridFuri = New LorroVia.DataGridViewEx()
         Me.clmFuriId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmFuriInputDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmFuriTerminalId = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -86,7 +86,7 @@ Partial Class frmHandyData
         Me.clmFuriSyoNm1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmFuriSu = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TabPage4 = New System.Windows.Forms.TabPage()
-        Me.gridTana = New Common.DataGridViewEx()
+        Me.gridTana = New LorroVia.DataGridViewEx()
         Me.clmTanaId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmTanaInputDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmTanaTerminalId = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -100,7 +100,7 @@ Partial Class frmHandyData
         Me.clmTanaSyoNm1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmTanaSu = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TabPage5 = New System.Windows.Forms.TabPage()
-        Me.gridItaku = New Common.DataGridViewEx()
+        Me.gridItaku = New LorroVia.DataGridViewEx()
         Me.clmItakuId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmItakuInputDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmItakuTerminalId = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -120,15 +120,15 @@ Partial Class frmHandyData
         Me.clmItakuSyoNm5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmItakuSu = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmItakuTank = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.PanelEx1 = New Common.PanelEx()
+        Me.PanelEx1 = New LorroVia.PanelEx()
         Me.pnlTorihiki = New System.Windows.Forms.Panel()
-        Me.lblTorihiki = New Common.LabelEx()
-        Me.lblTorihikiNm = New Common.LabelEx()
-        Me.txtTorihikiCode = New Common.TextBoxEx()
-        Me.LabelEx1 = New Common.LabelEx()
-        Me.LabelEx2 = New Common.LabelEx()
-        Me.cmbTanto = New Common.ComboboxEx()
-        Me.mtxtDate = New Common.MaskedTextBoxEx()
+        Me.lblTorihiki = New LorroVia.LabelEx()
+        Me.lblTorihikiNm = New LorroVia.LabelEx()
+        Me.txtTorihikiCode = New LorroVia.TextBoxEx()
+        Me.LabelEx1 = New LorroVia.LabelEx()
+        Me.LabelEx2 = New LorroVia.LabelEx()
+        Me.cmbTanto = New LorroVia.ComboboxEx()
+        Me.mtxtDate = New LorroVia.MaskedTextBoxEx()
         Me.clmUriId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmUriInputDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmUriTerminalId = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -1139,7 +1139,7 @@ Partial Class frmHandyData
         Me.PanelEx1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PanelEx1.BorderColor = System.Drawing.Color.Gray
-        Me.PanelEx1.BorderStyle = Common.BorderStyle.Solid
+        Me.PanelEx1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.PanelEx1.Controls.Add(Me.pnlTorihiki)
         Me.PanelEx1.Controls.Add(Me.LabelEx1)
         Me.PanelEx1.Controls.Add(Me.LabelEx2)
@@ -1166,7 +1166,7 @@ Partial Class frmHandyData
         '
         Me.lblTorihiki.BackColor = System.Drawing.Color.Blue
         Me.lblTorihiki.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblTorihiki.BorderStyle = Common.BorderStyle.Solid
+        Me.lblTorihiki.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblTorihiki.BorderWidth = 2
         Me.lblTorihiki.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTorihiki.ForeColor = System.Drawing.Color.White
@@ -1180,7 +1180,7 @@ Partial Class frmHandyData
         'lblTorihikiNm
         '
         Me.lblTorihikiNm.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.lblTorihikiNm.BorderStyle = Common.BorderStyle.Solid
+        Me.lblTorihikiNm.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblTorihikiNm.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTorihikiNm.ForeColor = System.Drawing.Color.Black
         Me.lblTorihikiNm.Location = New System.Drawing.Point(265, 4)
@@ -1208,7 +1208,7 @@ Partial Class frmHandyData
         '
         Me.LabelEx1.BackColor = System.Drawing.Color.Blue
         Me.LabelEx1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx1.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx1.BorderWidth = 2
         Me.LabelEx1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx1.ForeColor = System.Drawing.Color.White
@@ -1223,7 +1223,7 @@ Partial Class frmHandyData
         '
         Me.LabelEx2.BackColor = System.Drawing.Color.Blue
         Me.LabelEx2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx2.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx2.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx2.BorderWidth = 2
         Me.LabelEx2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx2.ForeColor = System.Drawing.Color.White

@@ -38,13 +38,13 @@ Partial Class frmInputHatcyuu
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.ButtonF9 = New System.Windows.Forms.Button()
         Me.ButtonF10 = New System.Windows.Forms.Button()
-        Me.TxtShiireCode = New Common.TextBoxEx()
-        Me.MtxtNouki = New Common.MaskedTextBoxEx()
-        Me.txtTantoCode = New Common.TextBoxEx()
-        Me.txtSoukoCode = New Common.TextBoxEx()
-        Me.mtxtDenDate = New Common.MaskedTextBoxEx()
-        Me.txtBikou2 = New Common.TextBoxEx()
-        Me.txtBikou1 = New Common.TextBoxEx()
+        Me.TxtShiireCode = New LorroVia.TextBoxEx()
+        Me.MtxtNouki = New LorroVia.MaskedTextBoxEx()
+        Me.txtTantoCode = New LorroVia.TextBoxEx()
+        Me.txtSoukoCode = New LorroVia.TextBoxEx()
+        Me.mtxtDenDate = New LorroVia.MaskedTextBoxEx()
+        Me.txtBikou2 = New LorroVia.TextBoxEx()
+        Me.txtBikou1 = New LorroVia.TextBoxEx()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel()
@@ -60,34 +60,34 @@ Partial Class frmInputHatcyuu
         Me.ButtonF5 = New System.Windows.Forms.Button()
         Me.ButtonF7 = New System.Windows.Forms.Button()
         Me.ButtonF6 = New System.Windows.Forms.Button()
-        Me.gridMeisai = New Common.DataGridViewEx()
-        Me.PanelEx3 = New Common.PanelEx()
+        Me.gridMeisai = New LorroVia.DataGridViewEx()
+        Me.PanelEx3 = New LorroVia.PanelEx()
         Me.BtnAdd = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.LabelEx37 = New Common.LabelEx()
-        Me.LabelEx36 = New Common.LabelEx()
-        Me.lblAddDate = New Common.LabelEx()
-        Me.lblEditDate = New Common.LabelEx()
-        Me.PanelEx4 = New Common.PanelEx()
-        Me.LblShiireName = New Common.LabelEx()
-        Me.LabelEx6 = New Common.LabelEx()
-        Me.LabelEx5 = New Common.LabelEx()
+        Me.LabelEx37 = New LorroVia.LabelEx()
+        Me.LabelEx36 = New LorroVia.LabelEx()
+        Me.lblAddDate = New LorroVia.LabelEx()
+        Me.lblEditDate = New LorroVia.LabelEx()
+        Me.PanelEx4 = New LorroVia.PanelEx()
+        Me.LblShiireName = New LorroVia.LabelEx()
+        Me.LabelEx6 = New LorroVia.LabelEx()
+        Me.LabelEx5 = New LorroVia.LabelEx()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.rBtnHbSend = New System.Windows.Forms.RadioButton()
         Me.rBtnHbUnSend = New System.Windows.Forms.RadioButton()
-        Me.LabelEx4 = New Common.LabelEx()
-        Me.LabelEx2 = New Common.LabelEx()
-        Me.lblTantoName = New Common.LabelEx()
-        Me.lblSoukoName = New Common.LabelEx()
-        Me.lblStatus = New Common.LabelEx()
-        Me.LabelEx3 = New Common.LabelEx()
-        Me.LabelEx1 = New Common.LabelEx()
-        Me.txtDenNum = New Common.TextBoxEx()
-        Me.LabelEx14 = New Common.LabelEx()
-        Me.LabelEx10 = New Common.LabelEx()
-        Me.LabelEx38 = New Common.LabelEx()
-        Me.LabelEx39 = New Common.LabelEx()
-        Me.LabelEx40 = New Common.LabelEx()
+        Me.LabelEx4 = New LorroVia.LabelEx()
+        Me.LabelEx2 = New LorroVia.LabelEx()
+        Me.lblTantoName = New LorroVia.LabelEx()
+        Me.lblSoukoName = New LorroVia.LabelEx()
+        Me.lblStatus = New LorroVia.LabelEx()
+        Me.LabelEx3 = New LorroVia.LabelEx()
+        Me.LabelEx1 = New LorroVia.LabelEx()
+        Me.txtDenNum = New LorroVia.TextBoxEx()
+        Me.LabelEx14 = New LorroVia.LabelEx()
+        Me.LabelEx10 = New LorroVia.LabelEx()
+        Me.LabelEx38 = New LorroVia.LabelEx()
+        Me.LabelEx39 = New LorroVia.LabelEx()
+        Me.LabelEx40 = New LorroVia.LabelEx()
         Me.clmLineNo = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmMeiKbn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmCode = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -157,7 +157,7 @@ Partial Class frmInputHatcyuu
         '
         'TxtShiireCode
         '
-        Me.TxtShiireCode.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.TxtShiireCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.TxtShiireCode.BorderWidth = 0
         Me.TxtShiireCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TxtShiireCode.FocusedMessage = "得意先コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -191,7 +191,7 @@ Partial Class frmInputHatcyuu
         '
         'txtTantoCode
         '
-        Me.txtTantoCode.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtTantoCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtTantoCode.BorderWidth = 0
         Me.txtTantoCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtTantoCode.FocusedMessage = "得意先コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -207,7 +207,7 @@ Partial Class frmInputHatcyuu
         '
         'txtSoukoCode
         '
-        Me.txtSoukoCode.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtSoukoCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtSoukoCode.BorderWidth = 0
         Me.txtSoukoCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtSoukoCode.FocusedMessage = Nothing
@@ -590,7 +590,7 @@ Partial Class frmInputHatcyuu
         'LabelEx37
         '
         Me.LabelEx37.BackColor = System.Drawing.Color.Teal
-        Me.LabelEx37.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx37.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx37.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx37.ForeColor = System.Drawing.Color.White
         Me.LabelEx37.Location = New System.Drawing.Point(4, 4)
@@ -603,7 +603,7 @@ Partial Class frmInputHatcyuu
         'LabelEx36
         '
         Me.LabelEx36.BackColor = System.Drawing.Color.Teal
-        Me.LabelEx36.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx36.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx36.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx36.ForeColor = System.Drawing.Color.White
         Me.LabelEx36.Location = New System.Drawing.Point(172, 4)
@@ -617,7 +617,7 @@ Partial Class frmInputHatcyuu
         '
         Me.lblAddDate.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblAddDate.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblAddDate.BorderStyle = Common.BorderStyle.Solid
+        Me.lblAddDate.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblAddDate.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblAddDate.Location = New System.Drawing.Point(4, 26)
         Me.lblAddDate.Name = "lblAddDate"
@@ -630,7 +630,7 @@ Partial Class frmInputHatcyuu
         '
         Me.lblEditDate.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblEditDate.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblEditDate.BorderStyle = Common.BorderStyle.Solid
+        Me.lblEditDate.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblEditDate.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblEditDate.Location = New System.Drawing.Point(172, 26)
         Me.lblEditDate.Name = "lblEditDate"
@@ -676,7 +676,7 @@ Partial Class frmInputHatcyuu
         Me.LblShiireName.AutoEllipsis = True
         Me.LblShiireName.BackColor = System.Drawing.Color.White
         Me.LblShiireName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LblShiireName.BorderStyle = Common.BorderStyle.Solid
+        Me.LblShiireName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LblShiireName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LblShiireName.Location = New System.Drawing.Point(654, 35)
         Me.LblShiireName.Name = "LblShiireName"
@@ -689,7 +689,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx6.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx6.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx6.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx6.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx6.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx6.ForeColor = System.Drawing.Color.White
         Me.LabelEx6.Location = New System.Drawing.Point(382, 35)
@@ -703,7 +703,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx5.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx5.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx5.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx5.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx5.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx5.ForeColor = System.Drawing.Color.White
         Me.LabelEx5.Location = New System.Drawing.Point(382, 58)
@@ -748,7 +748,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx4.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx4.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx4.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx4.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx4.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx4.ForeColor = System.Drawing.Color.White
         Me.LabelEx4.Location = New System.Drawing.Point(13, 129)
@@ -762,7 +762,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx2.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx2.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx2.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx2.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx2.ForeColor = System.Drawing.Color.White
         Me.LabelEx2.Location = New System.Drawing.Point(13, 105)
@@ -777,7 +777,7 @@ Partial Class frmInputHatcyuu
         Me.lblTantoName.AutoEllipsis = True
         Me.lblTantoName.BackColor = System.Drawing.Color.White
         Me.lblTantoName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblTantoName.BorderStyle = Common.BorderStyle.Solid
+        Me.lblTantoName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblTantoName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTantoName.Location = New System.Drawing.Point(209, 59)
         Me.lblTantoName.Name = "lblTantoName"
@@ -791,7 +791,7 @@ Partial Class frmInputHatcyuu
         Me.lblSoukoName.AutoEllipsis = True
         Me.lblSoukoName.BackColor = System.Drawing.Color.White
         Me.lblSoukoName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSoukoName.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSoukoName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSoukoName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSoukoName.Location = New System.Drawing.Point(209, 82)
         Me.lblSoukoName.Name = "lblSoukoName"
@@ -804,7 +804,7 @@ Partial Class frmInputHatcyuu
         '
         Me.lblStatus.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.lblStatus.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblStatus.BorderStyle = Common.BorderStyle.Solid
+        Me.lblStatus.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblStatus.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblStatus.ForeColor = System.Drawing.Color.Black
         Me.lblStatus.Location = New System.Drawing.Point(209, 13)
@@ -818,7 +818,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx3.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx3.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx3.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx3.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx3.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx3.ForeColor = System.Drawing.Color.White
         Me.LabelEx3.Location = New System.Drawing.Point(13, 82)
@@ -832,7 +832,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx1.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx1.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx1.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx1.ForeColor = System.Drawing.Color.White
         Me.LabelEx1.Location = New System.Drawing.Point(13, 59)
@@ -844,7 +844,7 @@ Partial Class frmInputHatcyuu
         '
         'txtDenNum
         '
-        Me.txtDenNum.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtDenNum.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtDenNum.BorderWidth = 0
         Me.txtDenNum.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtDenNum.FocusedMessage = Nothing
@@ -863,7 +863,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx14.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx14.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx14.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx14.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx14.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx14.ForeColor = System.Drawing.Color.White
         Me.LabelEx14.Location = New System.Drawing.Point(13, 36)
@@ -877,7 +877,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx10.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx10.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx10.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx10.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx10.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx10.ForeColor = System.Drawing.Color.White
         Me.LabelEx10.Location = New System.Drawing.Point(13, 13)
@@ -891,7 +891,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx38.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx38.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx38.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx38.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx38.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx38.ForeColor = System.Drawing.Color.White
         Me.LabelEx38.Location = New System.Drawing.Point(3, 100)
@@ -905,7 +905,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx39.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx39.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx39.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx39.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx39.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx39.ForeColor = System.Drawing.Color.White
         Me.LabelEx39.Location = New System.Drawing.Point(3, 0)
@@ -919,7 +919,7 @@ Partial Class frmInputHatcyuu
         '
         Me.LabelEx40.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx40.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx40.BorderStyle = Common.BorderStyle.Solid
+        Me.LabelEx40.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx40.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx40.ForeColor = System.Drawing.Color.White
         Me.LabelEx40.Location = New System.Drawing.Point(3, 330)
@@ -1077,35 +1077,35 @@ Partial Class frmInputHatcyuu
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents txtDenNum As Common.TextBoxEx
-    Friend WithEvents LabelEx10 As Common.LabelEx
+    Friend WithEvents txtDenNum As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx10 As LorroVia.LabelEx
     Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents LabelEx38 As Common.LabelEx
-    Friend WithEvents LabelEx39 As Common.LabelEx
-    Friend WithEvents LabelEx40 As Common.LabelEx
-    Friend WithEvents gridMeisai As Common.DataGridViewEx
-    Friend WithEvents txtBikou1 As Common.TextBoxEx
-    Friend WithEvents LabelEx14 As Common.LabelEx
-    Friend WithEvents mtxtDenDate As Common.MaskedTextBoxEx
+    Friend WithEvents LabelEx38 As LorroVia.LabelEx
+    Friend WithEvents LabelEx39 As LorroVia.LabelEx
+    Friend WithEvents LabelEx40 As LorroVia.LabelEx
+    Friend WithEvents gridMeisai As LorroVia.DataGridViewEx
+    Friend WithEvents txtBikou1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx14 As LorroVia.LabelEx
+    Friend WithEvents mtxtDenDate As LorroVia.MaskedTextBoxEx
     Friend WithEvents pnlFunction As System.Windows.Forms.Panel
-    Friend WithEvents PanelEx4 As Common.PanelEx
-    Friend WithEvents lblEditDate As Common.LabelEx
-    Friend WithEvents lblAddDate As Common.LabelEx
-    Friend WithEvents LabelEx36 As Common.LabelEx
-    Friend WithEvents LabelEx37 As Common.LabelEx
-    Friend WithEvents lblStatus As Common.LabelEx
-    Friend WithEvents LabelEx2 As Common.LabelEx
-    Friend WithEvents PanelEx3 As Common.PanelEx
-    Friend WithEvents lblTantoName As Common.LabelEx
-    Friend WithEvents txtTantoCode As Common.TextBoxEx
-    Friend WithEvents LabelEx1 As Common.LabelEx
+    Friend WithEvents PanelEx4 As LorroVia.PanelEx
+    Friend WithEvents lblEditDate As LorroVia.LabelEx
+    Friend WithEvents lblAddDate As LorroVia.LabelEx
+    Friend WithEvents LabelEx36 As LorroVia.LabelEx
+    Friend WithEvents LabelEx37 As LorroVia.LabelEx
+    Friend WithEvents lblStatus As LorroVia.LabelEx
+    Friend WithEvents LabelEx2 As LorroVia.LabelEx
+    Friend WithEvents PanelEx3 As LorroVia.PanelEx
+    Friend WithEvents lblTantoName As LorroVia.LabelEx
+    Friend WithEvents txtTantoCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx1 As LorroVia.LabelEx
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents rBtnHbSend As System.Windows.Forms.RadioButton
     Friend WithEvents rBtnHbUnSend As System.Windows.Forms.RadioButton
-    Friend WithEvents lblSoukoName As Common.LabelEx
-    Friend WithEvents txtSoukoCode As Common.TextBoxEx
-    Friend WithEvents LabelEx3 As Common.LabelEx
+    Friend WithEvents lblSoukoName As LorroVia.LabelEx
+    Friend WithEvents txtSoukoCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx3 As LorroVia.LabelEx
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
@@ -1124,13 +1124,13 @@ Partial Class frmInputHatcyuu
     Friend WithEvents ButtonF5 As System.Windows.Forms.Button
     Friend WithEvents ButtonF7 As System.Windows.Forms.Button
     Friend WithEvents ButtonF6 As System.Windows.Forms.Button
-    Friend WithEvents LabelEx4 As Common.LabelEx
-    Friend WithEvents txtBikou2 As Common.TextBoxEx
-    Friend WithEvents MtxtNouki As Common.MaskedTextBoxEx
-    Friend WithEvents LabelEx5 As Common.LabelEx
-    Friend WithEvents TxtShiireCode As Common.TextBoxEx
-    Friend WithEvents LabelEx6 As Common.LabelEx
-    Friend WithEvents LblShiireName As Common.LabelEx
+    Friend WithEvents LabelEx4 As LorroVia.LabelEx
+    Friend WithEvents txtBikou2 As LorroVia.TextBoxEx
+    Friend WithEvents MtxtNouki As LorroVia.MaskedTextBoxEx
+    Friend WithEvents LabelEx5 As LorroVia.LabelEx
+    Friend WithEvents TxtShiireCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx6 As LorroVia.LabelEx
+    Friend WithEvents LblShiireName As LorroVia.LabelEx
     Friend WithEvents BtnAdd As System.Windows.Forms.Button
     Friend WithEvents clmLineNo As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmMeiKbn As System.Windows.Forms.DataGridViewTextBoxColumn

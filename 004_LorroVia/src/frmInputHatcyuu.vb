@@ -710,7 +710,7 @@ Public Partial Class frmInputHatcyuu
                                  MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 Try
                     ' After a successful delete the form is reset to a new slip.
-                    Using myJyutyu As New Common.ConsignHatcyuu
+                    Using myJyutyu As New LorroVia.ConsignHatcyuu
                         If myJyutyu.Delete(appno) Then
                             ' データを再表示
                             Initialize()
@@ -734,7 +734,7 @@ Public Partial Class frmInputHatcyuu
         Try
 
             If InputCheck() Then
-                Using hatcyuu As New Common.ConsignHatcyuu
+                Using hatcyuu As New LorroVia.ConsignHatcyuu
                     With hatcyuu
                         Dim dateFormat As String = "yyyyMMdd"
                         Dim culture As System.Globalization.CultureInfo = System.Globalization.CultureInfo.CurrentCulture
@@ -827,7 +827,7 @@ Public Partial Class frmInputHatcyuu
         If orderNo > 0 Then
 
             'ヘッダーデータの読み込み
-            Dim j As New Common.ConsignHatcyuu
+            Dim j As New LorroVia.ConsignHatcyuu
             Try
                 If j.Read(orderNo, "") Then
                     'ヘッダー情報セット -->
@@ -836,7 +836,7 @@ Public Partial Class frmInputHatcyuu
                     ' Codes are padded to the digit widths in the settings so they match the
                     ' search results.
                     txtTantoCode.Text = Convert.ToString(j.ManagerCode).PadLeft(Common.SettingsMain.Setting().Digit.Tanto, "0")
-                    Using k As New Common.Manager
+                    Using k As New LorroVia.Manager
                         k.Read(j.ManagerCode)
                         lblTantoName.Text = k.Name1
                     End Using
@@ -1881,7 +1881,7 @@ Public Partial Class frmInputHatcyuu
                     End If
                 End If
 
-                Using cj As Common.ConsignHatcyuu = New Common.ConsignHatcyuu
+                Using cj As LorroVia.ConsignHatcyuu = New LorroVia.ConsignHatcyuu
                     If cj.Read(DenNo, "") Then
                         ' A slip already flagged as sent asks again, with No as the default.
                         If cj.Transfer = 1 Then
@@ -1928,7 +1928,7 @@ Public Partial Class frmInputHatcyuu
                                 " WHERE 伝票登録番号=" & CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.HATCYUU) & _
                                 " ORDER BY 行", "t_HatcyuuDenMei"))
 
-                    Using hb As Common.HbOdds = New HbOdds
+                    Using hb As LorroVia.HbOdds = New HbOdds
 
                         hb.Connect(False)
 
@@ -1941,7 +1941,7 @@ Public Partial Class frmInputHatcyuu
                             ' on to the outer Catch.
                             If hb.HtHatcyuuToHb(ds) Then
                                 ' 転送フラグの更新
-                                Using consign As Common.ConsignHatcyuu = New Common.ConsignHatcyuu
+                                Using consign As LorroVia.ConsignHatcyuu = New LorroVia.ConsignHatcyuu
                                     consign.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.HATCYUU), True)
                                 End Using
                             End If
@@ -2028,7 +2028,7 @@ Public Partial Class frmInputHatcyuu
                 ds.Tables.Add(db.GetDataTable(sName, "t_HatcyuuDenMei"))
 
 
-                Using hb As Common.HbOdds = New HbOdds
+                Using hb As LorroVia.HbOdds = New HbOdds
 
                     hb.Connect(False)
 
@@ -2042,7 +2042,7 @@ Public Partial Class frmInputHatcyuu
                             ' Each sent header is flagged by its 登録番号, one object per row.
                             For i As Integer = 0 To dtHeader.Rows.Count - 1
                                 ' 転送フラグを立てる
-                                Using consign As Common.ConsignHatcyuu = New Common.ConsignHatcyuu
+                                Using consign As LorroVia.ConsignHatcyuu = New LorroVia.ConsignHatcyuu
                                     consign.SetTransferFlag(Convert.ToInt32(dtHeader.Rows(i).Item("登録番号")), True)
                                 End Using
                             Next

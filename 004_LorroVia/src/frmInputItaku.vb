@@ -1,5 +1,5 @@
-Imports LorroVia.Common
-Imports LorroVia.Common.CommonValue
+Imports Common
+Imports Common.CommonValue
 Imports System.Globalization
 
 Public Class frmInputItaku

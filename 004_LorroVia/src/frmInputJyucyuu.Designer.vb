@@ -59,7 +59,7 @@ Partial Class frmInputJyucyuu
         Me.ButtonF5 = New System.Windows.Forms.Button
         Me.ButtonF7 = New System.Windows.Forms.Button
         Me.ButtonF6 = New System.Windows.Forms.Button
-        Me.gridMeisai = New myDataGridView.DataGridViewEx()
+        Me.gridMeisai = New LorroVia.DataGridViewEx()
         Me.clmLineNo = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmMeiKbn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmCode = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -70,40 +70,40 @@ Partial Class frmInputJyucyuu
         Me.clmKingaku = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmMeiBikou = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ClmUnitId = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.PanelEx3 = New myLabel.PanelEx()
+        Me.PanelEx3 = New LorroVia.PanelEx()
         Me.BtnAdd = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.LabelEx37 = New myLabel.LabelEx()
-        Me.LabelEx36 = New myLabel.LabelEx()
-        Me.lblAddDate = New myLabel.LabelEx()
-        Me.lblEditDate = New myLabel.LabelEx()
-        Me.PanelEx4 = New myLabel.PanelEx()
-        Me.LblTokuiName = New myLabel.LabelEx()
-        Me.TxtTokuiCode = New myTextbox.TextBoxEx()
-        Me.LabelEx6 = New myLabel.LabelEx()
-        Me.MtxtNouki = New myTextbox.MaskedTextBoxEx()
-        Me.LabelEx5 = New myLabel.LabelEx()
+        Me.LabelEx37 = New LorroVia.LabelEx()
+        Me.LabelEx36 = New LorroVia.LabelEx()
+        Me.lblAddDate = New LorroVia.LabelEx()
+        Me.lblEditDate = New LorroVia.LabelEx()
+        Me.PanelEx4 = New LorroVia.PanelEx()
+        Me.LblTokuiName = New LorroVia.LabelEx()
+        Me.TxtTokuiCode = New LorroVia.TextBoxEx()
+        Me.LabelEx6 = New LorroVia.LabelEx()
+        Me.MtxtNouki = New LorroVia.MaskedTextBoxEx()
+        Me.LabelEx5 = New LorroVia.LabelEx()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.rBtnHbSend = New System.Windows.Forms.RadioButton()
         Me.rBtnHbUnSend = New System.Windows.Forms.RadioButton()
-        Me.LabelEx4 = New myLabel.LabelEx()
-        Me.LabelEx2 = New myLabel.LabelEx()
-        Me.lblTantoName = New myLabel.LabelEx()
-        Me.lblSoukoName = New myLabel.LabelEx()
-        Me.txtTantoCode = New myTextbox.TextBoxEx()
-        Me.txtSoukoCode = New myTextbox.TextBoxEx()
-        Me.lblStatus = New myLabel.LabelEx()
-        Me.LabelEx3 = New myLabel.LabelEx()
-        Me.LabelEx1 = New myLabel.LabelEx()
-        Me.txtDenNum = New myTextbox.TextBoxEx()
-        Me.LabelEx14 = New myLabel.LabelEx()
-        Me.mtxtDenDate = New myTextbox.MaskedTextBoxEx()
-        Me.txtBikou2 = New myTextbox.TextBoxEx()
-        Me.txtBikou1 = New myTextbox.TextBoxEx()
-        Me.LabelEx10 = New myLabel.LabelEx()
-        Me.LabelEx38 = New myLabel.LabelEx()
-        Me.LabelEx39 = New myLabel.LabelEx()
-        Me.LabelEx40 = New myLabel.LabelEx()
+        Me.LabelEx4 = New LorroVia.LabelEx()
+        Me.LabelEx2 = New LorroVia.LabelEx()
+        Me.lblTantoName = New LorroVia.LabelEx()
+        Me.lblSoukoName = New LorroVia.LabelEx()
+        Me.txtTantoCode = New LorroVia.TextBoxEx()
+        Me.txtSoukoCode = New LorroVia.TextBoxEx()
+        Me.lblStatus = New LorroVia.LabelEx()
+        Me.LabelEx3 = New LorroVia.LabelEx()
+        Me.LabelEx1 = New LorroVia.LabelEx()
+        Me.txtDenNum = New LorroVia.TextBoxEx()
+        Me.LabelEx14 = New LorroVia.LabelEx()
+        Me.mtxtDenDate = New LorroVia.MaskedTextBoxEx()
+        Me.txtBikou2 = New LorroVia.TextBoxEx()
+        Me.txtBikou1 = New LorroVia.TextBoxEx()
+        Me.LabelEx10 = New LorroVia.LabelEx()
+        Me.LabelEx38 = New LorroVia.LabelEx()
+        Me.LabelEx39 = New LorroVia.LabelEx()
+        Me.LabelEx40 = New LorroVia.LabelEx()
         Me.Panel2.SuspendLayout()
         Me.TableLayoutPanel4.SuspendLayout()
         Me.TableLayoutPanel3.SuspendLayout()
@@ -595,7 +595,7 @@ Partial Class frmInputJyucyuu
         'LabelEx37
         '
         Me.LabelEx37.BackColor = System.Drawing.Color.Teal
-        Me.LabelEx37.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx37.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx37.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx37.ForeColor = System.Drawing.Color.White
         Me.LabelEx37.Location = New System.Drawing.Point(4, 4)
@@ -609,7 +609,7 @@ Partial Class frmInputJyucyuu
         'LabelEx36
         '
         Me.LabelEx36.BackColor = System.Drawing.Color.Teal
-        Me.LabelEx36.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx36.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx36.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx36.ForeColor = System.Drawing.Color.White
         Me.LabelEx36.Location = New System.Drawing.Point(172, 4)
@@ -624,7 +624,7 @@ Partial Class frmInputJyucyuu
         '
         Me.lblAddDate.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblAddDate.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblAddDate.BorderStyle = myLabel.BorderStyle.Solid
+        Me.lblAddDate.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblAddDate.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblAddDate.Location = New System.Drawing.Point(4, 26)
         Me.lblAddDate.Name = "lblAddDate"
@@ -638,7 +638,7 @@ Partial Class frmInputJyucyuu
         '
         Me.lblEditDate.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblEditDate.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblEditDate.BorderStyle = myLabel.BorderStyle.Solid
+        Me.lblEditDate.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblEditDate.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblEditDate.Location = New System.Drawing.Point(172, 26)
         Me.lblEditDate.Name = "lblEditDate"
@@ -685,7 +685,7 @@ Partial Class frmInputJyucyuu
         Me.LblTokuiName.AutoEllipsis = True
         Me.LblTokuiName.BackColor = System.Drawing.Color.White
         Me.LblTokuiName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LblTokuiName.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LblTokuiName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LblTokuiName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LblTokuiName.Location = New System.Drawing.Point(654, 35)
         Me.LblTokuiName.Name = "LblTokuiName"
@@ -696,7 +696,7 @@ Partial Class frmInputJyucyuu
         '
         'TxtTokuiCode
         '
-        Me.TxtTokuiCode.AllowInput = myTextbox.TextBoxEx.InputType.NumericOnly
+        Me.TxtTokuiCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.TxtTokuiCode.BorderWidth = 0
         Me.TxtTokuiCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TxtTokuiCode.FocusedMessage = "得意先コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -714,7 +714,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx6.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx6.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx6.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx6.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx6.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx6.ForeColor = System.Drawing.Color.White
         Me.LabelEx6.Location = New System.Drawing.Point(382, 35)
@@ -746,7 +746,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx5.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx5.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx5.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx5.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx5.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx5.ForeColor = System.Drawing.Color.White
         Me.LabelEx5.Location = New System.Drawing.Point(382, 58)
@@ -792,7 +792,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx4.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx4.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx4.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx4.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx4.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx4.ForeColor = System.Drawing.Color.White
         Me.LabelEx4.Location = New System.Drawing.Point(13, 129)
@@ -806,7 +806,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx2.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx2.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx2.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx2.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx2.ForeColor = System.Drawing.Color.White
         Me.LabelEx2.Location = New System.Drawing.Point(13, 105)
@@ -821,7 +821,7 @@ Partial Class frmInputJyucyuu
         Me.lblTantoName.AutoEllipsis = True
         Me.lblTantoName.BackColor = System.Drawing.Color.White
         Me.lblTantoName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblTantoName.BorderStyle = myLabel.BorderStyle.Solid
+        Me.lblTantoName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblTantoName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTantoName.Location = New System.Drawing.Point(209, 59)
         Me.lblTantoName.Name = "lblTantoName"
@@ -835,7 +835,7 @@ Partial Class frmInputJyucyuu
         Me.lblSoukoName.AutoEllipsis = True
         Me.lblSoukoName.BackColor = System.Drawing.Color.White
         Me.lblSoukoName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSoukoName.BorderStyle = myLabel.BorderStyle.Solid
+        Me.lblSoukoName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSoukoName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSoukoName.Location = New System.Drawing.Point(209, 82)
         Me.lblSoukoName.Name = "lblSoukoName"
@@ -846,7 +846,7 @@ Partial Class frmInputJyucyuu
         '
         'txtTantoCode
         '
-        Me.txtTantoCode.AllowInput = myTextbox.TextBoxEx.InputType.NumericOnly
+        Me.txtTantoCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtTantoCode.BorderWidth = 0
         Me.txtTantoCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtTantoCode.FocusedMessage = "担当者コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -862,7 +862,7 @@ Partial Class frmInputJyucyuu
         '
         'txtSoukoCode
         '
-        Me.txtSoukoCode.AllowInput = myTextbox.TextBoxEx.InputType.NumericOnly
+        Me.txtSoukoCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtSoukoCode.BorderWidth = 0
         Me.txtSoukoCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtSoukoCode.FocusedMessage = Nothing
@@ -880,7 +880,7 @@ Partial Class frmInputJyucyuu
         '
         Me.lblStatus.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.lblStatus.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblStatus.BorderStyle = myLabel.BorderStyle.Solid
+        Me.lblStatus.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblStatus.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblStatus.ForeColor = System.Drawing.Color.Black
         Me.lblStatus.Location = New System.Drawing.Point(209, 13)
@@ -894,7 +894,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx3.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx3.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx3.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx3.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx3.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx3.ForeColor = System.Drawing.Color.White
         Me.LabelEx3.Location = New System.Drawing.Point(13, 82)
@@ -908,7 +908,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx1.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx1.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx1.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx1.ForeColor = System.Drawing.Color.White
         Me.LabelEx1.Location = New System.Drawing.Point(13, 59)
@@ -920,7 +920,7 @@ Partial Class frmInputJyucyuu
         '
         'txtDenNum
         '
-        Me.txtDenNum.AllowInput = myTextbox.TextBoxEx.InputType.NumericOnly
+        Me.txtDenNum.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtDenNum.BorderWidth = 0
         Me.txtDenNum.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtDenNum.FocusedMessage = Nothing
@@ -939,7 +939,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx14.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx14.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx14.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx14.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx14.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx14.ForeColor = System.Drawing.Color.White
         Me.LabelEx14.Location = New System.Drawing.Point(13, 36)
@@ -1003,7 +1003,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx10.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx10.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx10.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx10.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx10.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx10.ForeColor = System.Drawing.Color.White
         Me.LabelEx10.Location = New System.Drawing.Point(13, 13)
@@ -1017,7 +1017,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx38.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx38.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx38.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx38.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx38.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx38.ForeColor = System.Drawing.Color.White
         Me.LabelEx38.Location = New System.Drawing.Point(3, 100)
@@ -1031,7 +1031,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx39.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx39.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx39.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx39.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx39.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx39.ForeColor = System.Drawing.Color.White
         Me.LabelEx39.Location = New System.Drawing.Point(3, 0)
@@ -1045,7 +1045,7 @@ Partial Class frmInputJyucyuu
         '
         Me.LabelEx40.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx40.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx40.BorderStyle = myLabel.BorderStyle.Solid
+        Me.LabelEx40.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx40.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx40.ForeColor = System.Drawing.Color.White
         Me.LabelEx40.Location = New System.Drawing.Point(3, 330)
@@ -1085,35 +1085,35 @@ Partial Class frmInputJyucyuu
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents txtDenNum As myTextbox.TextBoxEx
-    Friend WithEvents LabelEx10 As myLabel.LabelEx
+    Friend WithEvents txtDenNum As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx10 As LorroVia.LabelEx
     Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents LabelEx38 As myLabel.LabelEx
-    Friend WithEvents LabelEx39 As myLabel.LabelEx
-    Friend WithEvents LabelEx40 As myLabel.LabelEx
-    Friend WithEvents gridMeisai As myDataGridView.DataGridViewEx
-    Friend WithEvents txtBikou1 As myTextbox.TextBoxEx
-    Friend WithEvents LabelEx14 As myLabel.LabelEx
-    Friend WithEvents mtxtDenDate As myTextbox.MaskedTextBoxEx
+    Friend WithEvents LabelEx38 As LorroVia.LabelEx
+    Friend WithEvents LabelEx39 As LorroVia.LabelEx
+    Friend WithEvents LabelEx40 As LorroVia.LabelEx
+    Friend WithEvents gridMeisai As LorroVia.DataGridViewEx
+    Friend WithEvents txtBikou1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx14 As LorroVia.LabelEx
+    Friend WithEvents mtxtDenDate As LorroVia.MaskedTextBoxEx
     Friend WithEvents pnlFunction As System.Windows.Forms.Panel
-    Friend WithEvents PanelEx4 As myLabel.PanelEx
-    Friend WithEvents lblEditDate As myLabel.LabelEx
-    Friend WithEvents lblAddDate As myLabel.LabelEx
-    Friend WithEvents LabelEx36 As myLabel.LabelEx
-    Friend WithEvents LabelEx37 As myLabel.LabelEx
-    Friend WithEvents lblStatus As myLabel.LabelEx
-    Friend WithEvents LabelEx2 As myLabel.LabelEx
-    Friend WithEvents PanelEx3 As myLabel.PanelEx
-    Friend WithEvents lblTantoName As myLabel.LabelEx
-    Friend WithEvents txtTantoCode As myTextbox.TextBoxEx
-    Friend WithEvents LabelEx1 As myLabel.LabelEx
+    Friend WithEvents PanelEx4 As LorroVia.PanelEx
+    Friend WithEvents lblEditDate As LorroVia.LabelEx
+    Friend WithEvents lblAddDate As LorroVia.LabelEx
+    Friend WithEvents LabelEx36 As LorroVia.LabelEx
+    Friend WithEvents LabelEx37 As LorroVia.LabelEx
+    Friend WithEvents lblStatus As LorroVia.LabelEx
+    Friend WithEvents LabelEx2 As LorroVia.LabelEx
+    Friend WithEvents PanelEx3 As LorroVia.PanelEx
+    Friend WithEvents lblTantoName As LorroVia.LabelEx
+    Friend WithEvents txtTantoCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx1 As LorroVia.LabelEx
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents rBtnHbSend As System.Windows.Forms.RadioButton
     Friend WithEvents rBtnHbUnSend As System.Windows.Forms.RadioButton
-    Friend WithEvents lblSoukoName As myLabel.LabelEx
-    Friend WithEvents txtSoukoCode As myTextbox.TextBoxEx
-    Friend WithEvents LabelEx3 As myLabel.LabelEx
+    Friend WithEvents lblSoukoName As LorroVia.LabelEx
+    Friend WithEvents txtSoukoCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx3 As LorroVia.LabelEx
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
@@ -1132,13 +1132,13 @@ Partial Class frmInputJyucyuu
     Friend WithEvents ButtonF5 As System.Windows.Forms.Button
     Friend WithEvents ButtonF7 As System.Windows.Forms.Button
     Friend WithEvents ButtonF6 As System.Windows.Forms.Button
-    Friend WithEvents LabelEx4 As myLabel.LabelEx
-    Friend WithEvents txtBikou2 As myTextbox.TextBoxEx
-    Friend WithEvents MtxtNouki As myTextbox.MaskedTextBoxEx
-    Friend WithEvents LabelEx5 As myLabel.LabelEx
-    Friend WithEvents TxtTokuiCode As myTextbox.TextBoxEx
-    Friend WithEvents LabelEx6 As myLabel.LabelEx
-    Friend WithEvents LblTokuiName As myLabel.LabelEx
+    Friend WithEvents LabelEx4 As LorroVia.LabelEx
+    Friend WithEvents txtBikou2 As LorroVia.TextBoxEx
+    Friend WithEvents MtxtNouki As LorroVia.MaskedTextBoxEx
+    Friend WithEvents LabelEx5 As LorroVia.LabelEx
+    Friend WithEvents TxtTokuiCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx6 As LorroVia.LabelEx
+    Friend WithEvents LblTokuiName As LorroVia.LabelEx
     Friend WithEvents BtnAdd As System.Windows.Forms.Button
     Friend WithEvents clmLineNo As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmMeiKbn As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Imports System.Data.SqlTypes
 Imports System.Globalization
-Imports LorroVia.Common
+Imports Common
 Imports LorroVia.ModKyotu
 
 Public Class frmInputShiire

@@ -46,13 +46,13 @@ Partial Class frmInputUriage
         Me.ButtonF9 = New System.Windows.Forms.Button
         Me.ButtonF10 = New System.Windows.Forms.Button
         Me.CmbDenKubun = New System.Windows.Forms.ComboBox
-        Me.TxtTokuiCode = New DBx_Study.TextBoxEx
-        Me.txtTantoCode = New DBx_Study.TextBoxEx
-        Me.txtSoukoCode = New DBx_Study.TextBoxEx
-        Me.mtxtDenDate = New DBx_Study.MaskedTextBoxEx
-        Me.txtBikou2 = New DBx_Study.TextBoxEx
-        Me.txtBikou1 = New DBx_Study.TextBoxEx
-        Me.TxtShiireCode = New DBx_Study.TextBoxEx
+        Me.TxtTokuiCode = New LorroVia.TextBoxEx
+        Me.txtTantoCode = New LorroVia.TextBoxEx
+        Me.txtSoukoCode = New LorroVia.TextBoxEx
+        Me.mtxtDenDate = New LorroVia.MaskedTextBoxEx
+        Me.txtBikou2 = New LorroVia.TextBoxEx
+        Me.txtBikou1 = New LorroVia.TextBoxEx
+        Me.TxtShiireCode = New LorroVia.TextBoxEx
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Panel2 = New System.Windows.Forms.Panel
         Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel
@@ -68,7 +68,7 @@ Partial Class frmInputUriage
         Me.ButtonF5 = New System.Windows.Forms.Button
         Me.ButtonF7 = New System.Windows.Forms.Button
         Me.ButtonF6 = New System.Windows.Forms.Button
-        Me.gridMeisai = New DBx_Study.DataGridViewEx
+        Me.gridMeisai = New LorroVia.DataGridViewEx
         Me.clmLineNo = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.clmMeiKbn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.clmCode = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -79,33 +79,33 @@ Partial Class frmInputUriage
         Me.clmKingaku = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.clmMeiBikou = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.ClmUnitId = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.PanelEx3 = New DBx_Study.PanelEx
+        Me.PanelEx3 = New LorroVia.PanelEx
         Me.BtnAdd = New System.Windows.Forms.Button
         Me.Label1 = New System.Windows.Forms.Label
-        Me.LabelEx37 = New DBx_Study.LabelEx
-        Me.LabelEx36 = New DBx_Study.LabelEx
-        Me.lblAddDate = New DBx_Study.LabelEx
-        Me.lblEditDate = New DBx_Study.LabelEx
-        Me.PanelEx4 = New DBx_Study.PanelEx
-        Me.LabelEx7 = New DBx_Study.LabelEx
-        Me.LblTokuiName = New DBx_Study.LabelEx
-        Me.LabelEx6 = New DBx_Study.LabelEx
+        Me.LabelEx37 = New LorroVia.LabelEx
+        Me.LabelEx36 = New LorroVia.LabelEx
+        Me.lblAddDate = New LorroVia.LabelEx
+        Me.lblEditDate = New LorroVia.LabelEx
+        Me.PanelEx4 = New LorroVia.PanelEx
+        Me.LabelEx7 = New LorroVia.LabelEx
+        Me.LblTokuiName = New LorroVia.LabelEx
+        Me.LabelEx6 = New LorroVia.LabelEx
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.rBtnHbSend = New System.Windows.Forms.RadioButton
         Me.rBtnHbUnSend = New System.Windows.Forms.RadioButton
-        Me.LabelEx4 = New DBx_Study.LabelEx
-        Me.LabelEx2 = New DBx_Study.LabelEx
-        Me.lblTantoName = New DBx_Study.LabelEx
-        Me.lblSoukoName = New DBx_Study.LabelEx
-        Me.lblStatus = New DBx_Study.LabelEx
-        Me.LabelEx3 = New DBx_Study.LabelEx
-        Me.LabelEx1 = New DBx_Study.LabelEx
-        Me.txtDenNum = New DBx_Study.TextBoxEx
-        Me.LabelEx14 = New DBx_Study.LabelEx
-        Me.LabelEx10 = New DBx_Study.LabelEx
-        Me.LabelEx38 = New DBx_Study.LabelEx
-        Me.LabelEx39 = New DBx_Study.LabelEx
-        Me.LabelEx40 = New DBx_Study.LabelEx
+        Me.LabelEx4 = New LorroVia.LabelEx
+        Me.LabelEx2 = New LorroVia.LabelEx
+        Me.lblTantoName = New LorroVia.LabelEx
+        Me.lblSoukoName = New LorroVia.LabelEx
+        Me.lblStatus = New LorroVia.LabelEx
+        Me.LabelEx3 = New LorroVia.LabelEx
+        Me.LabelEx1 = New LorroVia.LabelEx
+        Me.txtDenNum = New LorroVia.TextBoxEx
+        Me.LabelEx14 = New LorroVia.LabelEx
+        Me.LabelEx10 = New LorroVia.LabelEx
+        Me.LabelEx38 = New LorroVia.LabelEx
+        Me.LabelEx39 = New LorroVia.LabelEx
+        Me.LabelEx40 = New LorroVia.LabelEx
         Me.Panel2.SuspendLayout()
         Me.TableLayoutPanel4.SuspendLayout()
         Me.TableLayoutPanel3.SuspendLayout()
@@ -176,7 +176,7 @@ Partial Class frmInputUriage
         '
         'TxtTokuiCode
         '
-        Me.TxtTokuiCode.AllowInput = DBx_Study.TextBoxEx.InputType.NumericOnly
+        Me.TxtTokuiCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.TxtTokuiCode.BorderWidth = 0
         Me.TxtTokuiCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TxtTokuiCode.FocusedMessage = "得意先コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -192,7 +192,7 @@ Partial Class frmInputUriage
         '
         'txtTantoCode
         '
-        Me.txtTantoCode.AllowInput = DBx_Study.TextBoxEx.InputType.NumericOnly
+        Me.txtTantoCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtTantoCode.BorderWidth = 0
         Me.txtTantoCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtTantoCode.FocusedMessage = "担当者コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -208,7 +208,7 @@ Partial Class frmInputUriage
         '
         'txtSoukoCode
         '
-        Me.txtSoukoCode.AllowInput = DBx_Study.TextBoxEx.InputType.NumericOnly
+        Me.txtSoukoCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtSoukoCode.BorderWidth = 0
         Me.txtSoukoCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtSoukoCode.FocusedMessage = Nothing
@@ -274,7 +274,7 @@ Partial Class frmInputUriage
         '
         'TxtShiireCode
         '
-        Me.TxtShiireCode.AllowInput = DBx_Study.TextBoxEx.InputType.NumericOnly
+        Me.TxtShiireCode.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.TxtShiireCode.BorderWidth = 0
         Me.TxtShiireCode.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.TxtShiireCode.FocusedMessage = "得意先コードを入力して下さい   [ダブルクリック・SPACEキー:検索]"
@@ -723,7 +723,7 @@ Partial Class frmInputUriage
         'LabelEx37
         '
         Me.LabelEx37.BackColor = System.Drawing.Color.Teal
-        Me.LabelEx37.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx37.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx37.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx37.ForeColor = System.Drawing.Color.White
         Me.LabelEx37.Location = New System.Drawing.Point(4, 4)
@@ -737,7 +737,7 @@ Partial Class frmInputUriage
         'LabelEx36
         '
         Me.LabelEx36.BackColor = System.Drawing.Color.Teal
-        Me.LabelEx36.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx36.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx36.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx36.ForeColor = System.Drawing.Color.White
         Me.LabelEx36.Location = New System.Drawing.Point(172, 4)
@@ -752,7 +752,7 @@ Partial Class frmInputUriage
         '
         Me.lblAddDate.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblAddDate.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblAddDate.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.lblAddDate.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblAddDate.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblAddDate.Location = New System.Drawing.Point(4, 26)
         Me.lblAddDate.Name = "lblAddDate"
@@ -766,7 +766,7 @@ Partial Class frmInputUriage
         '
         Me.lblEditDate.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblEditDate.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblEditDate.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.lblEditDate.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblEditDate.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblEditDate.Location = New System.Drawing.Point(172, 26)
         Me.lblEditDate.Name = "lblEditDate"
@@ -812,7 +812,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx7.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx7.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx7.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx7.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx7.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx7.ForeColor = System.Drawing.Color.White
         Me.LabelEx7.Location = New System.Drawing.Point(382, 11)
@@ -827,7 +827,7 @@ Partial Class frmInputUriage
         Me.LblTokuiName.AutoEllipsis = True
         Me.LblTokuiName.BackColor = System.Drawing.Color.White
         Me.LblTokuiName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LblTokuiName.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LblTokuiName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LblTokuiName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LblTokuiName.Location = New System.Drawing.Point(653, 35)
         Me.LblTokuiName.Name = "LblTokuiName"
@@ -840,7 +840,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx6.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx6.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx6.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx6.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx6.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx6.ForeColor = System.Drawing.Color.White
         Me.LabelEx6.Location = New System.Drawing.Point(382, 35)
@@ -886,7 +886,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx4.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx4.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx4.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx4.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx4.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx4.ForeColor = System.Drawing.Color.White
         Me.LabelEx4.Location = New System.Drawing.Point(13, 129)
@@ -900,7 +900,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx2.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx2.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx2.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx2.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx2.ForeColor = System.Drawing.Color.White
         Me.LabelEx2.Location = New System.Drawing.Point(13, 105)
@@ -915,7 +915,7 @@ Partial Class frmInputUriage
         Me.lblTantoName.AutoEllipsis = True
         Me.lblTantoName.BackColor = System.Drawing.Color.White
         Me.lblTantoName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblTantoName.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.lblTantoName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblTantoName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTantoName.Location = New System.Drawing.Point(209, 59)
         Me.lblTantoName.Name = "lblTantoName"
@@ -929,7 +929,7 @@ Partial Class frmInputUriage
         Me.lblSoukoName.AutoEllipsis = True
         Me.lblSoukoName.BackColor = System.Drawing.Color.White
         Me.lblSoukoName.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSoukoName.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.lblSoukoName.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSoukoName.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSoukoName.Location = New System.Drawing.Point(209, 82)
         Me.lblSoukoName.Name = "lblSoukoName"
@@ -942,7 +942,7 @@ Partial Class frmInputUriage
         '
         Me.lblStatus.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.lblStatus.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblStatus.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.lblStatus.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblStatus.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblStatus.ForeColor = System.Drawing.Color.Black
         Me.lblStatus.Location = New System.Drawing.Point(209, 13)
@@ -956,7 +956,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx3.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx3.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx3.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx3.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx3.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx3.ForeColor = System.Drawing.Color.White
         Me.LabelEx3.Location = New System.Drawing.Point(13, 82)
@@ -970,7 +970,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx1.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx1.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx1.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx1.ForeColor = System.Drawing.Color.White
         Me.LabelEx1.Location = New System.Drawing.Point(13, 59)
@@ -982,7 +982,7 @@ Partial Class frmInputUriage
         '
         'txtDenNum
         '
-        Me.txtDenNum.AllowInput = DBx_Study.TextBoxEx.InputType.NumericOnly
+        Me.txtDenNum.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtDenNum.BorderWidth = 0
         Me.txtDenNum.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtDenNum.FocusedMessage = Nothing
@@ -1001,7 +1001,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx14.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx14.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx14.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx14.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx14.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx14.ForeColor = System.Drawing.Color.White
         Me.LabelEx14.Location = New System.Drawing.Point(13, 36)
@@ -1015,7 +1015,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx10.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx10.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx10.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx10.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx10.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx10.ForeColor = System.Drawing.Color.White
         Me.LabelEx10.Location = New System.Drawing.Point(13, 13)
@@ -1029,7 +1029,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx38.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx38.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx38.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx38.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx38.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx38.ForeColor = System.Drawing.Color.White
         Me.LabelEx38.Location = New System.Drawing.Point(3, 100)
@@ -1043,7 +1043,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx39.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx39.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx39.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx39.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx39.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx39.ForeColor = System.Drawing.Color.White
         Me.LabelEx39.Location = New System.Drawing.Point(3, 0)
@@ -1057,7 +1057,7 @@ Partial Class frmInputUriage
         '
         Me.LabelEx40.BackColor = System.Drawing.Color.DarkBlue
         Me.LabelEx40.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.LabelEx40.BorderStyle = DBx_Study.BorderStyle.Solid
+        Me.LabelEx40.BorderStyle = LorroVia.BorderStyle.Solid
         Me.LabelEx40.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.LabelEx40.ForeColor = System.Drawing.Color.White
         Me.LabelEx40.Location = New System.Drawing.Point(3, 330)
@@ -1097,35 +1097,35 @@ Partial Class frmInputUriage
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents txtDenNum As DBx_Study.TextBoxEx
-    Friend WithEvents LabelEx10 As DBx_Study.LabelEx
+    Friend WithEvents txtDenNum As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx10 As LorroVia.LabelEx
     Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents LabelEx38 As DBx_Study.LabelEx
-    Friend WithEvents LabelEx39 As DBx_Study.LabelEx
-    Friend WithEvents LabelEx40 As DBx_Study.LabelEx
-    Friend WithEvents gridMeisai As DBx_Study.DataGridViewEx
-    Friend WithEvents txtBikou1 As DBx_Study.TextBoxEx
-    Friend WithEvents LabelEx14 As DBx_Study.LabelEx
-    Friend WithEvents mtxtDenDate As DBx_Study.MaskedTextBoxEx
+    Friend WithEvents LabelEx38 As LorroVia.LabelEx
+    Friend WithEvents LabelEx39 As LorroVia.LabelEx
+    Friend WithEvents LabelEx40 As LorroVia.LabelEx
+    Friend WithEvents gridMeisai As LorroVia.DataGridViewEx
+    Friend WithEvents txtBikou1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx14 As LorroVia.LabelEx
+    Friend WithEvents mtxtDenDate As LorroVia.MaskedTextBoxEx
     Friend WithEvents pnlFunction As System.Windows.Forms.Panel
-    Friend WithEvents PanelEx4 As DBx_Study.PanelEx
-    Friend WithEvents lblEditDate As DBx_Study.LabelEx
-    Friend WithEvents lblAddDate As DBx_Study.LabelEx
-    Friend WithEvents LabelEx36 As DBx_Study.LabelEx
-    Friend WithEvents LabelEx37 As DBx_Study.LabelEx
-    Friend WithEvents lblStatus As DBx_Study.LabelEx
-    Friend WithEvents LabelEx2 As DBx_Study.LabelEx
-    Friend WithEvents PanelEx3 As DBx_Study.PanelEx
-    Friend WithEvents lblTantoName As DBx_Study.LabelEx
-    Friend WithEvents txtTantoCode As DBx_Study.TextBoxEx
-    Friend WithEvents LabelEx1 As DBx_Study.LabelEx
+    Friend WithEvents PanelEx4 As LorroVia.PanelEx
+    Friend WithEvents lblEditDate As LorroVia.LabelEx
+    Friend WithEvents lblAddDate As LorroVia.LabelEx
+    Friend WithEvents LabelEx36 As LorroVia.LabelEx
+    Friend WithEvents LabelEx37 As LorroVia.LabelEx
+    Friend WithEvents lblStatus As LorroVia.LabelEx
+    Friend WithEvents LabelEx2 As LorroVia.LabelEx
+    Friend WithEvents PanelEx3 As LorroVia.PanelEx
+    Friend WithEvents lblTantoName As LorroVia.LabelEx
+    Friend WithEvents txtTantoCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx1 As LorroVia.LabelEx
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents rBtnHbSend As System.Windows.Forms.RadioButton
     Friend WithEvents rBtnHbUnSend As System.Windows.Forms.RadioButton
-    Friend WithEvents lblSoukoName As DBx_Study.LabelEx
-    Friend WithEvents txtSoukoCode As DBx_Study.TextBoxEx
-    Friend WithEvents LabelEx3 As DBx_Study.LabelEx
+    Friend WithEvents lblSoukoName As LorroVia.LabelEx
+    Friend WithEvents txtSoukoCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx3 As LorroVia.LabelEx
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
@@ -1144,15 +1144,15 @@ Partial Class frmInputUriage
     Friend WithEvents ButtonF5 As System.Windows.Forms.Button
     Friend WithEvents ButtonF7 As System.Windows.Forms.Button
     Friend WithEvents ButtonF6 As System.Windows.Forms.Button
-    Friend WithEvents LabelEx4 As DBx_Study.LabelEx
-    Friend WithEvents txtBikou2 As DBx_Study.TextBoxEx
-    Friend WithEvents TxtTokuiCode As DBx_Study.TextBoxEx
-    Friend WithEvents LabelEx6 As DBx_Study.LabelEx
-    Friend WithEvents LblTokuiName As DBx_Study.LabelEx
+    Friend WithEvents LabelEx4 As LorroVia.LabelEx
+    Friend WithEvents txtBikou2 As LorroVia.TextBoxEx
+    Friend WithEvents TxtTokuiCode As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx6 As LorroVia.LabelEx
+    Friend WithEvents LblTokuiName As LorroVia.LabelEx
     Friend WithEvents CmbDenKubun As System.Windows.Forms.ComboBox
-    Friend WithEvents LabelEx7 As DBx_Study.LabelEx
+    Friend WithEvents LabelEx7 As LorroVia.LabelEx
     Friend WithEvents BtnAdd As System.Windows.Forms.Button
-    Friend WithEvents TxtShiireCode As DBx_Study.TextBoxEx
+    Friend WithEvents TxtShiireCode As LorroVia.TextBoxEx
     Friend WithEvents clmLineNo As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmMeiKbn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmCode As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -268,8 +268,8 @@ Public Class frmInputUriage
                 ' KeyPreview is on, so the form sees Enter first and moves focus between header
                 ' inputs. Shift+Enter moves backwards. The grid is not in this list and handles
                 ' Enter itself.
-                If TypeOf Me.ActiveControl Is DBx_Study.TextBoxEx OrElse _
-                   TypeOf Me.ActiveControl Is DBx_Study.MaskedTextBoxEx OrElse _
+                If TypeOf Me.ActiveControl Is LorroVia.TextBoxEx OrElse _
+                   TypeOf Me.ActiveControl Is LorroVia.MaskedTextBoxEx OrElse _
                    TypeOf Me.ActiveControl Is ComboBox OrElse _
                    TypeOf Me.ActiveControl Is RadioButton OrElse _
                    TypeOf Me.ActiveControl Is CheckBox Then
@@ -365,12 +365,12 @@ Public Class frmInputUriage
                     cMsg = "この伝票を修正しますか？"
                     sMsg = "データを更新中です...."
                 End If
-                Common.MenuUtils.StatusToolStrip(sMsg, False, Me.ParentForm, False)
+                LorroVia.MenuUtils.StatusToolStrip(sMsg, False, Me.ParentForm, False)
                 PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0")))
                 '伝票履歴一覧取得
                 GetDenRireki()
 
-                Common.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+                LorroVia.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
             Case 10
                 DelDataDjn()
                 '伝票履歴一覧取得
@@ -400,15 +400,15 @@ Public Class frmInputUriage
             MessageDeleted = False
             Select Case e.ColumnIndex
                 Case gridMeisai.Columns.Item("clmMeiKbn").Index
-                    Common.MenuUtils.StatusToolStrip("0:行削除 1:売上 2:返品 3:単品値引 4:値引 5:諸雑費 6:送料 7:入庫 8:税額 9:摘要 17:仮入庫", False, Me.ParentForm, False)
+                    LorroVia.MenuUtils.StatusToolStrip("0:行削除 1:売上 2:返品 3:単品値引 4:値引 5:諸雑費 6:送料 7:入庫 8:税額 9:摘要 17:仮入庫", False, Me.ParentForm, False)
                 Case gridMeisai.Columns.Item("clmCode").Index
-                    Common.MenuUtils.StatusToolStrip("商品コードを入力して下さい   [ダブルクリック:検索]", False, Me.ParentForm, False)
+                    LorroVia.MenuUtils.StatusToolStrip("商品コードを入力して下さい   [ダブルクリック:検索]", False, Me.ParentForm, False)
                 Case gridMeisai.Columns.Item("clmTanka").Index
-                    Common.MenuUtils.StatusToolStrip("単価を入力して下さい", False, Me.ParentForm, False)
+                    LorroVia.MenuUtils.StatusToolStrip("単価を入力して下さい", False, Me.ParentForm, False)
                 Case gridMeisai.Columns.Item("clmMeiBikou").Index
-                    Common.MenuUtils.StatusToolStrip("備考を入力して下さい", False, Me.ParentForm, False)
+                    LorroVia.MenuUtils.StatusToolStrip("備考を入力して下さい", False, Me.ParentForm, False)
                 Case Else
-                    Common.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+                    LorroVia.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
             End Select
         End If
     End Sub
@@ -500,7 +500,7 @@ Public Class frmInputUriage
         Dim ctrl As Control
         For Each ctrl In myControls
             ErrProvider.SetError(ctrl, "")
-            If TypeOf ctrl Is DBx_Study.TextBoxEx Then
+            If TypeOf ctrl Is LorroVia.TextBoxEx Then
                 ctrl.Text = ""
             End If
 
@@ -521,7 +521,7 @@ Public Class frmInputUriage
         txtDenNum.Text = ""
 
         NewEditChanged(False)
-        Common.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+        LorroVia.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
 
     ''' <summary>
@@ -556,7 +556,7 @@ Public Class frmInputUriage
             Exit Function
         End If
 
-        Dim denno As Integer = Convert.ToInt32(Common.ModKyotu.Nz(txtDenNum.Text, 0))
+        Dim denno As Integer = Convert.ToInt32(Common.CommonUtil.Nz(txtDenNum.Text, 0))
         If denno > 0 AndAlso MessageBoxEx.Show(Me.ParentForm, "伝票番号[" & txtDenNum.Text & "]の伝票データを削除しますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             Dim hDate As Date
             Try
@@ -623,14 +623,14 @@ Public Class frmInputUriage
                             cUri.DetailCategory.Add(Convert.ToInt32(drRow("明細区分")))
                             cUri.ItemCode.Add(Convert.ToString(drRow("商品コード")))
                             cUri.ItemName.Add(Convert.ToString(drRow("商品名")))
-                            cUri.Quantity.Add(Convert.ToInt32(Common.ModKyotu.Nz(drRow("数量"), 0)))
+                            cUri.Quantity.Add(Convert.ToInt32(Common.CommonUtil.Nz(drRow("数量"), 0)))
                             cUri.Unit.Add(Convert.ToString(drRow("単位")))
                             ' A row that is sent must hold a numeric kind and a unit ID. DBNull in
                             ' 単位ID makes this conversion throw, the outer Catch shows the
                             ' exception, and nothing is sent.
                             cUri.UnitId.Add(Convert.ToInt32(drRow("単位ID")))
-                            cUri.Tanka.Add(Convert.ToDecimal(Common.ModKyotu.Nz(drRow("単価"), 0)))
-                            cUri.Kingaku.Add(Convert.ToDecimal(Common.ModKyotu.Nz(drRow("金額"), 0)))
+                            cUri.Tanka.Add(Convert.ToDecimal(Common.CommonUtil.Nz(drRow("単価"), 0)))
+                            cUri.Kingaku.Add(Convert.ToDecimal(Common.CommonUtil.Nz(drRow("金額"), 0)))
                             cUri.DetailNote.Add(Convert.ToString(drRow("備考")))
 
                             sp += 1
@@ -653,7 +653,7 @@ Public Class frmInputUriage
                     ' After a successful send the screen is reset to a blank new slip, so the slip
                     ' just sent is no longer shown.
                     Call Initialize()
-                    Common.MenuUtils.StatusToolStrip("伝票の追加を行いました。", False, Me.ParentForm, False)
+                    LorroVia.MenuUtils.StatusToolStrip("伝票の追加を行いました。", False, Me.ParentForm, False)
                     Return True
 
                 End Using
@@ -770,7 +770,7 @@ Public Class frmInputUriage
         End If
 
         If InputCheck = False Then
-            Common.MenuUtils.StatusToolStrip("入力情報が不足しているか不正なデータを登録しようとしています。", False, Me.ParentForm, False)
+            LorroVia.MenuUtils.StatusToolStrip("入力情報が不足しているか不正なデータを登録しようとしています。", False, Me.ParentForm, False)
             If TypeOf errControl Is TextBox Then
                 CType(errControl, TextBox).SelectAll()
             End If
@@ -796,7 +796,7 @@ Public Class frmInputUriage
     End Sub
 
     Private Sub gridMeisai_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridMeisai.Leave
-        Common.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+        LorroVia.MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
 
     ''' <summary>
@@ -810,7 +810,7 @@ Public Class frmInputUriage
             Dim sql As String = "SELECT MST_SYOHIN.コード AS 使用コード, MST_SYOHIN.商品コード, MST_SYOHIN.検索コード, MST_SYOBUN1.名称 AS 商品分類1, MST_SYOHIN.名称1 AS 商品名, MST_SYOHIN.名称2 AS 型番, MST_SYOHIN.名称3 AS JAN, MST_SYOHIN.名称4 AS 在庫区分, MST_SYOHIN.使用単価, MST_SYOHIN.標準単価, MST_SYOHIN.原価 FROM MST_SYOHIN LEFT JOIN MST_SYOBUN1 ON MST_SYOHIN.商品分類1コード = MST_SYOBUN1.コード ORDER BY MST_SYOHIN.コード;"
             Using frm As frmSelect = New frmSelect(sql)
                 'をセット
-                frm.SelectMst = DBx_Study.frmSelect.SelectMaster.Syohin
+                frm.SelectMst = LorroVia.frmSelect.SelectMaster.Syohin
 
                 ''フォームを表示する
                 frm.ShowDialog(Me)
@@ -835,7 +835,7 @@ Public Class frmInputUriage
 
         Using frm As frmSelect = New frmSelect(sql)
             'をセット
-            frm.SelectMst = DBx_Study.frmSelect.SelectMaster.Souko
+            frm.SelectMst = LorroVia.frmSelect.SelectMaster.Souko
 
             ''フォームを表示する
             frm.ShowDialog(Me)
@@ -849,7 +849,7 @@ Public Class frmInputUriage
 
         Using frm As frmSelect = New frmSelect(sql)
             'をセット
-            frm.SelectMst = DBx_Study.frmSelect.SelectMaster.Tanto
+            frm.SelectMst = LorroVia.frmSelect.SelectMaster.Tanto
 
             ''フォームを表示する
             frm.ShowDialog(Me)
@@ -864,7 +864,7 @@ Public Class frmInputUriage
 
         Using frm As frmSelect = New frmSelect(sql)
             'をセット
-            frm.SelectMst = DBx_Study.frmSelect.SelectMaster.Tokui
+            frm.SelectMst = LorroVia.frmSelect.SelectMaster.Tokui
 
             ''フォームを表示する
             frm.ShowDialog(Me)
@@ -882,7 +882,7 @@ Public Class frmInputUriage
         Dim sql As String = "SELECT MST_UNIT.コード AS 使用コード, MST_UNIT.単位コード,MST_UNIT.検索コード, MST_UNIT.名称 FROM MST_UNIT ORDER BY Cdbl(MST_UNIT.コード);"
         Using frm As frmSelect = New frmSelect(sql)
             'をセット
-            frm.SelectMst = DBx_Study.frmSelect.SelectMaster.unit
+            frm.SelectMst = LorroVia.frmSelect.SelectMaster.unit
 
             ''フォームを表示する
             frm.ShowDialog(Me)
@@ -932,7 +932,7 @@ Public Class frmInputUriage
             If dgv.Columns(e.ColumnIndex).Name = "clmMeiKbn" Then
                 ' An empty kind counts as 1. A non-numeric kind throws, and the empty Catch lets
                 ' validation pass.
-                Dim kubun As Integer = Convert.ToInt32(Common.ModKyotu.Nz(e.FormattedValue, 1))
+                Dim kubun As Integer = Convert.ToInt32(Common.CommonUtil.Nz(e.FormattedValue, 1))
                 ' Kind 0 clears the row, writes 1 back into the editor and cancels validation so
                 ' the caret stays in the kind cell.
                 If kubun = 0 Then
@@ -962,14 +962,14 @@ Public Class frmInputUriage
     ''' </summary>
     Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellValidated
         If e.ColumnIndex = gridMeisai.Columns.Item("clmTanka").Index OrElse e.ColumnIndex = gridMeisai.Columns.Item("clmSuryo").Index Then
-            Dim tanka As Decimal = Convert.ToDecimal(Common.ModKyotu.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmTanka").Index, e.RowIndex).Value.ToString, "0"))
-            Dim suryo As Integer = Convert.ToInt32(Common.ModKyotu.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmSuryo").Index, e.RowIndex).Value.ToString, "0"))
+            Dim tanka As Decimal = Convert.ToDecimal(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmTanka").Index, e.RowIndex).Value.ToString, "0"))
+            Dim suryo As Integer = Convert.ToInt32(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmSuryo").Index, e.RowIndex).Value.ToString, "0"))
             'KINGAKU
             gridMeisai.Item(gridMeisai.Columns.Item("clmKingaku").Index, e.RowIndex).Value = tanka * suryo
         End If
 
         If e.ColumnIndex = gridMeisai.Columns.Item("clmCode").Index Then
-            Select Case CInt(Common.ModKyotu.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmMeiKbn").Index, e.RowIndex).Value.ToString, "0"))
+            Select Case CInt(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmMeiKbn").Index, e.RowIndex).Value.ToString, "0"))
                 ' For these kinds an empty product code is allowed. Other kinds open the product
                 ' picker when the code is left empty.
                 Case 4, 6, 8, 9
@@ -1225,7 +1225,7 @@ Public Class frmInputUriage
         Dim info As DEN_INFO
         ' The shown slip number only decides between stepping and jumping. On a blank new slip it
         ' is 0, so Next goes to the first history row.
-        Dim dnum As Integer = Convert.ToInt32(Common.ModKyotu.Nz(txtDenNum.Text, 0))
+        Dim dnum As Integer = Convert.ToInt32(Common.CommonUtil.Nz(txtDenNum.Text, 0))
         info = SearchCodeDjn(dnum, 0)
         If info.denNo > 0 Then
             Initialize()
@@ -1234,7 +1234,7 @@ Public Class frmInputUriage
             gridMeisai.Enabled = True
             txtDenNum.Enabled = False
         Else
-            Common.MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
+            LorroVia.MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
         End If
 
     End Sub
@@ -1242,7 +1242,7 @@ Public Class frmInputUriage
     Private Sub PreviousDen()
         Dim info As DEN_INFO
         ' On a blank new slip the number is 0, so Previous goes to the last history row.
-        Dim dnum As Integer = Convert.ToInt32(Common.ModKyotu.Nz(txtDenNum.Text, 0))
+        Dim dnum As Integer = Convert.ToInt32(Common.CommonUtil.Nz(txtDenNum.Text, 0))
         info = SearchCodeDjn(dnum, 1)
         If info.denNo > 0 Then
             Initialize()
@@ -1251,7 +1251,7 @@ Public Class frmInputUriage
             gridMeisai.Enabled = True
             txtDenNum.Enabled = False
         Else
-            Common.MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
+            LorroVia.MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
         End If
 
     End Sub

@@ -23,31 +23,31 @@ Partial Class frmSearchItakuMei
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.LabelEx1 = New Common.LabelEx()
-        Me.LabelEx2 = New Common.LabelEx()
-        Me.LabelEx16 = New Common.LabelEx()
-        Me.lblSyohin2 = New Common.LabelEx()
-        Me.txtSyohin2 = New Common.TextBoxEx()
-        Me.lblSyohin1 = New Common.LabelEx()
-        Me.txtSyohin1 = New Common.TextBoxEx()
-        Me.LabelEx22 = New Common.LabelEx()
+        Me.LabelEx1 = New LorroVia.LabelEx()
+        Me.LabelEx2 = New LorroVia.LabelEx()
+        Me.LabelEx16 = New LorroVia.LabelEx()
+        Me.lblSyohin2 = New LorroVia.LabelEx()
+        Me.txtSyohin2 = New LorroVia.TextBoxEx()
+        Me.lblSyohin1 = New LorroVia.LabelEx()
+        Me.txtSyohin1 = New LorroVia.TextBoxEx()
+        Me.LabelEx22 = New LorroVia.LabelEx()
         Me.cmbJoken = New System.Windows.Forms.ComboBox()
-        Me.txtSlipNo2 = New Common.TextBoxEx()
-        Me.txtSlipNo1 = New Common.TextBoxEx()
-        Me.LabelEx15 = New Common.LabelEx()
-        Me.mTxtEditDate1 = New Common.MaskedTextBoxEx()
-        Me.LabelEx24 = New Common.LabelEx()
-        Me.LabelEx23 = New Common.LabelEx()
-        Me.mTxtAddDate2 = New Common.MaskedTextBoxEx()
-        Me.mTxtEditDate2 = New Common.MaskedTextBoxEx()
-        Me.mTxtAddDate1 = New Common.MaskedTextBoxEx()
-        Me.LabelEx13 = New Common.LabelEx()
-        Me.LabelEx12 = New Common.LabelEx()
-        Me.txtBikou = New Common.TextBoxEx()
-        Me.txtKingaku2 = New Common.TextBoxEx()
-        Me.txtKingaku1 = New Common.TextBoxEx()
-        Me.LabelEx6 = New Common.LabelEx()
-        Me.LabelEx7 = New Common.LabelEx()
+        Me.txtSlipNo2 = New LorroVia.TextBoxEx()
+        Me.txtSlipNo1 = New LorroVia.TextBoxEx()
+        Me.LabelEx15 = New LorroVia.LabelEx()
+        Me.mTxtEditDate1 = New LorroVia.MaskedTextBoxEx()
+        Me.LabelEx24 = New LorroVia.LabelEx()
+        Me.LabelEx23 = New LorroVia.LabelEx()
+        Me.mTxtAddDate2 = New LorroVia.MaskedTextBoxEx()
+        Me.mTxtEditDate2 = New LorroVia.MaskedTextBoxEx()
+        Me.mTxtAddDate1 = New LorroVia.MaskedTextBoxEx()
+        Me.LabelEx13 = New LorroVia.LabelEx()
+        Me.LabelEx12 = New LorroVia.LabelEx()
+        Me.txtBikou = New LorroVia.TextBoxEx()
+        Me.txtKingaku2 = New LorroVia.TextBoxEx()
+        Me.txtKingaku1 = New LorroVia.TextBoxEx()
+        Me.LabelEx6 = New LorroVia.LabelEx()
+        Me.LabelEx7 = New LorroVia.LabelEx()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.btnOK = New System.Windows.Forms.Button()
         Me.btnClear = New System.Windows.Forms.Button()
@@ -125,7 +125,7 @@ Partial Class frmSearchItakuMei
         Me.lblSyohin2.AutoEllipsis = True
         Me.lblSyohin2.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblSyohin2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSyohin2.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSyohin2.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSyohin2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSyohin2.Location = New System.Drawing.Point(383, 79)
         Me.lblSyohin2.Name = "lblSyohin2"
@@ -153,7 +153,7 @@ Partial Class frmSearchItakuMei
         Me.lblSyohin1.AutoEllipsis = True
         Me.lblSyohin1.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblSyohin1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSyohin1.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSyohin1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSyohin1.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSyohin1.Location = New System.Drawing.Point(113, 79)
         Me.lblSyohin1.Name = "lblSyohin1"
@@ -199,7 +199,7 @@ Partial Class frmSearchItakuMei
         '
         'txtSlipNo2
         '
-        Me.txtSlipNo2.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtSlipNo2.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtSlipNo2.BorderWidth = 0
         Me.txtSlipNo2.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtSlipNo2.FocusedMessage = Nothing
@@ -214,7 +214,7 @@ Partial Class frmSearchItakuMei
         '
         'txtSlipNo1
         '
-        Me.txtSlipNo1.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtSlipNo1.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtSlipNo1.BorderWidth = 0
         Me.txtSlipNo1.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtSlipNo1.FocusedMessage = Nothing
@@ -360,7 +360,7 @@ Partial Class frmSearchItakuMei
         '
         'txtKingaku2
         '
-        Me.txtKingaku2.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtKingaku2.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtKingaku2.BorderWidth = 0
         Me.txtKingaku2.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtKingaku2.FocusedMessage = Nothing
@@ -375,7 +375,7 @@ Partial Class frmSearchItakuMei
         '
         'txtKingaku1
         '
-        Me.txtKingaku1.AllowInput = Common.TextBoxEx.InputType.NumericOnly
+        Me.txtKingaku1.AllowInput = LorroVia.TextBoxEx.InputType.NumericOnly
         Me.txtKingaku1.BorderWidth = 0
         Me.txtKingaku1.FocusedBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.txtKingaku1.FocusedMessage = Nothing
@@ -479,33 +479,33 @@ Partial Class frmSearchItakuMei
 
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents LabelEx24 As Common.LabelEx
-    Friend WithEvents LabelEx23 As Common.LabelEx
-    Friend WithEvents mTxtAddDate2 As Common.MaskedTextBoxEx
-    Friend WithEvents mTxtEditDate2 As Common.MaskedTextBoxEx
-    Friend WithEvents mTxtAddDate1 As Common.MaskedTextBoxEx
-    Friend WithEvents LabelEx13 As Common.LabelEx
-    Friend WithEvents LabelEx12 As Common.LabelEx
-    Friend WithEvents txtBikou As Common.TextBoxEx
-    Friend WithEvents txtKingaku1 As Common.TextBoxEx
-    Friend WithEvents LabelEx6 As Common.LabelEx
-    Friend WithEvents LabelEx7 As Common.LabelEx
+    Friend WithEvents LabelEx24 As LorroVia.LabelEx
+    Friend WithEvents LabelEx23 As LorroVia.LabelEx
+    Friend WithEvents mTxtAddDate2 As LorroVia.MaskedTextBoxEx
+    Friend WithEvents mTxtEditDate2 As LorroVia.MaskedTextBoxEx
+    Friend WithEvents mTxtAddDate1 As LorroVia.MaskedTextBoxEx
+    Friend WithEvents LabelEx13 As LorroVia.LabelEx
+    Friend WithEvents LabelEx12 As LorroVia.LabelEx
+    Friend WithEvents txtBikou As LorroVia.TextBoxEx
+    Friend WithEvents txtKingaku1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx6 As LorroVia.LabelEx
+    Friend WithEvents LabelEx7 As LorroVia.LabelEx
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents btnClear As System.Windows.Forms.Button
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents mTxtEditDate1 As Common.MaskedTextBoxEx
-    Friend WithEvents txtSlipNo1 As Common.TextBoxEx
-    Friend WithEvents LabelEx15 As Common.LabelEx
-    Friend WithEvents LabelEx16 As Common.LabelEx
-    Friend WithEvents lblSyohin2 As Common.LabelEx
-    Friend WithEvents txtSyohin2 As Common.TextBoxEx
-    Friend WithEvents lblSyohin1 As Common.LabelEx
-    Friend WithEvents txtSyohin1 As Common.TextBoxEx
-    Friend WithEvents LabelEx22 As Common.LabelEx
+    Friend WithEvents mTxtEditDate1 As LorroVia.MaskedTextBoxEx
+    Friend WithEvents txtSlipNo1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx15 As LorroVia.LabelEx
+    Friend WithEvents LabelEx16 As LorroVia.LabelEx
+    Friend WithEvents lblSyohin2 As LorroVia.LabelEx
+    Friend WithEvents txtSyohin2 As LorroVia.TextBoxEx
+    Friend WithEvents lblSyohin1 As LorroVia.LabelEx
+    Friend WithEvents txtSyohin1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx22 As LorroVia.LabelEx
     Friend WithEvents cmbJoken As System.Windows.Forms.ComboBox
-    Friend WithEvents LabelEx1 As Common.LabelEx
-    Friend WithEvents txtKingaku2 As Common.TextBoxEx
-    Friend WithEvents LabelEx2 As Common.LabelEx
-    Friend WithEvents txtSlipNo2 As Common.TextBoxEx
+    Friend WithEvents LabelEx1 As LorroVia.LabelEx
+    Friend WithEvents txtKingaku2 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx2 As LorroVia.LabelEx
+    Friend WithEvents txtSlipNo2 As LorroVia.TextBoxEx
 End Class

@@ -23,18 +23,18 @@ Partial Class frmSearchTanaNo
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.LabelEx12 = New Common.LabelEx
-        Me.LabelEx16 = New Common.LabelEx
-        Me.lblSyohin4 = New Common.LabelEx
-        Me.lblSyohin2 = New Common.LabelEx
-        Me.txtYobiCode2 = New Common.TextBoxEx
-        Me.lblSyohin3 = New Common.LabelEx
-        Me.txtSyoCode2 = New Common.TextBoxEx
-        Me.txtYobiCode1 = New Common.TextBoxEx
-        Me.lblSyohin1 = New Common.LabelEx
-        Me.LabelEx9 = New Common.LabelEx
-        Me.txtSyoCode1 = New Common.TextBoxEx
-        Me.LabelEx22 = New Common.LabelEx
+        Me.LabelEx12 = New LorroVia.LabelEx
+        Me.LabelEx16 = New LorroVia.LabelEx
+        Me.lblSyohin4 = New LorroVia.LabelEx
+        Me.lblSyohin2 = New LorroVia.LabelEx
+        Me.txtYobiCode2 = New LorroVia.TextBoxEx
+        Me.lblSyohin3 = New LorroVia.LabelEx
+        Me.txtSyoCode2 = New LorroVia.TextBoxEx
+        Me.txtYobiCode1 = New LorroVia.TextBoxEx
+        Me.lblSyohin1 = New LorroVia.LabelEx
+        Me.LabelEx9 = New LorroVia.LabelEx
+        Me.txtSyoCode1 = New LorroVia.TextBoxEx
+        Me.LabelEx22 = New LorroVia.LabelEx
         Me.cmbBun2 = New System.Windows.Forms.ComboBox
         Me.cmbBun1 = New System.Windows.Forms.ComboBox
         Me.cmbTekiyo = New System.Windows.Forms.ComboBox
@@ -43,30 +43,30 @@ Partial Class frmSearchTanaNo
         Me.cmbSyohin2 = New System.Windows.Forms.ComboBox
         Me.cmbTanaNo = New System.Windows.Forms.ComboBox
         Me.cmbSyohin1 = New System.Windows.Forms.ComboBox
-        Me.txtSyoBun2 = New Common.TextBoxEx
-        Me.LabelEx7 = New Common.LabelEx
-        Me.txtSyoBun1 = New Common.TextBoxEx
-        Me.LabelEx5 = New Common.LabelEx
-        Me.txtTekiyo = New Common.TextBoxEx
-        Me.LabelEx4 = New Common.LabelEx
-        Me.txtKensaku = New Common.TextBoxEx
-        Me.LabelEx3 = New Common.LabelEx
-        Me.txtSyoName3 = New Common.TextBoxEx
-        Me.LabelEx2 = New Common.LabelEx
-        Me.txtSyoName2 = New Common.TextBoxEx
-        Me.LabelEx1 = New Common.LabelEx
-        Me.txtTanaNo = New Common.TextBoxEx
-        Me.LabelEx8 = New Common.LabelEx
-        Me.txtSyoName1 = New Common.TextBoxEx
-        Me.LabelEx6 = New Common.LabelEx
+        Me.txtSyoBun2 = New LorroVia.TextBoxEx
+        Me.LabelEx7 = New LorroVia.LabelEx
+        Me.txtSyoBun1 = New LorroVia.TextBoxEx
+        Me.LabelEx5 = New LorroVia.LabelEx
+        Me.txtTekiyo = New LorroVia.TextBoxEx
+        Me.LabelEx4 = New LorroVia.LabelEx
+        Me.txtKensaku = New LorroVia.TextBoxEx
+        Me.LabelEx3 = New LorroVia.LabelEx
+        Me.txtSyoName3 = New LorroVia.TextBoxEx
+        Me.LabelEx2 = New LorroVia.LabelEx
+        Me.txtSyoName2 = New LorroVia.TextBoxEx
+        Me.LabelEx1 = New LorroVia.LabelEx
+        Me.txtTanaNo = New LorroVia.TextBoxEx
+        Me.LabelEx8 = New LorroVia.LabelEx
+        Me.txtSyoName1 = New LorroVia.TextBoxEx
+        Me.LabelEx6 = New LorroVia.LabelEx
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
         Me.btnOK = New System.Windows.Forms.Button
         Me.btnClear = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
-        Me.mTxtEditDate1 = New Common.MaskedTextBoxEx
-        Me.LabelEx23 = New Common.LabelEx
-        Me.mTxtEditDate2 = New Common.MaskedTextBoxEx
-        Me.LabelEx10 = New Common.LabelEx
+        Me.mTxtEditDate1 = New LorroVia.MaskedTextBoxEx
+        Me.LabelEx23 = New LorroVia.LabelEx
+        Me.mTxtEditDate2 = New LorroVia.MaskedTextBoxEx
+        Me.LabelEx10 = New LorroVia.LabelEx
         Me.Panel1.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
@@ -145,7 +145,7 @@ Partial Class frmSearchTanaNo
         Me.lblSyohin4.AutoEllipsis = True
         Me.lblSyohin4.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblSyohin4.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSyohin4.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSyohin4.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSyohin4.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSyohin4.Location = New System.Drawing.Point(383, 103)
         Me.lblSyohin4.Name = "lblSyohin4"
@@ -158,7 +158,7 @@ Partial Class frmSearchTanaNo
         Me.lblSyohin2.AutoEllipsis = True
         Me.lblSyohin2.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblSyohin2.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSyohin2.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSyohin2.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSyohin2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSyohin2.Location = New System.Drawing.Point(383, 46)
         Me.lblSyohin2.Name = "lblSyohin2"
@@ -186,7 +186,7 @@ Partial Class frmSearchTanaNo
         Me.lblSyohin3.AutoEllipsis = True
         Me.lblSyohin3.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblSyohin3.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSyohin3.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSyohin3.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSyohin3.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSyohin3.Location = New System.Drawing.Point(113, 103)
         Me.lblSyohin3.Name = "lblSyohin3"
@@ -229,7 +229,7 @@ Partial Class frmSearchTanaNo
         Me.lblSyohin1.AutoEllipsis = True
         Me.lblSyohin1.BackColor = System.Drawing.Color.WhiteSmoke
         Me.lblSyohin1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.lblSyohin1.BorderStyle = Common.BorderStyle.Solid
+        Me.lblSyohin1.BorderStyle = LorroVia.BorderStyle.Solid
         Me.lblSyohin1.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSyohin1.Location = New System.Drawing.Point(113, 46)
         Me.lblSyohin1.Name = "lblSyohin1"
@@ -677,48 +677,48 @@ Partial Class frmSearchTanaNo
 
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents txtSyoName1 As Common.TextBoxEx
-    Friend WithEvents LabelEx6 As Common.LabelEx
+    Friend WithEvents txtSyoName1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx6 As LorroVia.LabelEx
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents btnClear As System.Windows.Forms.Button
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents LabelEx16 As Common.LabelEx
-    Friend WithEvents lblSyohin2 As Common.LabelEx
-    Friend WithEvents txtSyoCode2 As Common.TextBoxEx
-    Friend WithEvents lblSyohin1 As Common.LabelEx
-    Friend WithEvents txtSyoCode1 As Common.TextBoxEx
-    Friend WithEvents LabelEx22 As Common.LabelEx
+    Friend WithEvents LabelEx16 As LorroVia.LabelEx
+    Friend WithEvents lblSyohin2 As LorroVia.LabelEx
+    Friend WithEvents txtSyoCode2 As LorroVia.TextBoxEx
+    Friend WithEvents lblSyohin1 As LorroVia.LabelEx
+    Friend WithEvents txtSyoCode1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx22 As LorroVia.LabelEx
     Friend WithEvents cmbSyohin1 As System.Windows.Forms.ComboBox
     Friend WithEvents cmbBun1 As System.Windows.Forms.ComboBox
     Friend WithEvents cmbTekiyo As System.Windows.Forms.ComboBox
     Friend WithEvents cmbKensaku As System.Windows.Forms.ComboBox
     Friend WithEvents cmbSyohin3 As System.Windows.Forms.ComboBox
     Friend WithEvents cmbSyohin2 As System.Windows.Forms.ComboBox
-    Friend WithEvents txtSyoBun1 As Common.TextBoxEx
-    Friend WithEvents LabelEx5 As Common.LabelEx
-    Friend WithEvents txtTekiyo As Common.TextBoxEx
-    Friend WithEvents LabelEx4 As Common.LabelEx
-    Friend WithEvents txtKensaku As Common.TextBoxEx
-    Friend WithEvents LabelEx3 As Common.LabelEx
-    Friend WithEvents txtSyoName3 As Common.TextBoxEx
-    Friend WithEvents LabelEx2 As Common.LabelEx
-    Friend WithEvents txtSyoName2 As Common.TextBoxEx
-    Friend WithEvents LabelEx1 As Common.LabelEx
+    Friend WithEvents txtSyoBun1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx5 As LorroVia.LabelEx
+    Friend WithEvents txtTekiyo As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx4 As LorroVia.LabelEx
+    Friend WithEvents txtKensaku As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx3 As LorroVia.LabelEx
+    Friend WithEvents txtSyoName3 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx2 As LorroVia.LabelEx
+    Friend WithEvents txtSyoName2 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx1 As LorroVia.LabelEx
     Friend WithEvents cmbBun2 As System.Windows.Forms.ComboBox
-    Friend WithEvents txtSyoBun2 As Common.TextBoxEx
-    Friend WithEvents LabelEx7 As Common.LabelEx
+    Friend WithEvents txtSyoBun2 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx7 As LorroVia.LabelEx
     Friend WithEvents cmbTanaNo As System.Windows.Forms.ComboBox
-    Friend WithEvents txtTanaNo As Common.TextBoxEx
-    Friend WithEvents LabelEx8 As Common.LabelEx
-    Friend WithEvents LabelEx12 As Common.LabelEx
-    Friend WithEvents lblSyohin4 As Common.LabelEx
-    Friend WithEvents txtYobiCode2 As Common.TextBoxEx
-    Friend WithEvents lblSyohin3 As Common.LabelEx
-    Friend WithEvents txtYobiCode1 As Common.TextBoxEx
-    Friend WithEvents LabelEx9 As Common.LabelEx
-    Friend WithEvents mTxtEditDate1 As Common.MaskedTextBoxEx
-    Friend WithEvents LabelEx23 As Common.LabelEx
-    Friend WithEvents mTxtEditDate2 As Common.MaskedTextBoxEx
-    Friend WithEvents LabelEx10 As Common.LabelEx
+    Friend WithEvents txtTanaNo As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx8 As LorroVia.LabelEx
+    Friend WithEvents LabelEx12 As LorroVia.LabelEx
+    Friend WithEvents lblSyohin4 As LorroVia.LabelEx
+    Friend WithEvents txtYobiCode2 As LorroVia.TextBoxEx
+    Friend WithEvents lblSyohin3 As LorroVia.LabelEx
+    Friend WithEvents txtYobiCode1 As LorroVia.TextBoxEx
+    Friend WithEvents LabelEx9 As LorroVia.LabelEx
+    Friend WithEvents mTxtEditDate1 As LorroVia.MaskedTextBoxEx
+    Friend WithEvents LabelEx23 As LorroVia.LabelEx
+    Friend WithEvents mTxtEditDate2 As LorroVia.MaskedTextBoxEx
+    Friend WithEvents LabelEx10 As LorroVia.LabelEx
 End Class

@@ -351,7 +351,7 @@ Public Class frmSelectHatcyuu
         Try
             Listdt = New DataTable
             'DBから読込
-            Using db As DatabaseAccess.JetDbAccess = New DatabaseAccess.JetDbAccess(Common.SettingsMain.Setting.strConnectLink)
+            Using db As LorroVia.JetDbAccess = New LorroVia.JetDbAccess(Common.SettingsMain.Setting.strConnectLink)
                 Listdt = db.GetDataTable(strSQL, "")
             End Using
 

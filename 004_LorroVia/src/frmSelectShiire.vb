@@ -346,7 +346,7 @@ Public Class frmSelectShiire
             'リスト設定
             Listdt = New DataTable
             'データ取得
-            Using MdbAccess As New DatabaseAccess.JetDbAccess(Common.SettingsMain.Setting().strConnectLink)
+            Using MdbAccess As New LorroVia.JetDbAccess(Common.SettingsMain.Setting().strConnectLink)
                 Listdt = MdbAccess.GetDataTable(strSQL, "")
             End Using
             'リストビュー設定

@@ -1,5 +1,5 @@
 Imports LorroVia.Common.EnumData
-Imports LorroVia.Common
+Imports Common
 Imports System.Data.OleDb
 Imports System.Globalization
 

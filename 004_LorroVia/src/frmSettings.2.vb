@@ -1,6 +1,6 @@
 Imports System.Drawing.Imaging
 Imports Keyence.BL
-Imports LorroVia.Common
+Imports Common
 
 Partial Friend Class frmSettings
     Inherits System.Windows.Forms.Form
