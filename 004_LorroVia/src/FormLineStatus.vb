@@ -7,7 +7,7 @@ Public Partial Class FormLineStatus
     Dim custName As Windows.Forms.TextBox()     '顧客名称
     Dim TelNo As Windows.Forms.TextBox()        '電話番号
     Dim LvlLabel As Windows.Forms.Label()       '優先順位
-    Public Event RcvEv(ByVal sender As Object, ByVal e As Common.ClsCidMsg)
+    Public Event RcvEv(ByVal sender As Object, ByVal e As LorroVia.ClsCidMsg)
     Dim moving As Boolean = False
 
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
@@ -26,14 +26,14 @@ Public Partial Class FormLineStatus
 
 
     Public Sub DoAnything(ByVal msg As Integer, ByVal index As Integer, ByVal cid As String)
-        Dim info As New Common.ClsCidMsg
+        Dim info As New LorroVia.ClsCidMsg
         info.EvCode = msg
         info.index = index
         info.Cid = cid
         RaiseEvent RcvEv(Me, info)
     End Sub
 
-    Private Sub formLineStatus_RcvEv(ByVal sender As Object, ByVal e As Common.ClsCidMsg) Handles Me.RcvEv
+    Private Sub formLineStatus_RcvEv(ByVal sender As Object, ByVal e As LorroVia.ClsCidMsg) Handles Me.RcvEv
         ' Codes 0 and 1 are ignored. 2 is an incoming call, 3 means connected and 4 means
         ' disconnected. RaiseEvent runs this handler on the caller's thread.
         Select Case e.EvCode
