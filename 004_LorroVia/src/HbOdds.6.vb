@@ -217,7 +217,7 @@ Partial Public Class HbOdds
                         mdb.Parameters.Add("@商品コード", OleDbType.VarChar).Value = strSCode
                         ' A null count becomes Nothing, which Convert.ToInt32 turns into 0, so the
                         ' row is inserted.
-                        If Convert.ToInt32(ModKyotu.Nz(mdb.ExecuteScalar(sql), Nothing)) > 0 Then
+                        If Convert.ToInt32(CommonUtil.Nz(mdb.ExecuteScalar(sql), Nothing)) > 0 Then
                             bolUpdate = True
                             sql = "UPDATE MST_TSSYO SET 区分=?,コード=?,商品コード=?,計算式ID=?,計算数値項目1=?,計算数値項目2=?,計算数値項目3=?,計算数値項目4=?,計算数値項目5=?,計算数値項目6=?,計算数値項目7=?,計算数値項目8=?,計算数値項目9=?,計算数値項目10=?,計算数値項目11=?,計算数値項目12=?, 計算日付項目1=?,計算日付項目2=?,計算日付項目3=?,計算日付項目4=?,計算日付項目5=?,計算日付項目6=?,計算日付項目7=?,計算文字項目1=?,計算文字項目2=?,計算文字項目3=?,計算文字項目4=?,計算文字項目5=?,計算文字項目6=?,計算文字項目7=?,計算文字項目8=?,予備日付1=?,予備日付2=?,予備日付3=?,予備日付4=?,予備日付5=?,予備数値1=?,予備数値2=?,予備数値3=?,予備数値4=?,予備数値5=?,予備数値1区分=?,予備数値2区分=?,予備数値3区分=?,予備数値4区分=?,予備数値5区分=?,予備摘要1=?,予備摘要2=?,予備摘要3=?,予備摘要4=?,予備摘要5=?,更新日=? WHERE 区分=? AND コード=? AND 商品コード=?"
                         Else

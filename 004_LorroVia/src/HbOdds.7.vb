@@ -285,23 +285,23 @@ Partial Public Class HbOdds
                 ' alone.
                 Select Case delItem
                     Case Common.CommonValue.DeleteConditionItem.DshuCode
-                        .SetJokenDshu(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenDshu(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.DseisanCode
-                        .SetJokenTokShi(Convert.ToString(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenTokShi(Convert.ToString(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.TanCode '担当者
-                        .SetJokenTan(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenTan(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.Bmn1Code '伝票の部門１
-                        .SetJokenBmn1(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenBmn1(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.Bmn2Code '伝票の部門２
-                        .SetJokenBmn2(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenBmn2(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.Bmn3Code '伝票の部門３
-                        .SetJokenBmn3(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenBmn3(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.DSoukoCode '伝票の倉庫
-                        .SetJokenSouko(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenSouko(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.Tekiyo1 '摘要１
                         .SetJokenTek(value, 1)
                     Case Common.CommonValue.DeleteConditionItem.Tekiyo2 '摘要２
-                        .SetJokenDumKg(Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)), Convert.ToInt32(ModKyotu.Nz(Common.CommonUtil.NumConv(value), Nothing)))
+                        .SetJokenDumKg(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)), Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
                     Case Common.CommonValue.DeleteConditionItem.Tekiyo3 '摘要３
                         .SetJokenDumBuf(value, 1)
                 End Select

@@ -1,5 +1,6 @@
 Public Class KeyenceHandy
     Inherits CommLib.CommClient
+    Implements IHandyTerminalConnector
 
     ''' <summary>
     ''' Holds the message from the latest ErrResult call, so callers can read it again without
@@ -49,5 +50,75 @@ Public Class KeyenceHandy
 
         Return ErrString
     End Function
+
+#Region "IHandyTerminalConnector (CommClient's own settings)"
+    Private Property HtID As Integer Implements IHandyTerminalConnector.ID
+        Get
+            Return MyBase.ID
+        End Get
+        Set(ByVal value As Integer)
+            MyBase.ID = value
+        End Set
+    End Property
+    Private Property HtRecvFolder As String Implements IHandyTerminalConnector.RecvFolder
+        Get
+            Return MyBase.RecvFolder
+        End Get
+        Set(ByVal value As String)
+            MyBase.RecvFolder = value
+        End Set
+    End Property
+    Private Property HtShowDialog As Boolean Implements IHandyTerminalConnector.ShowDialog
+        Get
+            Return MyBase.ShowDialog
+        End Get
+        Set(ByVal value As Boolean)
+            MyBase.ShowDialog = value
+        End Set
+    End Property
+    Private Property HtTimeOut As Integer Implements IHandyTerminalConnector.TimeOut
+        Get
+            Return MyBase.TimeOut
+        End Get
+        Set(ByVal value As Integer)
+            MyBase.TimeOut = value
+        End Set
+    End Property
+    Private Property HtTimeSet As Boolean Implements IHandyTerminalConnector.TimeSet
+        Get
+            Return MyBase.TimeSet
+        End Get
+        Set(ByVal value As Boolean)
+            MyBase.TimeSet = value
+        End Set
+    End Property
+    Private Property HtLogCustom As CommLib.LogCustomParam Implements IHandyTerminalConnector.LogCustom
+        Get
+            Return MyBase.LogCustom
+        End Get
+        Set(ByVal value As CommLib.LogCustomParam)
+            MyBase.LogCustom = value
+        End Set
+    End Property
+    Private Property HtPortNo As Integer Implements IHandyTerminalConnector.PortNo
+        Get
+            Return MyBase.PortNo
+        End Get
+        Set(ByVal value As Integer)
+            MyBase.PortNo = value
+        End Set
+    End Property
+    Private Property HtCradleType As CommLib.Cradle_type Implements IHandyTerminalConnector.CradleType
+        Get
+            Return MyBase.CradleType
+        End Get
+        Set(ByVal value As CommLib.Cradle_type)
+            MyBase.CradleType = value
+        End Set
+    End Property
+    Private Sub HtSearchHT(ByVal searchType As CommLib.Search_type) Implements IHandyTerminalConnector.SearchHT
+        MyBase.SearchHT(searchType)
+    End Sub
+#End Region
 
 End Class

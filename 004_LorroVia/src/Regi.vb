@@ -472,43 +472,43 @@ Public Class Regi
                     access.Parameters.Clear()
                     ' Nz turns a null number into 0. Text fields such as 得意先名 and the 名 columns
                     ' are passed through unchanged and may stay null.
-                    access.Parameters.Add("@レジ番号", OleDbType.Integer).Value = ModKyotu.Nz(datUri("レジ番号"), 0)
-                    access.Parameters.Add("@売上区分", OleDbType.Integer).Value = ModKyotu.Nz(datUri("売上区分"), 0)
+                    access.Parameters.Add("@レジ番号", OleDbType.Integer).Value = CommonUtil.Nz(datUri("レジ番号"), 0)
+                    access.Parameters.Add("@売上区分", OleDbType.Integer).Value = CommonUtil.Nz(datUri("売上区分"), 0)
                     access.Parameters.Add("@システム日付", OleDbType.Date).Value = datUri("システム日付")
 
-                    access.Parameters.Add("@伝票番号", OleDbType.Double).Value = ModKyotu.Nz(datUri("伝票番号"), 0)
-                    access.Parameters.Add("@得意先コード", OleDbType.Double).Value = ModKyotu.Nz(datUri("得意先コード"), 0)
-                    access.Parameters.Add("@担当者コード", OleDbType.Double).Value = ModKyotu.Nz(datUri("担当者コード"), 0)
+                    access.Parameters.Add("@伝票番号", OleDbType.Double).Value = CommonUtil.Nz(datUri("伝票番号"), 0)
+                    access.Parameters.Add("@得意先コード", OleDbType.Double).Value = CommonUtil.Nz(datUri("得意先コード"), 0)
+                    access.Parameters.Add("@担当者コード", OleDbType.Double).Value = CommonUtil.Nz(datUri("担当者コード"), 0)
                     If Common.SettingsMain.Setting.AppType = SettingsMain.ApplicationType.GotenOES Then
                         access.Parameters.Add("@得意先名", OleDbType.VarChar).Value = datUri("得意先名")
-                        access.Parameters.Add("@納入先コード", OleDbType.Double).Value = ModKyotu.Nz(datUri("納入先コード"), 0)
-                        access.Parameters.Add("@現場コード", OleDbType.Double).Value = ModKyotu.Nz(datUri("現場コード"), 0)
+                        access.Parameters.Add("@納入先コード", OleDbType.Double).Value = CommonUtil.Nz(datUri("納入先コード"), 0)
+                        access.Parameters.Add("@現場コード", OleDbType.Double).Value = CommonUtil.Nz(datUri("現場コード"), 0)
                     End If
 
-                    access.Parameters.Add("@金額", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("金額"), 0)
-                    access.Parameters.Add("@消費税", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("消費税"), 0)
-                    access.Parameters.Add("@クレジット", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("クレジット"), 0)
+                    access.Parameters.Add("@金額", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("金額"), 0)
+                    access.Parameters.Add("@消費税", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("消費税"), 0)
+                    access.Parameters.Add("@クレジット", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("クレジット"), 0)
 
-                    access.Parameters.Add("@金券", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("金券"), 0)
-                    access.Parameters.Add("@クーポン券", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("クーポン券"), 0)
-                    access.Parameters.Add("@振込", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("振込"), 0)
-                    access.Parameters.Add("@Edy", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("Edy"), 0)
-                    access.Parameters.Add("@総額", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("総額"), 0)
-                    access.Parameters.Add("@預り金額", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("預り金額"), 0)
-                    access.Parameters.Add("@おつり", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("おつり"), 0)
+                    access.Parameters.Add("@金券", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("金券"), 0)
+                    access.Parameters.Add("@クーポン券", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("クーポン券"), 0)
+                    access.Parameters.Add("@振込", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("振込"), 0)
+                    access.Parameters.Add("@Edy", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("Edy"), 0)
+                    access.Parameters.Add("@総額", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("総額"), 0)
+                    access.Parameters.Add("@預り金額", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("預り金額"), 0)
+                    access.Parameters.Add("@おつり", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("おつり"), 0)
                     access.Parameters.Add("@実売上日付", OleDbType.Date).Value = datUri("実売上日付")
                     ' ポイント1 to ポイント10 and 売上伝票番号明細 are read from the CSV but never written to
                     ' t_RegiUri or t_RegiUriMei.
-                    access.Parameters.Add("@付加ポイント", OleDbType.Decimal).Value = ModKyotu.Nz(datUri("付加ポイント"), 0)
-                    access.Parameters.Add("@クレジットコード", OleDbType.Integer).Value = ModKyotu.Nz(datUri("クレジットコード"), 0)
+                    access.Parameters.Add("@付加ポイント", OleDbType.Decimal).Value = CommonUtil.Nz(datUri("付加ポイント"), 0)
+                    access.Parameters.Add("@クレジットコード", OleDbType.Integer).Value = CommonUtil.Nz(datUri("クレジットコード"), 0)
                     access.Parameters.Add("@クレジット名", OleDbType.VarChar).Value = datUri("クレジット名")
                     access.Parameters.Add("@金券名", OleDbType.VarChar).Value = datUri("金券名")
                     access.Parameters.Add("@クーポン券名", OleDbType.VarChar).Value = datUri("クーポン券名")
-                    access.Parameters.Add("@客層コード", OleDbType.Integer).Value = ModKyotu.Nz(datUri("客層コード"), 0)
-                    access.Parameters.Add("@レジ担当者コード", OleDbType.Double).Value = ModKyotu.Nz(datUri("レジ担当者コード"), 0)
-                    access.Parameters.Add("@金券枚数", OleDbType.Integer).Value = ModKyotu.Nz(datUri("金券枚数"), 0)
-                    access.Parameters.Add("@レシート再発行", OleDbType.Integer).Value = ModKyotu.Nz(datUri("レシート再発行"), 0)
-                    access.Parameters.Add("@領収書再発行", OleDbType.Integer).Value = ModKyotu.Nz(datUri("領収書再発行"), 0)
+                    access.Parameters.Add("@客層コード", OleDbType.Integer).Value = CommonUtil.Nz(datUri("客層コード"), 0)
+                    access.Parameters.Add("@レジ担当者コード", OleDbType.Double).Value = CommonUtil.Nz(datUri("レジ担当者コード"), 0)
+                    access.Parameters.Add("@金券枚数", OleDbType.Integer).Value = CommonUtil.Nz(datUri("金券枚数"), 0)
+                    access.Parameters.Add("@レシート再発行", OleDbType.Integer).Value = CommonUtil.Nz(datUri("レシート再発行"), 0)
+                    access.Parameters.Add("@領収書再発行", OleDbType.Integer).Value = CommonUtil.Nz(datUri("領収書再発行"), 0)
 
 
                     ' The ? markers are positional, so the order of the Parameters.Add calls above
@@ -538,34 +538,34 @@ Public Class Regi
                     dataRow = dtMei.Select("売上伝票登録番号=" & Convert.ToInt32(datUri("登録番号")))
 
                     '登録したばかりのデータのIDを採番
-                    bangoUri = Convert.ToInt32(ModKyotu.Nz(access.ExecuteScalar("SELECT @@IDENTITY"), Nothing))
+                    bangoUri = Convert.ToInt32(CommonUtil.Nz(access.ExecuteScalar("SELECT @@IDENTITY"), Nothing))
 
                     ' A header with no matching lines is still inserted, on its own.
                     For Each datMei As DataRow In dataRow
                         access.Parameters.Clear()
                         access.Parameters.Add("@売上伝票登録番号", OleDbType.Integer).Value = bangoUri
-                        access.Parameters.Add("@経費登録番号", OleDbType.Integer).Value = ModKyotu.Nz(datMei("経費登録番号"), 0)
-                        access.Parameters.Add("@行", OleDbType.Integer).Value = ModKyotu.Nz(datMei("行"), 0)
-                        access.Parameters.Add("@取引区分", OleDbType.Integer).Value = ModKyotu.Nz(datMei("取引区分"), 0)
-                        access.Parameters.Add("@税区分", OleDbType.Integer).Value = ModKyotu.Nz(datMei("税区分"), 0)
+                        access.Parameters.Add("@経費登録番号", OleDbType.Integer).Value = CommonUtil.Nz(datMei("経費登録番号"), 0)
+                        access.Parameters.Add("@行", OleDbType.Integer).Value = CommonUtil.Nz(datMei("行"), 0)
+                        access.Parameters.Add("@取引区分", OleDbType.Integer).Value = CommonUtil.Nz(datMei("取引区分"), 0)
+                        access.Parameters.Add("@税区分", OleDbType.Integer).Value = CommonUtil.Nz(datMei("税区分"), 0)
                         access.Parameters.Add("@商品コード", OleDbType.VarChar).Value = datMei("商品コード")
                         access.Parameters.Add("@商品名", OleDbType.VarChar).Value = datMei("商品名")
-                        access.Parameters.Add("@数量", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("数量"), 0)
-                        access.Parameters.Add("@TMP数量", OleDbType.Integer).Value = ModKyotu.Nz(datMei("TMP数量"), 0)
-                        access.Parameters.Add("@単価", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("単価"), 0)
-                        access.Parameters.Add("@割引", OleDbType.Integer).Value = ModKyotu.Nz(datMei("割引"), 0)
-                        access.Parameters.Add("@値引", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("値引"), 0)
-                        access.Parameters.Add("@金額", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("金額"), 0)
-                        access.Parameters.Add("@消費税", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("消費税"), 0)
-                        access.Parameters.Add("@本体価格", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("本体価格"), 0)
-                        access.Parameters.Add("@操作コード", OleDbType.Integer).Value = ModKyotu.Nz(datMei("操作コード"), 0)
-                        access.Parameters.Add("@割引金額", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("割引金額"), 0)
-                        access.Parameters.Add("@値引金額", OleDbType.Decimal).Value = ModKyotu.Nz(datMei("値引金額"), 0)
-                        access.Parameters.Add("@ポイント加算", OleDbType.Integer).Value = ModKyotu.Nz(datMei("ポイント加算"), 0)
+                        access.Parameters.Add("@数量", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("数量"), 0)
+                        access.Parameters.Add("@TMP数量", OleDbType.Integer).Value = CommonUtil.Nz(datMei("TMP数量"), 0)
+                        access.Parameters.Add("@単価", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("単価"), 0)
+                        access.Parameters.Add("@割引", OleDbType.Integer).Value = CommonUtil.Nz(datMei("割引"), 0)
+                        access.Parameters.Add("@値引", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("値引"), 0)
+                        access.Parameters.Add("@金額", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("金額"), 0)
+                        access.Parameters.Add("@消費税", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("消費税"), 0)
+                        access.Parameters.Add("@本体価格", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("本体価格"), 0)
+                        access.Parameters.Add("@操作コード", OleDbType.Integer).Value = CommonUtil.Nz(datMei("操作コード"), 0)
+                        access.Parameters.Add("@割引金額", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("割引金額"), 0)
+                        access.Parameters.Add("@値引金額", OleDbType.Decimal).Value = CommonUtil.Nz(datMei("値引金額"), 0)
+                        access.Parameters.Add("@ポイント加算", OleDbType.Integer).Value = CommonUtil.Nz(datMei("ポイント加算"), 0)
                         access.Parameters.Add("@単位", OleDbType.VarChar).Value = datMei("単位")
                         access.Parameters.Add("@HT担当者コード", OleDbType.VarChar).Value = datMei("HT担当者コード")
                         access.Parameters.Add("@OES伝票番号", OleDbType.VarChar).Value = datMei("OES伝票番号")
-                        access.Parameters.Add("@人数", OleDbType.Integer).Value = ModKyotu.Nz(datMei("人数"), 0)
+                        access.Parameters.Add("@人数", OleDbType.Integer).Value = CommonUtil.Nz(datMei("人数"), 0)
 
                         sqlMei = "INSERT INTO t_RegiUriMei ([売上伝票登録番号],[経費登録番号],[行],[取引区分],[税区分],[商品コード],[商品名],[数量],[TMP数量],[単価], [割引], [値引], [金額], [消費税], [本体価格], [操作コード],[割引金額],[値引金額],[ポイント加算],[単位],[HT担当者コード],[OES伝票番号],[人数]) VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?) "
 
@@ -735,16 +735,16 @@ Public Class Regi
                                     posAccess.Parameters.Add("@フリガナ", OleDbType.VarChar).Value = ""
                             End Select
 
-                            posAccess.Parameters.Add("@部門コード", OleDbType.Integer).Value = Convert.ToInt32(ModKyotu.Nz(dtCheckData.Rows(iLineCount).Item("商品分類1コード"), Nothing))
-                            posAccess.Parameters.Add("@仕入先コード", OleDbType.VarChar).Value = ModKyotu.Nz(dtCheckData.Rows(iLineCount).Item("仕入先コード"), Nothing)
+                            posAccess.Parameters.Add("@部門コード", OleDbType.Integer).Value = Convert.ToInt32(CommonUtil.Nz(dtCheckData.Rows(iLineCount).Item("商品分類1コード"), Nothing))
+                            posAccess.Parameters.Add("@仕入先コード", OleDbType.VarChar).Value = CommonUtil.Nz(dtCheckData.Rows(iLineCount).Item("仕入先コード"), Nothing)
                             ''単価設定分岐
                             If Common.SettingsMain.Setting.SuryoMultiply > 0 Then
                                 ' When SuryoMultiply is above 0, the register price is the unit
                                 ' price times 入数; for example, 120 × 12 gives 1440. 入数 passes
                                 ' through Convert.ToInt32, so 2.5 rounds to the even value 2.
-                                posAccess.Parameters.Add("@単価", OleDbType.Decimal).Value = Convert.ToDecimal(ModKyotu.Nz(dtCheckData.Rows(iLineCount).Item("使用単価"), Nothing)) * Convert.ToInt32(ModKyotu.Nz(dtCheckData.Rows(iLineCount).Item("入数"), Nothing))
+                                posAccess.Parameters.Add("@単価", OleDbType.Decimal).Value = Convert.ToDecimal(CommonUtil.Nz(dtCheckData.Rows(iLineCount).Item("使用単価"), Nothing)) * Convert.ToInt32(CommonUtil.Nz(dtCheckData.Rows(iLineCount).Item("入数"), Nothing))
                             Else
-                                posAccess.Parameters.Add("@単価", OleDbType.Decimal).Value = Convert.ToDecimal(ModKyotu.Nz(dtCheckData.Rows(iLineCount).Item("使用単価"), Nothing))
+                                posAccess.Parameters.Add("@単価", OleDbType.Decimal).Value = Convert.ToDecimal(CommonUtil.Nz(dtCheckData.Rows(iLineCount).Item("使用単価"), Nothing))
                             End If
                             posAccess.Parameters.Add("@原価", OleDbType.Decimal).Value = dtCheckData.Rows(iLineCount).Item("原価")
                             posAccess.Parameters.Add("@消費税区分", OleDbType.Integer).Value = dtCheckData.Rows(iLineCount).Item("税区分")

@@ -1851,7 +1851,7 @@ Public Partial Class frmInputHatcyuu
 
         ' Only a slip loaded in Edit mode with a positive number is sent. The data sent is read
         ' back from t_HatcyuuDen, so unsaved grid edits are not part of the transfer.
-        Dim DenNo As Integer = Convert.ToInt32(ModKyotu.Nz(txtDenNum.Text, Nothing))
+        Dim DenNo As Integer = Convert.ToInt32(CommonUtil.Nz(txtDenNum.Text, Nothing))
 
         If AddOrEdit = App.Edit AndAlso DenNo > 0 Then
             Try

@@ -579,7 +579,7 @@ Public Class frmInputJyucyuu
             Exit Function
         End If
 
-        Dim DenNo As Integer = ModKyotu.Nz(txtDenNum.Text, 0)
+        Dim DenNo As Integer = CommonUtil.Nz(txtDenNum.Text, 0)
 
         ' Only positive numbers are deleted. The confirmation defaults to No.
         If DenNo > 0 _
@@ -662,14 +662,14 @@ Public Class frmInputJyucyuu
                                     .DetailCategory.Add(Convert.ToInt32(rowData("明細区分")))
                                     .ItemCode.Add(Convert.ToString(rowData("商品コード")))
                                     .ItemName.Add(Convert.ToString(rowData("商品名")))
-                                    .Quantity.Add(Convert.ToInt32(ModKyotu.Nz(rowData("数量"), 0)))
+                                    .Quantity.Add(Convert.ToInt32(CommonUtil.Nz(rowData("数量"), 0)))
                                     .Unit.Add(Convert.ToString(rowData("単位")))
                                     ' The unit ID is converted with no Nz default, so every kept
                                     ' line needs one. An empty value throws, the outer Catch shows
                                     ' the exception, and nothing is sent.
                                     .UnitId.Add(Convert.ToInt32(rowData("単位ID")))
-                                    .Tanka.Add(Convert.ToDecimal(ModKyotu.Nz(rowData("単価"), 0)))
-                                    .Kingaku.Add(Convert.ToDecimal(ModKyotu.Nz(rowData("金額"), 0)))
+                                    .Tanka.Add(Convert.ToDecimal(CommonUtil.Nz(rowData("単価"), 0)))
+                                    .Kingaku.Add(Convert.ToDecimal(CommonUtil.Nz(rowData("金額"), 0)))
                                     .DetailNote.Add(Convert.ToString(rowData("備考")))
                                     Counter += 1
                                 End If
@@ -1005,7 +1005,7 @@ Public Class frmInputJyucyuu
                 ' Category 0 means "clear this line". The row is wiped, the editor shows 1, and
                 ' Cancel keeps the cell in edit mode, so the line restarts as category 1.
                 ' Non-numeric input throws and is swallowed by the Catch below.
-                Dim kbn As Integer = Convert.ToInt32(ModKyotu.Nz(e.FormattedValue, 1))
+                Dim kbn As Integer = Convert.ToInt32(CommonUtil.Nz(e.FormattedValue, 1))
                 If kbn = 0 Then
 
                     '該当行を初期化して、入力項目は「１」に初期化
@@ -1037,15 +1037,15 @@ Public Class frmInputJyucyuu
             ' Amount is price times quantity, for example 1,250 × 3 = 3,750. It is recalculated
             ' only when the price or quantity cell is validated, not when LoadSyohin changes the
             ' price.
-            Dim tanka As Decimal = Convert.ToDecimal(ModKyotu.Nz(gridMeisai(gridMeisai.Columns("clmTanka").Index, e.RowIndex).Value, 0))
-            Dim suryo As Integer = Convert.ToInt32(ModKyotu.Nz(gridMeisai(gridMeisai.Columns("clmSuryo").Index, e.RowIndex).Value, 0))
+            Dim tanka As Decimal = Convert.ToDecimal(CommonUtil.Nz(gridMeisai(gridMeisai.Columns("clmTanka").Index, e.RowIndex).Value, 0))
+            Dim suryo As Integer = Convert.ToInt32(CommonUtil.Nz(gridMeisai(gridMeisai.Columns("clmSuryo").Index, e.RowIndex).Value, 0))
 
             gridMeisai(gridMeisai.Columns("clmKingaku").Index, e.RowIndex).Value = tanka * suryo
         End If
 
         '商品コードが空なら、明細区分が「4 6 8 9 以外」の場合に表示
         If e.ColumnIndex = gridMeisai.Columns("clmCode").Index Then
-            Select Case CInt(ModKyotu.Nz(gridMeisai.Item(gridMeisai.Columns("clmMeiKbn").Index, e.RowIndex).Value.ToString, "0"))
+            Select Case CInt(CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns("clmMeiKbn").Index, e.RowIndex).Value.ToString, "0"))
                 ' Categories 4, 6, 8 and 9 need no product. For any other category, leaving the
                 ' code empty opens the product search.
                 Case 4, 6, 8, 9
@@ -1222,7 +1222,7 @@ Public Class frmInputJyucyuu
         Dim retInfo As DEN_INFO
         Dim prevCode As Integer
 
-        prevCode = Convert.ToInt32(ModKyotu.Nz(txtDenNum.Text, 0))
+        prevCode = Convert.ToInt32(CommonUtil.Nz(txtDenNum.Text, 0))
         retInfo = SearchCodeDjn(prevCode, 0)
 
         If retInfo.denNo > 0 Then
@@ -1240,7 +1240,7 @@ Public Class frmInputJyucyuu
         Dim retInfo As DEN_INFO
         Dim prevCode As Integer
 
-        prevCode = Convert.ToInt32(ModKyotu.Nz(txtDenNum.Text, 0))
+        prevCode = Convert.ToInt32(CommonUtil.Nz(txtDenNum.Text, 0))
         retInfo = SearchCodeDjn(prevCode, 1)
 
         If retInfo.denNo > 0 Then

@@ -141,7 +141,7 @@ Public Class frmInputShiire
         Using frm As New frmSelectShiire(sSQL)
             Try
                 frm.ShowDialog(Me)
-                Dim ordNo As Integer = Convert.ToInt32(ModKyotu.Nz(frm.SelectItem, 0))
+                Dim ordNo As Integer = Convert.ToInt32(CommonUtil.Nz(frm.SelectItem, 0))
                 If ordNo > 0 Then
                     ' Clears the grid before ReadApp, which writes into the existing rows.
                     Me.GridSourceClear()
@@ -569,7 +569,7 @@ Public Class frmInputShiire
             Return Nothing
         End If
 
-        Dim DelDenNo As Integer = Convert.ToInt32(ModKyotu.Nz(Me.txtDenNum.Text, 0))
+        Dim DelDenNo As Integer = Convert.ToInt32(CommonUtil.Nz(Me.txtDenNum.Text, 0))
         ' The slip is deleted by its registration number, not by the slip number shown.
         Dim DelAppNo As Integer = CommonUtil.GetAppNoFromSlipNo(DelDenNo, CommonUtil.DenType.Sire)
 
@@ -951,7 +951,7 @@ Public Class frmInputShiire
         'データ種類が0なら消去
         Try
             If dgv.Columns(e.ColumnIndex).Name = "clmMeiKbn" Then
-                Dim kbn As Integer = Convert.ToInt32(ModKyotu.Nz(e.FormattedValue, 1))
+                Dim kbn As Integer = Convert.ToInt32(CommonUtil.Nz(e.FormattedValue, 1))
                 ' Kind 0 clears the row, puts 1 back into the editor and cancels validation so the
                 ' cell stays in edit. Text that is not a number throws and is swallowed by the
                 ' empty Catch.
@@ -985,8 +985,8 @@ Public Class frmInputShiire
         If e.ColumnIndex = Me.gridMeisai.Columns("clmTanka").Index OrElse e.ColumnIndex = Me.gridMeisai.Columns("clmSuryo").Index Then
             ' The amount is recomputed whenever the price or quantity cell is left, e.g. 150 × 4 =
             ' 600. The quantity is taken as a whole number.
-            Dim Tanka As Decimal = Convert.ToDecimal(ModKyotu.Nz(Me.gridMeisai(Me.gridMeisai.Columns("clmTanka").Index, e.RowIndex).Value, 0))
-            Dim Suryo As Integer = Convert.ToInt32(ModKyotu.Nz(Me.gridMeisai(Me.gridMeisai.Columns("clmSuryo").Index, e.RowIndex).Value, 0))
+            Dim Tanka As Decimal = Convert.ToDecimal(CommonUtil.Nz(Me.gridMeisai(Me.gridMeisai.Columns("clmTanka").Index, e.RowIndex).Value, 0))
+            Dim Suryo As Integer = Convert.ToInt32(CommonUtil.Nz(Me.gridMeisai(Me.gridMeisai.Columns("clmSuryo").Index, e.RowIndex).Value, 0))
             Me.gridMeisai(Me.gridMeisai.Columns("clmKingaku").Index, e.RowIndex).Value = Tanka * Suryo
         End If
         If e.ColumnIndex = Me.gridMeisai.Columns("clmCode").Index Then
@@ -1220,7 +1220,7 @@ Public Class frmInputShiire
 
     Private Sub NextDen()
         Dim intNo As Integer
-        intNo = Convert.ToInt32(ModKyotu.Nz(Me.txtDenNum.Text, 0))
+        intNo = Convert.ToInt32(CommonUtil.Nz(Me.txtDenNum.Text, 0))
         Dim youNo As Integer = Me.SearchCode(intNo, 0)
         If youNo > 0 Then
             Me.Initialize()
@@ -1234,7 +1234,7 @@ Public Class frmInputShiire
     End Sub
     Private Sub PreviousDen()
         Dim intNo As Integer
-        intNo = Convert.ToInt32(ModKyotu.Nz(Me.txtDenNum.Text, 0))
+        intNo = Convert.ToInt32(CommonUtil.Nz(Me.txtDenNum.Text, 0))
         Dim youNo As Integer = Me.SearchCode(intNo, 1)
         If youNo > 0 Then
             Me.Initialize()
@@ -1285,7 +1285,7 @@ Public Class frmInputShiire
                 sSQL = "SELECT Max(伝票番号) AS 最大 FROM t_ShiireDen WHERE 伝票番号<>0;"
             End If
             Using MdbDba As New JetDbAccess(dbPath)
-                SearchCode = Convert.ToInt32(ModKyotu.Nz(MdbDba.ExecuteScalar(sSQL), Nothing))
+                SearchCode = Convert.ToInt32(CommonUtil.Nz(MdbDba.ExecuteScalar(sSQL), Nothing))
             End Using
         Else
             If index = 0 Then
@@ -1296,7 +1296,7 @@ Public Class frmInputShiire
                 sSQL = "SELECT 伝票番号 FROM t_ShiireDen WHERE 伝票番号 <" & code & " ORDER BY 伝票番号 DESC"
             End If
             Using MdbDba As New JetDbAccess(dbPath)
-                Dim _dennum As Integer = Convert.ToInt32(ModKyotu.Nz(MdbDba.ExecuteScalar(sSQL), Nothing))
+                Dim _dennum As Integer = Convert.ToInt32(CommonUtil.Nz(MdbDba.ExecuteScalar(sSQL), Nothing))
 
                 ' 0 means there is no slip in that direction, and the callers then show a status
                 ' message.
@@ -1483,7 +1483,7 @@ Public Class frmInputShiire
             End If
         Else
 
-            If Me.ReadApp(Convert.ToInt32(ModKyotu.Nz(strNo, 0))) Then
+            If Me.ReadApp(Convert.ToInt32(CommonUtil.Nz(strNo, 0))) Then
                 '既存仕入伝票
                 Me.txtDenNum.Text = strNo.ToString.PadLeft(10, "0"c)
                 Me.NewEditChanged(True)
@@ -1515,7 +1515,7 @@ Public Class frmInputShiire
     ''' </summary>
     ''' <remarks></remarks>
     Public Function HtDataTransfer() As Boolean
-        Dim DenNo As Integer = Convert.ToInt32(ModKyotu.Nz(Me.txtDenNum.Text, Nothing))
+        Dim DenNo As Integer = Convert.ToInt32(CommonUtil.Nz(Me.txtDenNum.Text, Nothing))
         If Me.AddOrEdit = App.Edit AndAlso DenNo > 0 Then
             Try
                 '単価0確認
@@ -1523,7 +1523,7 @@ Public Class frmInputShiire
                 For Each Row As DataRow In Me.dt.Rows
                     ' Only kind 1 lines with a product code are checked for a zero unit price. The
                     ' batch transfer skips this check, as its prompt says.
-                    If Convert.ToInt32(ModKyotu.Nz(Row("明細区分"), Nothing)) = 1 AndAlso Not String.IsNullOrEmpty(Row("商品コード").ToString) AndAlso Convert.ToDecimal(ModKyotu.Nz(Row.Item("単価"), Nothing)) = 0D Then
+                    If Convert.ToInt32(CommonUtil.Nz(Row("明細区分"), Nothing)) = 1 AndAlso Not String.IsNullOrEmpty(Row("商品コード").ToString) AndAlso Convert.ToDecimal(CommonUtil.Nz(Row.Item("単価"), Nothing)) = 0D Then
                         Cancel0 = True
                         Exit For
                     End If

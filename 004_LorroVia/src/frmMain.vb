@@ -649,15 +649,15 @@ Public Class frmMain
         '-------------------------------------------------------------------
         Select Case e.EventType
             Case System.IO.Ports.SerialError.Frame
-                ModKyotu.Err_Write("FormMain", "フレーミングエラー", "", "")
+                CommonUtil.Err_Write("FormMain", "フレーミングエラー", "", "")
             Case System.IO.Ports.SerialError.Overrun
-                ModKyotu.Err_Write("FormMain", "オーバーランエラー", "", "")
+                CommonUtil.Err_Write("FormMain", "オーバーランエラー", "", "")
             Case System.IO.Ports.SerialError.RXOver
-                ModKyotu.Err_Write("FormMain", "受信オーバーフロー", "", "")
+                CommonUtil.Err_Write("FormMain", "受信オーバーフロー", "", "")
             Case System.IO.Ports.SerialError.RXParity
-                ModKyotu.Err_Write("FormMain", "パリティエラー", "", "")
+                CommonUtil.Err_Write("FormMain", "パリティエラー", "", "")
             Case System.IO.Ports.SerialError.TXFull
-                ModKyotu.Err_Write("FormMain", "送信バッファフル", "", "")
+                CommonUtil.Err_Write("FormMain", "送信バッファフル", "", "")
         End Select
     End Sub
 
