@@ -282,7 +282,7 @@ Public Class frmSelectDaijinShiire
         ''日付の位置
         mtxtStartDate.Select()
         ''ステータスをクリア
-        Call StatusToolStrip("", False, Me.ParentForm, False)
+        Call MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
 
     Private Sub listItem_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles listItem.ColumnClick
@@ -539,7 +539,7 @@ Public Class frmSelectDaijinShiire
 
 
         If blnRtn = False Then
-            StatusToolStrip("入力しているデータに不正なデータが見つかりました。", False, Me.ParentForm, False)
+            MenuUtils.StatusToolStrip("入力しているデータに不正なデータが見つかりました。", False, Me.ParentForm, False)
             If TypeOf cntlReason Is TextBox Then
                 DirectCast(cntlReason, TextBox).SelectAll()
             End If

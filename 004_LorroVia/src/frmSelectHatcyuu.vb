@@ -211,7 +211,7 @@ Public Class frmSelectHatcyuu
 
         mtxtStartDate.Select()
         'ステータスバー非表示
-        Call StatusToolStrip("", False, Me.ParentForm, False)
+        Call MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
 
     ''' <summary> listViewのSQL </summary>
@@ -548,7 +548,7 @@ Public Class frmSelectHatcyuu
 
         'エラー処理
         If Not myRtn Then
-            Call StatusToolStrip("入力しているデータに不正なデータが見つかりました。", False, Me.ParentForm, False)
+            Call MenuUtils.StatusToolStrip("入力しているデータに不正なデータが見つかりました。", False, Me.ParentForm, False)
             If TypeOf myControl Is TextBox Then
                 DirectCast(myControl, TextBox).SelectAll()
             End If
