@@ -278,64 +278,64 @@ Partial Public Class HbOdds
             Case CommonValue.MasterType.Syohin
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SyoMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SyoMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Shiiresaki
+            Case CommonValue.MasterType.Shiire
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ShiMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ShiMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tokuisaki
+            Case CommonValue.MasterType.Tokui
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.SyoCalc
+            Case CommonValue.MasterType.Souko
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SoukoMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SoukoMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tanniki
+            Case CommonValue.MasterType.Tanto
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TanMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TanMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tani
+            Case CommonValue.MasterType.TantoBun1
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TanBun1LastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TanBun1LastDate = DateTime.Now
-            Case CommonValue.MasterType.Syohinbunrui1
+            Case CommonValue.MasterType.SyohinBun1
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SyoBun1LastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SyoBun1LastDate = DateTime.Now
-            Case CommonValue.MasterType.Syohinbunrui2
+            Case CommonValue.MasterType.SyohinBun2
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SyoBun2LastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SyoBun2LastDate = DateTime.Now
-            Case CommonValue.MasterType.Syohinbunrui3
+            Case CommonValue.MasterType.SyohinBun3
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SyoBun3LastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SyoBun3LastDate = DateTime.Now
-            Case CommonValue.MasterType.Syohinbunrui4
+            Case CommonValue.MasterType.SyohinBun4
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SyoBun4LastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SyoBun4LastDate = DateTime.Now
-            Case CommonValue.MasterType.Syohinbunrui5
+            Case CommonValue.MasterType.SyohinBun5
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("SyoBun5LastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.SyoBun5LastDate = DateTime.Now
-            Case CommonValue.MasterType.Tokuisakibunrui1
+            Case CommonValue.MasterType.TokuiBun1
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokBun1MstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokBun1MstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tokuisakibunrui2
+            Case CommonValue.MasterType.TokuiBun2
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokBun2MstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokBun2MstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tokuisakibunrui3
+            Case CommonValue.MasterType.TokuiBun3
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokBun3MstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokBun3MstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tokuisakibunrui4
+            Case CommonValue.MasterType.TokuiBun4
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokBun4MstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokBun4MstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Tokuisakibunrui5
+            Case CommonValue.MasterType.TokuiBun5
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokBun5MstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokBun5MstLastDate = DateTime.Now
-            Case CommonValue.MasterType.Shiiresakibunrui1
+            Case CommonValue.MasterType.ShiireBun1
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ShiBun1MstLasDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ShiBun1MstLasDate = DateTime.Now
-            Case CommonValue.MasterType.Shiiresakibunrui2
+            Case CommonValue.MasterType.ShiireBun2
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ShiBun2MstLasDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ShiBun2MstLasDate = DateTime.Now
-            Case CommonValue.MasterType.Shiiresakibunrui3
+            Case CommonValue.MasterType.ShiireBun3
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ShiBun3MstLasDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ShiBun3MstLasDate = DateTime.Now
-            Case CommonValue.MasterType.Shiiresakibunrui4
+            Case CommonValue.MasterType.ShiireBun4
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ShiBun4MstLasDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ShiBun4MstLasDate = DateTime.Now
-            Case CommonValue.MasterType.Shiiresakibunrui5
+            Case CommonValue.MasterType.ShiireBun5
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ShiBun5MstLasDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ShiBun5MstLasDate = DateTime.Now
             Case CommonValue.MasterType.Bumon1
@@ -355,23 +355,23 @@ Partial Public Class HbOdds
                 HbMstLastDate.Setting.Bumon5MstLastDate = DateTime.Now
 
                 '販売
-            Case CommonValue.MasterType.Nouhin
+            Case CommonValue.MasterType.Nounyu
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("NouMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.NouMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.TankaRireki
+            Case CommonValue.MasterType.TankRireki
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TankRirekiMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TankRirekiMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.TankaHyou
+            Case CommonValue.MasterType.TankHyo
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TankHyoMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TankHyoMstLastDate = DateTime.Now
                 '在庫
             Case CommonValue.MasterType.Zaiko
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("ZaikoMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.ZaikoMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.TokuisakiSyohinSyohin
+            Case CommonValue.MasterType.TokShoCalc
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokSyoCalcMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokSyoCalcMstLastDate = DateTime.Now
-            Case CommonValue.MasterType.TokuisakiSyohinYobi
+            Case CommonValue.MasterType.TokShoYobi
                 SettingsBase(Of HbMstLastDate).EditToXmlFile("TokSyoYobiMstLastDate", DateTime.Now.ToString("s"))
                 HbMstLastDate.Setting.TokSyoYobiMstLastDate = DateTime.Now
             Case CommonValue.MasterType.Unit
@@ -387,47 +387,47 @@ Partial Public Class HbOdds
         Select Case master
             Case CommonValue.MasterType.Syohin
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoMstLastDate")
-            Case CommonValue.MasterType.Shiiresaki
+            Case CommonValue.MasterType.Shiire
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("ShiMstLastDate")
-            Case CommonValue.MasterType.Tokuisaki
+            Case CommonValue.MasterType.Tokui
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TokMstLastDate")
-            Case CommonValue.MasterType.SyoCalc
+            Case CommonValue.MasterType.Souko
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoMstLastDate")
-            Case CommonValue.MasterType.Tanniki
+            Case CommonValue.MasterType.Tanto
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TanMstLastDate")
-            Case CommonValue.MasterType.Tani
+            Case CommonValue.MasterType.TantoBun1
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TanBun1LastDate")
-            Case CommonValue.MasterType.Syohinbunrui1
+            Case CommonValue.MasterType.SyohinBun1
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoBun1LastDate")
-            Case CommonValue.MasterType.Syohinbunrui2
+            Case CommonValue.MasterType.SyohinBun2
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoBun2LastDate")
-            Case CommonValue.MasterType.Syohinbunrui3
+            Case CommonValue.MasterType.SyohinBun3
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoBun3LastDate")
-            Case CommonValue.MasterType.Syohinbunrui4
+            Case CommonValue.MasterType.SyohinBun4
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoBun4LastDate")
-            Case CommonValue.MasterType.Syohinbunrui5
+            Case CommonValue.MasterType.SyohinBun5
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("SyoBun5LastDate")
 
-            Case CommonValue.MasterType.Tokuisakibunrui1
+            Case CommonValue.MasterType.TokuiBun1
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TokBun1MstLastDate")
-            Case CommonValue.MasterType.Tokuisakibunrui2
+            Case CommonValue.MasterType.TokuiBun2
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TokBun2MstLastDate")
-            Case CommonValue.MasterType.Tokuisakibunrui3
+            Case CommonValue.MasterType.TokuiBun3
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TokBun3MstLastDate")
-            Case CommonValue.MasterType.Tokuisakibunrui4
+            Case CommonValue.MasterType.TokuiBun4
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TokBun4MstLastDate")
-            Case CommonValue.MasterType.Tokuisakibunrui5
+            Case CommonValue.MasterType.TokuiBun5
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TokBun5MstLastDate")
 
-            Case CommonValue.MasterType.Shiiresakibunrui1
+            Case CommonValue.MasterType.ShiireBun1
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("ShiBun1MstLasDate")
-            Case CommonValue.MasterType.Shiiresakibunrui2
+            Case CommonValue.MasterType.ShiireBun2
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("ShiBun2MstLasDate")
-            Case CommonValue.MasterType.Shiiresakibunrui3
+            Case CommonValue.MasterType.ShiireBun3
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("ShiBun3MstLasDate")
-            Case CommonValue.MasterType.Shiiresakibunrui4
+            Case CommonValue.MasterType.ShiireBun4
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("ShiBun4MstLasDate")
-            Case CommonValue.MasterType.Shiiresakibunrui5
+            Case CommonValue.MasterType.ShiireBun5
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("ShiBun5MstLasDate")
 
             Case CommonValue.MasterType.Bumon1
@@ -442,11 +442,11 @@ Partial Public Class HbOdds
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("Bumon5MstLastDate")
 
                 '販売
-            Case CommonValue.MasterType.Nouhin
+            Case CommonValue.MasterType.Nounyu
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("NouMstLastDate")
-            Case CommonValue.MasterType.TankaRireki
+            Case CommonValue.MasterType.TankRireki
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TankRirekiMstLastDate")
-            Case CommonValue.MasterType.TankaHyou
+            Case CommonValue.MasterType.TankHyo
                 SettingsBase(Of HbMstLastDate).ReadToXmlFile("TankHyoMstLastDate")
                 '在庫
             Case CommonValue.MasterType.Zaiko

@@ -47,7 +47,7 @@ Partial Public Class HbOdds
         Dim dateCondition As String = ""
 
         Select Case master
-            Case (Common.CommonValue.MasterType.HANBAI)                        '商品マスタ
+            Case (Common.CommonValue.MasterType.Syohin)                        '商品マスタ
                 ' The comparison is strictly greater, so a row stamped exactly at the stored time
                 ' is not read again. The "/" in the format is the current culture's date
                 ' separator, so the literal follows the machine's culture.
@@ -69,7 +69,7 @@ Partial Public Class HbOdds
                             "FROM (((SHOHIN With(NoLock) LEFT JOIN SHOBUN1 ON SHOHIN.BUN1 = SHOBUN1.ICODE) LEFT JOIN SHOBUN2 ON SHOHIN.BUN2 = SHOBUN2.ICODE) LEFT JOIN TANI ON SHOHIN.TANIBARA = TANI.ICODE) LEFT JOIN SHIIRE ON SHOHIN.SHIIRE = SHIIRE.ICODE " &
                             "WHERE SHOHIN.ICODE>0 " & GetHbSQLCondition(0) & dateCondition & ptnShoCode & " ORDER BY CODE;"
 
-            Case (Common.CommonValue.MasterType.SIIRE) '仕入先マスタ
+            Case (Common.CommonValue.MasterType.Shiire) '仕入先マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND SHIIRE.DATETIME2>'" & Common.HbMstLastDate.Setting().ShiMstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 ' Unlike products and customers, suppliers get no GetHbSQLCondition filter. Only
@@ -102,87 +102,87 @@ Partial Public Class HbOdds
                 ' it is in the database. An unqualified DATETIME2 is unambiguous here.
                 sql = "SELECT * FROM SOUKO WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TANTOU) '担当者マスタ
+            Case (Common.CommonValue.MasterType.Tanto) '担当者マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TanMstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TANTOU WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TANBUN) '担当者分類マスタ
+            Case (Common.CommonValue.MasterType.TantoBun1) '担当者分類マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TanBun1LastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TANBUN WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHOBUN1) '商品分類１マスタ
+            Case (Common.CommonValue.MasterType.SyohinBun1) '商品分類１マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().SyoBun1LastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHOBUN1 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHOBUN2) '商品分類２マスタ
+            Case (Common.CommonValue.MasterType.SyohinBun2) '商品分類２マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().SyoBun2LastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHOBUN2 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHOBUN3) '分類３マスタ
+            Case (Common.CommonValue.MasterType.SyohinBun3) '分類３マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().SyoBun3LastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHOBUN3 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHOBUN4) '分類４マスタ
+            Case (Common.CommonValue.MasterType.SyohinBun4) '分類４マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().SyoBun4LastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHOBUN4 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHOBUN5) '分類５マスタ
+            Case (Common.CommonValue.MasterType.SyohinBun5) '分類５マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().SyoBun5LastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHOBUN5 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TOKBUN1) '得意先分類１マスタ
+            Case (Common.CommonValue.MasterType.TokuiBun1) '得意先分類１マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TokBun1MstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TOKBUN1 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TOKBUN2) '得意先分類２マスタ
+            Case (Common.CommonValue.MasterType.TokuiBun2) '得意先分類２マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TokBun2MstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TOKBUN2 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TOKBUN3) '得意先分類３マスタ
+            Case (Common.CommonValue.MasterType.TokuiBun3) '得意先分類３マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TokBun3MstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TOKBUN3 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TOKBUN4) '得意先分類４マスタ
+            Case (Common.CommonValue.MasterType.TokuiBun4) '得意先分類４マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TokBun4MstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TOKBUN4 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.TOKBUN5) '得意先分類５マスタ
+            Case (Common.CommonValue.MasterType.TokuiBun5) '得意先分類５マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().TokBun5MstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TOKBUN5 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHIBUN1) '仕入先分類１マスタ
+            Case (Common.CommonValue.MasterType.ShiireBun1) '仕入先分類１マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().ShiBun1MstLasDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHIBUN1 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHIBUN2) '仕入先分類２マスタ
+            Case (Common.CommonValue.MasterType.ShiireBun2) '仕入先分類２マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().ShiBun2MstLasDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHIBUN2 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHIBUN3) '仕入先分類３マスタ
+            Case (Common.CommonValue.MasterType.ShiireBun3) '仕入先分類３マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().ShiBun3MstLasDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHIBUN3 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHIBUN4) '仕入先分類４マスタ
+            Case (Common.CommonValue.MasterType.ShiireBun4) '仕入先分類４マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().ShiBun4MstLasDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHIBUN4 WHERE ICODE>0 " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.SHIBUN5) '仕入先分類５マスタ
+            Case (Common.CommonValue.MasterType.ShiireBun5) '仕入先分類５マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().ShiBun5MstLasDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM SHIBUN5 WHERE ICODE>0 " & dateCondition & ";"
@@ -227,7 +227,7 @@ Partial Public Class HbOdds
                    "FROM (URIRIREKI With(Nolock) LEFT JOIN TOKUI ON URIRIREKI.MAS1 = TOKUI.ICODE) LEFT JOIN SHOHIN ON URIRIREKI.MAS2 = SHOHIN.ICODE " &
                    "WHERE ((URIRIREKI.BARACASEKBN)=1) AND (ID =1) " & dateCondition & ";"
 
-            Case (Common.CommonValue.MasterType.ZAIKOFREE) '在庫マスタ
+            Case (Common.CommonValue.MasterType.Zaiko) '在庫マスタ
                 Dim pptd As HBZICHILib.Zichi
                 Dim output As Array
                 Dim isFirst As Boolean
@@ -325,7 +325,7 @@ Partial Public Class HbOdds
                 "FROM (ZAIKO With(Nolock) LEFT JOIN SHOHIN ON ZAIKO.SHOHIN = SHOHIN.ICODE) LEFT JOIN SOUKO ON ZAIKO.SOUKO = SOUKO.ICODE " &
                 "WHERE (ZAIKO.SHOHIN>0) " & wareCondition & dateCondition & condition & " ORDER BY SHOHIN.CODE;"
 
-            Case (Common.CommonValue.MasterType.TOKSYOCALC) '特価単価マスタ
+            Case (Common.CommonValue.MasterType.TokShoCalc) '特価単価マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND MASSHOCALC.DATETIME2>'" & Common.HbMstLastDate.Setting().TokSyoCalcMstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 ' A row is read only when at least one USE flag is 1, MODE is 1 and CALC is not
@@ -356,7 +356,7 @@ Partial Public Class HbOdds
                         "OR MASSHOCALC.USESTRCALC3=1 OR MASSHOCALC.USESTRCALC4=1 OR MASSHOCALC.USESTRCALC5=1 OR MASSHOCALC.USESTRCALC6=1 OR MASSHOCALC.USESTRCALC7=1 " &
                         "OR MASSHOCALC.USESTRCALC8=1) AND MODE=1 AND MASSHOCALC.CALC<>-1 " & dateCondition & "ORDER BY TOKUI.CODE, SHOHIN.CODE;"
 
-            Case (Common.CommonValue.MasterType.TOKSYODUM) '特売予備変換マスタ
+            Case (Common.CommonValue.MasterType.TokShoYobi) '特売予備変換マスタ
                 dateCondition = If(isAllUpdate = True, "", " AND MASSHODUM.DATETIME2>'" & Common.HbMstLastDate.Setting().TokSyoYobiMstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 ' A row is read only when one of the listed USE conditions holds and MODE is 1.
@@ -372,7 +372,7 @@ Partial Public Class HbOdds
                         "OR MASSHODUM.USEDUMKG=1 OR MASSHODUM.USEDUMKG=2 OR MASSHODUM.USEDUMKG=3 OR MASSHODUM.USEDUMKG=4 OR MASSHODUM.USEDUMKG=5 " &
                         "OR MASSHODUM.USEDUMBUF=1 OR MASSHODUM.USEDUMBUF2=1 OR MASSHODUM.USEDUMBUF3=1 OR MASSHODUM.USEDUMBUF4=1 OR MASSHODUM.USEDUMBUF5=1) AND MODE=1 " & dateCondition & "ORDER BY TOKUI.CODE, SHOHIN.CODE;"
 
-            Case Common.CommonValue.MasterType.TANI
+            Case Common.CommonValue.MasterType.Unit
                 dateCondition = If(isAllUpdate = True, "", " AND DATETIME2>'" & Common.HbMstLastDate.Setting().UnitMstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
 
                 sql = "SELECT * FROM TANI WHERE ICODE>0 " & dateCondition & ";"

@@ -94,7 +94,7 @@ Partial Public Class HbOdds
         Using DB As New JetDbAccess(SettingsMain.Setting.strConnectLink)
 
             Select Case master
-                Case CommonValue.MasterType.Syouhin
+                Case CommonValue.MasterType.Syohin
                     iShikibetsuCode = Convert.ToInt32(row("ICODE"))     '識別コード
                     sCode = RTrim(Convert.ToString(row("CODE"))).Replace("'", "''").Replace(",", "")             '商品コード
                     If HbInfo.SyohinCodeType = HbInfo.CodeType.Char OrElse Not Setting.CodeGetNumeric Then
@@ -643,7 +643,7 @@ Partial Public Class HbOdds
                             "更新日 =#" & dteLast & "# "
                         sSQL &= "WHERE 担当者コード ='" & sCode & "';"
                     End If
-                Case CommonValue.MasterType.TantoBun
+                Case CommonValue.MasterType.TantoBun1
                     iCode = Convert.ToInt32(RTrim(RTrim(row("CODE").ToString)))
                     sName1 = RTrim(Convert.ToString(row("NAME"))).Replace("'", "''")                      '名称
 
@@ -660,21 +660,21 @@ Partial Public Class HbOdds
                             "名称='" & sName1 & "' "
                         sSQL &= "WHERE コード=" & CStr(iCode) & ";"
                     End If
-                Case CommonValue.MasterType.SyoBun1, _
-                     CommonValue.MasterType.SyoBun2, _
-                     CommonValue.MasterType.SyoBun3, _
-                     CommonValue.MasterType.SyoBun4, _
-                     CommonValue.MasterType.SyoBun5
+                Case CommonValue.MasterType.SyohinBun1, _
+                     CommonValue.MasterType.SyohinBun2, _
+                     CommonValue.MasterType.SyohinBun3, _
+                     CommonValue.MasterType.SyohinBun4, _
+                     CommonValue.MasterType.SyohinBun5
                     Dim iBun As Integer
-                    If master = CommonValue.MasterType.SyoBun1 Then
+                    If master = CommonValue.MasterType.SyohinBun1 Then
                         iBun = 1
-                    ElseIf master = CommonValue.MasterType.SyoBun2 Then
+                    ElseIf master = CommonValue.MasterType.SyohinBun2 Then
                         iBun = 2
-                    ElseIf master = CommonValue.MasterType.SyoBun3 Then
+                    ElseIf master = CommonValue.MasterType.SyohinBun3 Then
                         iBun = 3
-                    ElseIf master = CommonValue.MasterType.SyoBun4 Then
+                    ElseIf master = CommonValue.MasterType.SyohinBun4 Then
                         iBun = 4
-                    ElseIf master = CommonValue.MasterType.SyoBun5 Then
+                    ElseIf master = CommonValue.MasterType.SyohinBun5 Then
                         iBun = 5
                     End If
                     iCode = CInt(RTrim(row("CODE").ToString))
@@ -802,7 +802,7 @@ Partial Public Class HbOdds
                             "転送フラグ=" & CStr(iUpdate) & " "
                         sSQL &= "WHERE コード=" & CStr(iCode) & ";"
                     End If
-                Case CommonValue.MasterType.Nounyusaki
+                Case CommonValue.MasterType.Nounyu
                     sCode = RTrim(Convert.ToString(row("CODE")))                                   '送り先コード
                     sKCode = RTrim(Convert.ToString(row("KCODE")))                  '検索コード
                     sName1 = RTrim(Convert.ToString(row("NM1"))).Replace("'", "''")                      '名称1
@@ -854,7 +854,7 @@ Partial Public Class HbOdds
                             "更新日 =#" & dteLast & "#, " & _
                             "転送フラグ=" & CStr(iUpdate) & " WHERE コード ='" & sCode & "';"
                     End If
-                Case CommonValue.MasterType.Tankarireki
+                Case CommonValue.MasterType.TankRireki
                     sCode = RTrim(Convert.ToString(row("SHOCODE")))              '商品コード
                     sCodeFixed = GetSyohinUseCode(sCode, row)
 
@@ -913,7 +913,7 @@ Partial Public Class HbOdds
                                         "税区分=" & CStr(iTaxKbn) & ", " & _
                                         "転送フラグ=" & CStr(iUpdate) & " WHERE 商品コード ='" & sCode & "' AND 得意先コード='" & shoTokuiCode & "';"
                     End If
-                Case CommonValue.MasterType.Genzaiko
+                Case CommonValue.MasterType.Zaiko
                     sCode = RTrim(Convert.ToString(row("コード"))) '商品コード
                     sCodeFixed = GetSyohinUseCode(sCode, row)
                     Dim sNameGenzaiko As String = RTrim(Convert.ToString(row("商品名"))).Replace("'", "''")                      '商品名
@@ -957,7 +957,7 @@ Partial Public Class HbOdds
                                             CStr(dtmLast) & "# " & _
                                             "WHERE コード ='" & sCodeFixed & "';"
                     End If
-                Case CommonValue.MasterType.ToksyoCalc
+                Case CommonValue.MasterType.TokShoCalc
                     Dim pcmTokuiCode As String = RTrim(row.Item("TOKCODE").ToString)
                     Dim pcmShoCode As String = RTrim(row.Item("SHOCODE").ToString)
                     Dim pcmCalId As Integer = Convert.ToInt32(row.Item("CALC"))
@@ -1113,7 +1113,7 @@ Partial Public Class HbOdds
                     sCodeFixed = pcmTokuiCode
                     sCode = pcmShoCode
                     sName1 = "得意先別商品毎計算項目"
-                Case CommonValue.MasterType.ToksyoYobi
+                Case CommonValue.MasterType.TokShoYobi
                     '得意商品予備項目の取込
                     Dim pymTokuiCode As String = RTrim(row.Item("TOKCODE").ToString)
                     Dim pymShoCode As String = RTrim(row.Item("SHOCODE").ToString)
@@ -1232,7 +1232,7 @@ Partial Public Class HbOdds
                     sCode = pymShoCode
                     sName1 = "得意先別商品毎予備項目"
 
-                Case CommonValue.MasterType.Tani
+                Case CommonValue.MasterType.Unit
                     sCodeFixed = RTrim(Convert.ToString(row("CODE")))                              'コード
                     sCode = RTrim(Convert.ToString(row("CODE")))                                  'コード
                     sKCode = RTrim(Convert.ToString(row("KCODE")))                  '検索コード

@@ -1037,7 +1037,7 @@ Public Class frmRegiImport
                             "一覧を表示します。")
 
             Using form2 As New frmRegiMasterImport()
-                form2.Master = CommonValue.MasterType.RegiNounyuMst
+                form2.Master = CommonValue.MasterType.Nounyu
                 form2.FileList = fileList
                 form2.ShowDialog(Me)
 
@@ -1075,7 +1075,7 @@ Public Class frmRegiImport
                             "一覧を表示します。")
 
             Using form2 As New frmRegiMasterImport()
-                form2.Master = CommonValue.MasterType.RegiYobiCode
+                form2.Master = CommonValue.MasterType.YobiCodeAndTanaNo
                 form2.FileList = fileList
                 form2.ShowDialog(Me)
 

@@ -18,7 +18,7 @@ Public Class frmRegiMasterImport
         Dim ctd As New ConvertToDataTable
         Try
             Select Case Me.Master
-                Case MasterType.Siire
+                Case MasterType.Nounyu
                     Dim dt As New DataTable
                     For Each Item As String In FileList
                         ctd.FilePath = Item
@@ -35,7 +35,7 @@ Public Class frmRegiMasterImport
                         Me.GridMaster.DataSource = dt
                         GridMaster.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.DisplayedCells)
                     End If
-                Case MasterType.YobiAndTanaNo
+                Case MasterType.YobiCodeAndTanaNo
                     Dim dt As New DataTable
                     For Each Item As String In FileList
                         ctd.FilePath = Item
@@ -115,7 +115,7 @@ Public Class frmRegiMasterImport
                 If dt.Rows.Count > 0 Then
                     ' Both branches count adds and updates first and only write after the user
                     ' confirms the totals.
-                    If Me.Master = MasterType.Siire Then
+                    If Me.Master = MasterType.Nounyu Then
                         dt.TableName = "Nounyu"
                         Using HbDB As New LorroVia.HbOdds
                             HbDB.Connect(False)
@@ -147,7 +147,7 @@ Public Class frmRegiMasterImport
                                 End If
                             End If
                         End Using
-                    ElseIf Me.Master = MasterType.YobiAndTanaNo Then
+                    ElseIf Me.Master = MasterType.YobiCodeAndTanaNo Then
                         dt.TableName = "YobiAndTanaNo"
                         Using db As New DatabaseAccess.MsMdb(Common.SettingsMain.Setting.strConnectLink)
                             ' All product codes are read once so existence checks don't query the
