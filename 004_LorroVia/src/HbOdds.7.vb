@@ -284,25 +284,25 @@ Partial Public Class HbOdds
                 ' At most one extra condition is applied. Any other delItem deletes by date range
                 ' alone.
                 Select Case delItem
-                    Case Common.CommonValue.DeleteConditionItem.DshuCode
+                    Case Common.CommonValue.DeleteConditionItem.Densyu
                         .SetJokenDshu(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.DseisanCode
+                    Case Common.CommonValue.DeleteConditionItem.Tokui
                         .SetJokenTokShi(Convert.ToString(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.TanCode '担当者
+                    Case Common.CommonValue.DeleteConditionItem.Tanto '担当者
                         .SetJokenTan(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.Bmn1Code '伝票の部門１
+                    Case Common.CommonValue.DeleteConditionItem.Bumon1 '伝票の部門１
                         .SetJokenBmn1(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.Bmn2Code '伝票の部門２
+                    Case Common.CommonValue.DeleteConditionItem.Bumon2 '伝票の部門２
                         .SetJokenBmn2(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.Bmn3Code '伝票の部門３
+                    Case Common.CommonValue.DeleteConditionItem.Bumon3 '伝票の部門３
                         .SetJokenBmn3(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.DSoukoCode '伝票の倉庫
+                    Case Common.CommonValue.DeleteConditionItem.Souko '伝票の倉庫
                         .SetJokenSouko(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.Tekiyo1 '摘要１
+                    Case Common.CommonValue.DeleteConditionItem.Tekiyo '摘要１
                         .SetJokenTek(value, 1)
-                    Case Common.CommonValue.DeleteConditionItem.Tekiyo2 '摘要２
+                    Case Common.CommonValue.DeleteConditionItem.YobiSu '摘要２
                         .SetJokenDumKg(Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)), Convert.ToInt32(Common.CommonUtil.Nz(Common.CommonUtil.NumConv(value), Nothing)))
-                    Case Common.CommonValue.DeleteConditionItem.Tekiyo3 '摘要３
+                    Case Common.CommonValue.DeleteConditionItem.YobiTeki '摘要３
                         .SetJokenDumBuf(value, 1)
                 End Select
 

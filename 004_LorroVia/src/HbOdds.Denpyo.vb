@@ -57,9 +57,9 @@ Partial Public Class HbOdds
                         Call .SetJokenBmn2(System.Convert.ToInt32(Nz(CommonUtil.NumConv(value), Nothing)))
                     Case CommonValue.DeleteConditionItem.bumon3
                         Call .SetJokenBmn3(System.Convert.ToInt32(Nz(CommonUtil.NumConv(value), Nothing)))
-                    Case CommonValue.DeleteConditionItem.Tegata
+                    Case CommonValue.DeleteConditionItem.Tekiyo
                         Call .SetJokenTek(value, 1)
-                    Case CommonValue.DeleteConditionItem.Dumbbl
+                    Case CommonValue.DeleteConditionItem.YobiTeki
                         Call .SetJokenDumBuf(value, 1)
 
                 End Select

@@ -995,25 +995,25 @@ Public Class frmRegiImport
     ''' </summary>
     Private Function GetKoumoku(ByVal value As CommonValue.DeleteConditionItem) As String
         Select Case value
-            Case CommonValue.DeleteConditionItem.Shubetsu
+            Case CommonValue.DeleteConditionItem.Densyu
                 Return "[伝票種]"
-            Case CommonValue.DeleteConditionItem.TokuisakiCode
+            Case CommonValue.DeleteConditionItem.Tokui
                 Return "[得意先コード]"
-            Case CommonValue.DeleteConditionItem.TantoCode
+            Case CommonValue.DeleteConditionItem.Tanto
                 Return "[担当者コード]"
-            Case CommonValue.DeleteConditionItem.Bumon01Code
+            Case CommonValue.DeleteConditionItem.Bumon1
                 Return "[部門1コード]"
-            Case CommonValue.DeleteConditionItem.Bumon02Code
+            Case CommonValue.DeleteConditionItem.Bumon2
                 Return "[部門2コード]"
-            Case CommonValue.DeleteConditionItem.Bumon03Code
+            Case CommonValue.DeleteConditionItem.Bumon3
                 Return "[部門3コード]"
-            Case CommonValue.DeleteConditionItem.SoukoCode
+            Case CommonValue.DeleteConditionItem.Souko
                 Return "[倉庫コード]"
-            Case CommonValue.DeleteConditionItem.Tekiyou
+            Case CommonValue.DeleteConditionItem.Tekiyo
                 Return "[摘要]"
-            Case CommonValue.DeleteConditionItem.YobiSuuti
+            Case CommonValue.DeleteConditionItem.YobiSu
                 Return "[予備数値]"
-            Case CommonValue.DeleteConditionItem.YobiTekiyou
+            Case CommonValue.DeleteConditionItem.YobiTeki
                 Return "[予備摘要]"
             Case Else
                 Return ""
