@@ -433,6 +433,23 @@ Public Module CommonValue
     End Enum
 #End Region
 
+#Region "マスタ桁数の処理"
+    ''' <summary>
+    ''' SettingsMain.DigitMethod の値（環境設定の桁数処理コンボの順）
+    ''' </summary>
+    Public Enum DigitMethod
+        LeftZero = 0    '０埋め
+        LeftDelete = 1  '削除
+    End Enum
+
+    ''' <summary>
+    ''' SettingsMain.ReplaceSyoCode の値（0～3 はレジに送る商品コードの選択）
+    ''' </summary>
+    Public Enum ReplaceSyoCode
+        AddMark = 4     '記号付加
+    End Enum
+#End Region
+
 #Region "アプリケーション 開発設定"
     ''' <summary>
     ''' Normal is 0, so an unassigned SettingType reads as Normal, the same as the initial value
@@ -441,6 +458,7 @@ Public Module CommonValue
     Public Enum SettingType
         Normal
         Demo
+        None    '初回起動（設定前）
     End Enum
     '開発設定
     Public ApplicationSettingType As SettingType = SettingType.Normal

@@ -54,6 +54,7 @@ Public Class HbInfo
         ''' </summary>
         Numeric = 1 '(数字)
         Ank = 2     '(AN)
+        _4桁 = 3    '(4桁)
     End Enum
 
     ''' <summary>

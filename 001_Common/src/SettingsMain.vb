@@ -283,6 +283,11 @@ Option Strict On
         Alretia
         Obterex
         Evlevex
+        tanaorosi
+        GotenOES
+        Hannet
+        Tenpo
+        REGI_ODDS
     End Enum
     Public AppType As ApplicationType
     Public RegiSysDate As Integer
@@ -364,6 +369,9 @@ Option Strict On
     End Enum
     Public HbLogin As LoginProcess
     Public UseHbTransaction As Integer      'トランザクションを使用するかどうか選択(0:する 1:しない)
+    Public Enum UseHbExport
+        Use = 0                                 'する
+    End Enum
     Public GetDenRirekiGetCnt As Integer    '伝票履歴データの最大取得数
 
     '環境設定－一般－HB全般－伝票マスタ取得オプション

@@ -166,7 +166,7 @@ Partial Public Class HbOdds
                         ' they are compared as decimals, so "0012" and "12" both become "12" and
                         ' count as duplicates. A non-numeric code in numeric mode throws from
                         ' Convert.ToDecimal and aborts the import.
-                        If HbInfo.SyohinCodeType = HbInfo.CodeType.AlphaNumeric OrElse _
+                        If HbInfo.SyohinCodeType = HbInfo.CodeType.Ank OrElse _
                             Not SettingsMain.Setting.CodeGetNumeric Then
                             useCode = GetSyohinUseCode(code, row).Replace("'", "''").Replace(",", "")
                         Else

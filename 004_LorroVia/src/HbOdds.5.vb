@@ -97,7 +97,7 @@ Partial Public Class HbOdds
                 Case CommonValue.MasterType.Syohin
                     iShikibetsuCode = Convert.ToInt32(row("ICODE"))     '識別コード
                     sCode = RTrim(Convert.ToString(row("CODE"))).Replace("'", "''").Replace(",", "")             '商品コード
-                    If HbInfo.SyohinCodeType = HbInfo.CodeType.Char OrElse Not Setting.CodeGetNumeric Then
+                    If HbInfo.SyohinCodeType = HbInfo.CodeType.Ank OrElse Not Setting.CodeGetNumeric Then
                         sCodeFixed = GetSyohinUseCode(RTrim(Convert.ToString(row("CODE"))), row).Replace("'", "''").Replace(",", "")
                     Else
                         Dim result As Decimal
@@ -290,7 +290,7 @@ Partial Public Class HbOdds
 
                 Case CommonValue.MasterType.Shiire
                     sCode = RTrim(Convert.ToString(row("CODE"))).Replace("'", "''").Replace(",", "")          '仕入先コード
-                    If Common.HbInfo.ShiireCodeType = HbInfo.CodeType.Char OrElse Not Setting.CodeGetNumeric Then
+                    If Common.HbInfo.ShiireCodeType = HbInfo.CodeType.Ank OrElse Not Setting.CodeGetNumeric Then
                         sCodeFixed = GetShiireUseCode(RTrim(Convert.ToString(row("CODE"))), row).Replace("'", "''").Replace(",", "")
                     Else
                         Dim resultdecimal As Decimal
@@ -405,7 +405,7 @@ Partial Public Class HbOdds
                     End If
                 Case CommonValue.MasterType.Tokui
                     sCode = RTrim(Convert.ToString(row("CODE"))).Replace("'", "''").Replace(",", "")          '得意先コード
-                    If Common.HbInfo.TokuiCodeType = HbInfo.CodeType.Char OrElse Not Setting.CodeGetNumeric Then
+                    If Common.HbInfo.TokuiCodeType = HbInfo.CodeType.Ank OrElse Not Setting.CodeGetNumeric Then
                         sCodeFixed = GetTokuiUseCode(RTrim(Convert.ToString(row("CODE"))), row).Replace("'", "''").Replace(",", "")
                     Else
                         Dim result As Decimal

@@ -47,11 +47,11 @@ Partial Public Class HbOdds
         ' kept, or when the product code type is _4桁.
         If SettingsMain.Setting().ReplaceSyoCode OrElse HbInfo.SyohinCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Syohin
-                Case DigitLenMethod.省略桁
+                Case CommonValue.DigitMethod.LeftZero
                     ' Left-pads with zeros to Digit.Syohin characters, e.g. "123" with 6 gives
                     ' "000123". Longer codes are left unchanged.
                     Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Syohin, "0")
-                Case DigitLenMethod.前ゼロ省略
+                Case CommonValue.DigitMethod.LeftDelete
                     ' Drops the first Digit.Syohin characters, e.g. "000123" with 3 gives "123". A
                     ' code shorter than that count throws ArgumentOutOfRangeException.
                     Return Convert.ToString(strSCode).Remove(0, SettingsMain.Setting().Digit.Syohin)
@@ -97,9 +97,9 @@ Partial Public Class HbOdds
         End If
         If SettingsMain.Setting().ReplaceTokuiCode OrElse HbInfo.TokuiCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Tokui
-                Case DigitLenMethod.省略桁
+                Case CommonValue.DigitMethod.LeftZero
                     Return Convert.ToString(strTCode).PadLeft(SettingsMain.Setting().Digit.Tokui, "0")
-                Case DigitLenMethod.前ゼロ省略
+                Case CommonValue.DigitMethod.LeftDelete
                     Return Convert.ToString(strTCode).Remove(0, SettingsMain.Setting().Digit.Tokui)
                 Case Else
                     Return Convert.ToString(strTCode)
@@ -143,9 +143,9 @@ Partial Public Class HbOdds
         End If
         If SettingsMain.Setting().ReplaceShiireCode OrElse HbInfo.ShiireCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Shiire
-                Case DigitLenMethod.省略桁
+                Case CommonValue.DigitMethod.LeftZero
                     Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Shiire, "0")
-                Case DigitLenMethod.前ゼロ省略
+                Case CommonValue.DigitMethod.LeftDelete
                     Return Convert.ToString(strSCode).Remove(0, SettingsMain.Setting().Digit.Shiire)
                 Case Else
                     Return Convert.ToString(strSCode)

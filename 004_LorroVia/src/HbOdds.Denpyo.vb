@@ -415,7 +415,7 @@ Partial Public Class HbOdds
         dmBumCode3 = 0
 
 
-        Using myDb As New MsDao(SettingsMain.Setting.DBFolder & "LINK.dat", MsDao.DAOVersion.ACE)
+        Using myDb As New MsDao(SettingsMain.Setting.DBFolder & "LINK.dat", MsDao.DAOVersion.ACE120)
 
             Try
                 Call myDb.BeginTransaction()

@@ -68,7 +68,7 @@ Partial Public Class HbOdds
             ' part is left empty.
             strBuf = strBuf & "Initial Catalog         =" & Me.HbSqlServerIncetanceName & ";"
 
-            If Common.SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.WindowsIntegrated Then
+            If Common.SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.LastSelectUser Then
                 strBuf = strBuf & "Integrated Security = TRUE;"
             End If
 
@@ -129,9 +129,9 @@ Partial Public Class HbOdds
                 ' When lAuthenticationMode is not 1, no login information is set at all.
                 If HbObj.lAuthenticationMode = 1 Then
                     Select Case SettingsMain.Setting.HbLogin
-                        Case SettingsMain.LoginProcess.WindowsIntegrated
+                        Case SettingsMain.LoginProcess.LastSelectUser
                             HbObj.lUseCurrentUserLogin = 1
-                        Case SettingsMain.LoginProcess.HbLogin
+                        Case SettingsMain.LoginProcess.InputUser
                             Using frm As New frmHbLogin
                                 frm.ShowDialog()
                                 If frm.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -144,7 +144,7 @@ Partial Public Class HbOdds
                                     Return 0
                                 End If
                             End Using
-                        Case SettingsMain.LoginProcess.SettingHb
+                        Case SettingsMain.LoginProcess.SpecifyUser
                             HbObj.SetLoginInfo(SettingsHbUser.Setting.HbLoginUser, SettingsHbUser.Setting.HbLoginDecryptPassword)
                     End Select
                 Else

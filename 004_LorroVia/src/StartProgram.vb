@@ -341,12 +341,12 @@ Public Class StartProgram
                                 ' In User login mode startup ends. In PreLogin mode the settings
                                 ' form opens first and startup ends when it closes. Other modes
                                 ' fall through to logging and exit.
-                                If SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.User Then
+                                If SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.InputUser Then
                                     MessageBox.Show("販売大臣の認証に失敗しました" & vbCrLf &
                                                     "入力したユーザー名とパスワードに誤りがないか確認して下さい。", "認証エラー", MessageBoxButtons.OK)
 
                                     Exit Sub
-                                ElseIf SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.PreLogin Then
+                                ElseIf SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.SpecifyUser Then
                                     Using frm As New frmSettings
                                         MessageBox.Show("販売大臣の認証に失敗しました" & vbCrLf &
                                                         "設定されたユーザー名とパスワードに誤りがないか確認して下さい。", "認証エラー", MessageBoxButtons.OK)

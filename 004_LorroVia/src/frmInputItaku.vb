@@ -581,7 +581,7 @@ Public Class frmInputItaku
 
         ' 伝票番号エントリー
         txtSlipNum.Text = Convert.ToString(Common.CommonUtil.GetDenNo( _
-            Common.CommonUtil.DenType.Buntan)).PadLeft(10, "0"c)
+            Common.CommonUtil.DenType.Itaku)).PadLeft(10, "0"c)
         NewEditChanged(False)
 
         'ステータスバークリア
@@ -621,7 +621,7 @@ Public Class frmInputItaku
         Dim no As Integer = Convert.ToInt32(Nz(txtSlipNum.Text, 0))
         ' Deletion works on the registration number looked up from the slip number, not on the
         ' slip number itself.
-        Dim AppNo As Integer = CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Buntan)
+        Dim AppNo As Integer = CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Itaku)
         If no >= 0 Then
             If AppNo <= 0 Then
                 MessageBoxEx.Show(Me.ParentForm, "伝票の登録番号が見つかりませんでした。", _
@@ -713,7 +713,7 @@ Public Class frmInputItaku
                         '登録/修正を実行
                         If AddOrEdit = App.Add Then
                             ' 伝票番号を採番
-                            Common.CommonUtil.SetDenNo(CommonUtil.DenType.Buntan, SlipNo + 1)
+                            Common.CommonUtil.SetDenNo(CommonUtil.DenType.Itaku, SlipNo + 1)
                             .Add()
                         Else
                             .Edit()
@@ -1686,7 +1686,7 @@ Public Class frmInputItaku
 
                     ' Details are selected by registration number, not by slip number.
                     ds.Tables.Add(dba.GetDataTable("SELECT * FROM t_ItakuDenMei WHERE 伝票登録番号=" & _
-                                                   CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Buntan) & _
+                                                   CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Itaku) & _
                                                    " ORDER BY 行", _
                                                     "t_ItakuDenMei"))
 
@@ -1701,7 +1701,7 @@ Public Class frmInputItaku
                                 '　転送フラグセット
                                 Using itaku As New ConsignSlip
                                     ' The sent flag is set only when the transfer reports success.
-                                    itaku.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Buntan), True)
+                                    itaku.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Itaku), True)
                                 End Using
                             End If
                         Catch ex As NothingDataException

@@ -541,7 +541,7 @@ Public Class frmInputShiire
         Me.rBtnHbUnSend.Checked = True
         ' A new slip takes the next number from the counter, padded to ten digits, e.g. 42 becomes
         ' 0000000042.
-        Me.txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.Sire)).PadLeft(10, "0"c)
+        Me.txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.Shiire)).PadLeft(10, "0"c)
         Me.NewEditChanged(False)
         MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
@@ -571,7 +571,7 @@ Public Class frmInputShiire
 
         Dim DelDenNo As Integer = Convert.ToInt32(CommonUtil.Nz(Me.txtDenNum.Text, 0))
         ' The slip is deleted by its registration number, not by the slip number shown.
-        Dim DelAppNo As Integer = CommonUtil.GetAppNoFromSlipNo(DelDenNo, CommonUtil.DenType.Sire)
+        Dim DelAppNo As Integer = CommonUtil.GetAppNoFromSlipNo(DelDenNo, CommonUtil.DenType.Shiire)
 
         If DelDenNo < 0 Then Return False
         If DelAppNo <= 0 Then
@@ -662,7 +662,7 @@ Public Class frmInputShiire
                         If Me.AddOrEdit = App.Add Then
                             ' Advances the stored slip-number counter past this number before the
                             ' slip is added. Initialize then reads the next free number from it.
-                            CommonUtil.SetDenNo(CommonUtil.DenType.Sire, DenNo + 1)
+                            CommonUtil.SetDenNo(CommonUtil.DenType.Shiire, DenNo + 1)
                             AppClass.Add()
                         Else
                             AppClass.Edit()
@@ -1562,7 +1562,7 @@ Public Class frmInputShiire
                     '伝票データ取得
                     HjjData.Tables.Add(Dba.GetDataTable("SELECT * FROM t_ShiireDen WHERE 伝票番号= " & DenNo & " ORDER BY 伝票番号;", "t_ShiireDen"))
                     '伝票明細データ取得
-                    HjjData.Tables.Add(Dba.GetDataTable("SELECT * FROM t_ShiireDenMei WHERE 伝票登録番号=" & CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.Sire) & " ORDER BY 行", "t_ShiireDenMei"))
+                    HjjData.Tables.Add(Dba.GetDataTable("SELECT * FROM t_ShiireDenMei WHERE 伝票登録番号=" & CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.Shiire) & " ORDER BY 行", "t_ShiireDenMei"))
 
                     Using SHbr As New HbOdds()
                         SHbr.Connect(False)
@@ -1573,7 +1573,7 @@ Public Class frmInputShiire
                             If SHbr.HjjShiireToHb(HjjData) Then
                                 Using Dmei As New ConsignShiire
 
-                                    Dmei.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.Sire), True)
+                                    Dmei.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.Shiire), True)
                                 End Using
                             End If
 

@@ -169,7 +169,7 @@ Public Class frmRegiImport
             Using regi As New Regi()
 
                 'データ取得先情報を設定
-                If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_DB Then
+                If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Database Then
                     ' DB mode checks and reads PosDbFolder. Text mode checks PosDataOutPutFolder
                     ' and passes it as an argument below.
                     dataSource = Common.SettingsMain.Setting().PosDbFolder
@@ -181,14 +181,14 @@ Public Class frmRegiImport
                 'データベースが存在している場合
                 If IO.Directory.Exists(dataSource) Then
                     '取込日付を取得
-                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_DB Then
+                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Database Then
                         ' Only the DB read uses the checkbox. Both modes are then filtered again
                         ' by the RowFilter below.
                         dt = regi.GetSysDateFromDb(Me.chkAllData.Checked)
                     End If
                     ' If UriageGet is neither mode, dt stays empty and the "not found" error below
                     ' is raised.
-                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_TEXT Then
+                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Text Then
                         dt = regi.GetSysDateFromText(Common.SettingsMain.Setting().PosDataOutPutFolder)
                     End If
                 Else
@@ -315,7 +315,7 @@ Public Class frmRegiImport
                             Dim regiNo As Integer = Convert.ToInt32(dgRow.Cells("clmRegiNo").Value)
 
                             'データベースから取込の場合
-                            If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_DB Then
+                            If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Database Then
 
                                 ' Each row adds 1 and the two table loads below add 2. With 2
                                 ' rows, Maximum is 5 and Value ends at 4. In text mode (+2),
@@ -504,7 +504,7 @@ Public Class frmRegiImport
                                 End If
                             Next
                             'データがファイルの場合は作成されたデータをバックアップフォルダへ移動する
-                            If SettingsMain.Setting.UriageGet = SettingsMain.DataType.GET_TEXT Then
+                            If SettingsMain.Setting.UriageGet = SettingsMain.DataType.Text Then
 
                                 ' Copy first, then delete, so a failed copy leaves the source in
                                 ' place. An existing backup is overwritten. The target is

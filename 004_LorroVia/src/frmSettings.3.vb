@@ -276,7 +276,7 @@ Partial Friend Class frmSettings
             '起動時大臣ログイン
 
             st.HbLogin = CType(cmbHbLogin.SelectedIndex, SettingsMain.LoginProcess)
-            If st.HbLogin = SettingsMain.LoginProcess.FromAppCount Then
+            If st.HbLogin = SettingsMain.LoginProcess.SpecifyUser Then
                 SettingsHbUser.Setting.HbLoginUser = txtHbUserName.Text
                 ' The user name is always saved in this mode, but the password only when it was
                 ' edited. Both the decrypted form and the form encrypted with
@@ -288,7 +288,7 @@ Partial Friend Class frmSettings
             End If
             ' In every mode except ShowDialog, the temporary credentials held in CommonValue are
             ' cleared.
-            If st.HbLogin <> SettingsMain.LoginProcess.ShowDialog Then
+            If st.HbLogin <> SettingsMain.LoginProcess.InputUser Then
                 CommonValue.HbLoginUserNameTmp = ""
                 CommonValue.HbLoginUserPasswordTmp = ""
             End If
@@ -314,7 +314,7 @@ Partial Friend Class frmSettings
             SettingsMain.Save()
             ' The user credentials file exists only in the FromAppCount mode. In every other mode
             ' it is deleted on save, so no stored password stays on disk.
-            If st.HbLogin = SettingsMain.LoginProcess.FromAppCount Then
+            If st.HbLogin = SettingsMain.LoginProcess.SpecifyUser Then
                 SettingsHbUser.Save()
             Else
                 If File.Exists(SettingsBase(Of SettingsHbUser).GetSettingFilePath()) Then
@@ -449,7 +449,7 @@ Partial Friend Class frmSettings
             Me.cmbHbLogin.SelectedIndex = CInt(st.HbLogin)
             ' The stored password is never put into the box. Nine asterisks only show that one
             ' exists, and SaveSettings keeps the stored password unless IsChangingPassword is set.
-            If Me.cmbHbLogin.SelectedIndex = SettingsMain.LoginProcess.FromAppCount Then
+            If Me.cmbHbLogin.SelectedIndex = SettingsMain.LoginProcess.SpecifyUser Then
                 If Not String.IsNullOrEmpty(SettingsHbUser.Setting.HbLoginPassword) Then
                     Me.txtHbPassword.Text = "*********"
                 End If
