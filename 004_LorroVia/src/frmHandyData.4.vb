@@ -44,12 +44,12 @@ Partial Public Class frmHandyData
                         frm.HtDataType = frmHandyDataEdit.DenSyu.Uri
                         frm.KoumokuCode1 = Convert.ToString(drv("倉庫コード"))
                         frm.KoumokuCode2 = Convert.ToString(drv("得意先コード"))
-                        frm.Tanka = LorroVia.Nz(drv("単価"), Nothing)
+                        frm.Tanka = CommonUtil.Nz(drv("単価"), Nothing)
                     Case HtDataType.Shiire
                         frm.HtDataType = frmHandyDataEdit.DenSyu.Shiire
                         frm.KoumokuCode1 = Convert.ToString(drv("倉庫コード"))
                         frm.KoumokuCode2 = Convert.ToString(drv("仕入先コード"))
-                        frm.Tanka = LorroVia.Nz(drv("単価"), Nothing)
+                        frm.Tanka = CommonUtil.Nz(drv("単価"), Nothing)
                     Case HtDataType.Furikae
                         frm.HtDataType = frmHandyDataEdit.DenSyu.Furikae
                         frm.KoumokuCode1 = Convert.ToString(drv("入庫倉庫コード"))
@@ -61,7 +61,7 @@ Partial Public Class frmHandyData
                         frm.HtDataType = frmHandyDataEdit.DenSyu.Itaku
                         frm.KoumokuCode1 = Convert.ToString(drv("入庫倉庫コード"))
                         frm.KoumokuCode2 = Convert.ToString(drv("出庫倉庫コード"))
-                        frm.Tanka = LorroVia.Nz(drv("単価"), Nothing)
+                        frm.Tanka = CommonUtil.Nz(drv("単価"), Nothing)
                 End Select
 
                 frm.DenDate = Convert.ToDateTime(drv("日付"))
@@ -536,7 +536,7 @@ Partial Public Class frmHandyData
         If grid Is gridItaku Then
             Try
                 grid(e.ColumnIndex, e.RowIndex).Style.BackColor = Color.White
-                Dim currentValue As Decimal = Convert.ToDecimal(LorroVia.Nz(grid(e.ColumnIndex, e.RowIndex).Value, Nothing))
+                Dim currentValue As Decimal = Convert.ToDecimal(CommonUtil.Nz(grid(e.ColumnIndex, e.RowIndex).Value, Nothing))
                 ' The database is written only when the price really changed. Leaving the cell
                 ' without changes causes no UPDATE.
                 If PreviousValue <> currentValue Then
@@ -545,7 +545,7 @@ Partial Public Class frmHandyData
                         ' number. For example, 1200 on row ID 57 gives "UPDATE t_HtItaku SET
                         ' 単価=1200 WHERE ID=57".
                         Dim sql = "UPDATE t_HtItaku SET 単価=" & currentValue _
-                                    & " WHERE ID=" & Convert.ToInt32(LorroVia.Nz(grid(grid.Columns("clmItakuId").Index, e.RowIndex).Value, Nothing))
+                                    & " WHERE ID=" & Convert.ToInt32(CommonUtil.Nz(grid(grid.Columns("clmItakuId").Index, e.RowIndex).Value, Nothing))
                         ' A negative return from Execute is treated as failure, and db.myError
                         ' becomes the message shown in the catch.
                         If db.Execute(sql) < 0 Then
@@ -600,7 +600,7 @@ Partial Public Class frmHandyData
                 ' CellValidating runs before the edit is committed, so Value still holds the old
                 ' price here. CellEndEdit then compares it with the committed value to decide
                 ' whether to write to the database.
-                PreviousValue = Convert.ToDecimal(LorroVia.Nz(grid(grid.Columns("clmItakuTank").Index, e.RowIndex).Value, Nothing))
+                PreviousValue = Convert.ToDecimal(CommonUtil.Nz(grid(grid.Columns("clmItakuTank").Index, e.RowIndex).Value, Nothing))
             End If
 
         End If
