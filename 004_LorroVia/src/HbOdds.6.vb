@@ -391,6 +391,44 @@ Partial Public Class HbOdds
         End Try
     End Function
 
+    ''' <summary>
+    ''' 販売大臣の得意先マスタに得意先コードがあるか。検索の失敗は「なし」とする。
+    ''' </summary>
+    Public Function ExistTokuiData(ByVal code As String) As Boolean
+        Try
+            Using da As New SqlDbAccess(HbSqlServerConnectionString)
+                da.Parameters.AddWithValue("@CODE", code)
+                Return Convert.ToInt32(CommonUtil.Nz(da.ExecuteScalar("SELECT COUNT(*) FROM TOKUI WHERE CODE=@CODE;"), Nothing)) > 0
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 販売大臣の担当者マスタに担当者コードがあるか。検索の失敗は「なし」とする。
+    ''' </summary>
+    Public Function ExistTantoData(ByVal code As Integer) As Boolean
+        Try
+            Using da As New SqlDbAccess(HbSqlServerConnectionString)
+                da.Parameters.AddWithValue("@CODE", code)
+                Return Convert.ToInt32(CommonUtil.Nz(da.ExecuteScalar("SELECT COUNT(*) FROM TANTOU WHERE CODE=@CODE;"), Nothing)) > 0
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 取り込み済みの得意先分類1マスタ(MST_TOKUIBUN1)に分類コードがあるか。
+    ''' </summary>
+    Public Function ExistTokuiBun1(ByVal code As Integer) As Boolean
+        Using mdb As New JetDbAccess(SettingsMain.Setting().strConnectLink)
+            mdb.Parameters.Add("@コード", OleDbType.Integer).Value = code
+            Return Convert.ToInt32(CommonUtil.Nz(mdb.ExecuteScalar("SELECT COUNT(*) FROM MST_TOKUIBUN1 WHERE コード=?"), Nothing)) > 0
+        End Using
+    End Function
+
     Public Function HtItakuToHb(ByVal ds As DataSet) As Boolean
 
     End Function
