@@ -19,6 +19,21 @@ Public Class WaitDisplay
     Private timer As Timer
 
     ''' <summary>
+    ''' form を覆う待機表示。既定はフォーム全体を覆い、回転する玉とメッセージを表示する。
+    ''' </summary>
+    Public Sub New(ByVal form As Form)
+        _form = form
+        timer = New Timer()
+        ShowMessageAndWaitObject = True
+        FormEnabled = False
+        IsAllCovered = True
+        WaitString = ""
+        BallSize = 6
+        CircleSize = 60
+        WaitBoxSize = New Size(200, 150)
+    End Sub
+
+    ''' <summary>
     ''' This runs on every Start, so each call adds another PictureBox to the form and another Paint
     ''' and Tick handler.
     ''' </summary>
