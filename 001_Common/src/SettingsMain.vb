@@ -180,6 +180,12 @@ Option Strict On
         LabelPrinterName = ""
         ReportPrinterName = ""
 
+        '委託納品書
+        ItakuNouhinSyoTitle = "委託納品書"
+        ItakuHeaderMemo1 = ""
+        ItakuHeaderMemo2 = ""
+        ItakuFooterMemo1 = ""
+
         'タイトル設定
         SearchTitle = 0
 
@@ -322,6 +328,10 @@ Option Strict On
         JAN
         GS1_128
         QRCode
+        CODE39Mod43
+        UPC_A
+        CODE39_NC
+        ITF
     End Enum
     Public BarcodeType As Barcode          'バーコードの種類
     Public LabelAutoSizing As Integer           'ラベルの自動サイズ調整(ON/OFF)
@@ -480,6 +490,10 @@ Option Strict On
     Public PrtDialog As Boolean
     Public LabelPrinterName As String
     Public ReportPrinterName As String
+    Public ItakuNouhinSyoTitle As String        '委託納品書のタイトル
+    Public ItakuHeaderMemo1 As String           '委託納品書のヘッダーメモ
+    Public ItakuHeaderMemo2 As String
+    Public ItakuFooterMemo1 As String           '委託納品書のフッターメモ
     Public SearchTitle As Integer
     Public ShowListSyoUseCode As Boolean
     Public ShowListSyoCode As Boolean

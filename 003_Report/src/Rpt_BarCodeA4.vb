@@ -60,7 +60,7 @@ Public Class Rpt_BarCodeA4
             Case SettingsMain.Barcode.UPC_A
                 Me.Barcode.CheckSumEnabled = True
                 Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.EAN128FNC1
-            Case SettingsMain.Barcode.JAN13
+            Case SettingsMain.Barcode.JAN
                 Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.QRCode
             ' Any setting value not listed above falls through to this case.
             Case Else

@@ -42,7 +42,7 @@ Public Class Rpt_LabelBarcode3
         Next
 
         '名称1のサイズ調整
-        If Common.SettingsMain.Setting.LabelAutoSizing() = 1 Then
+        If Common.SettingsMain.Setting.LabelAutoSizing = 1 Then
             ' Must follow the loop above, which would otherwise make the name visible again.
             txtSyoName.Visible = False
         End If
@@ -75,7 +75,7 @@ Public Class Rpt_LabelBarcode3
 
         ''プリンタ設定
         Document.Name = "ラベルプリント(A4)4列"
-        Document.Printer.PrinterName = Common.SettingsMain.Setting.ReportPrinterName()
+        Document.Printer.PrinterName = Common.SettingsMain.Setting.ReportPrinterName
         PageSettings.PaperKind = Printing.PaperKind.A4
 
         Me.PageSettings.Margins.Top = CmToInch(2.15)
@@ -109,7 +109,7 @@ Public Class Rpt_LabelBarcode3
     Private Sub Detail_Format(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Detail.Format
         ''＊大きいサイズと小さいサイズでレイアウトが異なるので要注意＊
         ''ラベル縮小設定ありの場合
-        If Common.SettingsMain.Setting.LabelAutoSizing() = 2 Then
+        If Common.SettingsMain.Setting.LabelAutoSizing = 2 Then
             ''ActiveReport6
             Dim p As New DataDynamics.ActiveReports.Document.Page()
             ' Start at the smallest size so a name that fits none still prints at 7pt.

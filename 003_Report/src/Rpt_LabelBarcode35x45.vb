@@ -23,7 +23,7 @@ Public Class Rpt_LabelBarcode35x45
                                         Handles Me.ReportStart
         Document.Name = "ラベルバーコード"
         ''プリンタ設定
-        Document.Printer.PrinterName = Common.SettingsMain.Setting.LabelPrinterName()
+        Document.Printer.PrinterName = Common.SettingsMain.Setting.LabelPrinterName
         PageSettings.Orientation = DataDynamics.ActiveReports.Document.PageOrientation.Portrait
         PageSettings.PaperKind = Printing.PaperKind.Custom
         ' Width 4.5 cm and height 3.5 cm replace the designer's 8.5 by 11 inch page; the other
