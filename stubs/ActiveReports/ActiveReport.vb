@@ -142,7 +142,7 @@ Namespace DataDynamics.ActiveReports
         Public ReadOnly Property PageSettings As New PageSettings
         Public ReadOnly Property StyleSheet As New StyleSheet
         Public ReadOnly Property Fields As New FieldCollection
-        Public ReadOnly Property Document As New Global.DataDynamics.ActiveReports.Document.Document()
+        Public ReadOnly Property Document As New Global.DataDynamics.ActiveReports.Document.Document("")
         Public Property PrintWidth As Single
         Public Property MasterReport As Boolean
         Public Property DataSource As Object

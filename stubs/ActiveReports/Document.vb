@@ -32,10 +32,6 @@ Namespace DataDynamics.ActiveReports.Document
         ''' <summary>The pages of the last run.</summary>
         Friend ReadOnly Property Pages As New List(Of Page)
 
-        Public Sub New()
-            Me.New("")
-        End Sub
-
         Public Sub New(ByVal name As String)
             Me.Name = name
         End Sub

@@ -8,10 +8,10 @@ Namespace DDCssLib
     Public Class StyleSheetRule
         Public ReadOnly Property Css As String
         Public ReadOnly Property Name As String
-        Public ReadOnly Property Parent As String
 
+        ''' <summary>The parent rule is not kept: the stand-in reads only the "Normal" rule.</summary>
         Public Sub New(ByVal css As String, ByVal name As String, Optional ByVal parent As String = "")
-            Me.Css = css : Me.Name = name : Me.Parent = parent
+            Me.Css = css : Me.Name = name
         End Sub
     End Class
 
