@@ -881,7 +881,7 @@ Public Class JetDbAccess
     Private Sub FinalReleaseComObject(ByVal obj As Object)
         ' Release is repeated until the count reaches zero, which drops the runtime wrapper
         ' completely. Any other reference to the same wrapper becomes unusable afterwards.
-        If Not obj Is Nothing Then
+        If Not obj Is Nothing AndAlso Marshal.IsComObject(obj) Then
             Do
             Loop While (Marshal.ReleaseComObject(obj) > 0)
         End If
