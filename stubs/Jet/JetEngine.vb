@@ -51,15 +51,22 @@ Namespace Global.System.Data.OleDb
             Dim cn As New SqliteConnection("Data Source=" & path)
             cn.Open()
             Exec(cn, "PRAGMA busy_timeout=3000")
-            If withLinks AndAlso HasTable(cn, LinkTable) Then
-                For Each source As String In Query(cn, "SELECT DISTINCT Datasource FROM " & LinkTable, 0)
-                    If File.Exists(NativePath(source)) Then Attach(cn, source, attached)
-                Next
-            End If
+            If withLinks Then AttachLinks(cn, attached)
             ' WAL lets a second connection read while a reader or a transaction is open on another.
             Exec(cn, "PRAGMA journal_mode=WAL")
             Return cn
         End Function
+
+        ' Attaches every linked file not attached yet, so that links made while cn is open are seen too.
+        Friend Shared Sub AttachLinks(ByVal cn As SqliteConnection, ByVal attached As Dictionary(Of String, String))
+            If Not HasTable(cn, LinkTable) Then Return
+            For Each source As String In Query(cn, "SELECT DISTINCT Datasource FROM main." & LinkTable, 0)
+                If File.Exists(NativePath(source)) AndAlso Not attached.ContainsKey(Global.System.IO.Path.GetFullPath(NativePath(source)).ToUpperInvariant()) Then
+                    Attach(cn, source, attached)
+                    Exec(cn, "PRAGMA journal_mode=WAL")
+                End If
+            Next
+        End Sub
 
         ' The schema name under which a database file is attached to cn, attaching it on first use.
         Friend Shared Function Attach(ByVal cn As SqliteConnection, ByVal source As String, ByVal attached As Dictionary(Of String, String)) As String
@@ -100,7 +107,7 @@ Namespace Global.System.Data.OleDb
         ' The tables of the file itself and its link rows: {name, "TABLE" | "LINK" | "SYSTEM TABLE"}.
         Friend Shared Function TableList(ByVal cn As SqliteConnection) As List(Of String())
             Dim list As New List(Of String())
-            For Each name As String In Query(cn, "SELECT name FROM main.sqlite_master WHERE type='table' AND name NOT LIKE 'sqlite[_]%' ESCAPE '[' ORDER BY name", 0)
+            For Each name As String In Query(cn, "SELECT name FROM main.sqlite_master WHERE type='table' AND substr(name, 1, 7) <> 'sqlite_' ORDER BY name", 0)
                 list.Add(New String() {name, If(name.StartsWith("MSys", StringComparison.OrdinalIgnoreCase), "SYSTEM TABLE", "TABLE")})
             Next
             If HasTable(cn, LinkTable) Then

@@ -50,7 +50,7 @@ Namespace Global.System.Data.OleDb
                     Case "b"c
                         k.Text = Narrow(k.Text)
                         Dim n As Integer = NextSig(t, i)
-                        If n > 0 AndAlso t(n).Text = "." AndAlso IsFileName(k.Name) Then k.Kind = "i"c : k.Text = JetEngine.Attach(cn, k.Name, attached)
+                        If n > 0 AndAlso t(n).Text = "." AndAlso IsFileName(k.Name) Then k.Text = JetEngine.Attach(cn, k.Name, attached) : k.Kind = "i"c
                     Case "i"c
                         k.Text = Narrow(k.Text)
                         Dim n As Integer = NextSig(t, i)
@@ -220,17 +220,15 @@ Namespace Global.System.Data.OleDb
             t.Insert(leftStart, New Tok("i"c, "JetStr"))
         End Sub
 
+        ' UPDATE a SET a.x = e: a qualified name on the left of an assignment is the target's own column.
         ' UPDATE a INNER JOIN b ON c SET a.x = e [WHERE w]  ->  UPDATE a SET x = e FROM b WHERE (c) [AND (w)]
         Private Shared Function UpdateJoin(ByVal t As List(Of Tok)) As String
-            Dim inner As Integer = FindTop(t, "INNER", 0)
-            Dim onAt As Integer = FindTop(t, "ON", Math.Max(inner, 0))
-            Dim setAt As Integer = FindTop(t, "SET", Math.Max(onAt, 0))
-            If inner < 0 OrElse onAt < 0 OrElse setAt < 0 OrElse Not t(NextSig(t, inner)).Is_("JOIN") Then Return Join(t, 0, t.Count)
+            Dim setAt As Integer = FindTop(t, "SET", 0)
+            If setAt < 0 Then Return Join(t, 0, t.Count)
             Dim whereAt As Integer = FindTop(t, "WHERE", setAt)
             If whereAt < 0 Then whereAt = t.Count
             Dim target As Integer = NextSig(t, 0)
             Dim targetName As String = t(target).Name
-            ' A qualified name on the left of an assignment is the target's own column.
             Dim atStart As Boolean = True
             Dim depth As Integer = 0
             For i As Integer = setAt + 1 To whereAt - 1
@@ -243,6 +241,9 @@ Namespace Global.System.Data.OleDb
                 End If
                 atStart = depth = 0 AndAlso t(i).Text = ","
             Next
+            Dim inner As Integer = FindTop(t, "INNER", 0)
+            If inner < 0 OrElse inner > setAt OrElse Not t(NextSig(t, inner)).Is_("JOIN") Then Return Join(t, 0, t.Count)
+            Dim onAt As Integer = FindTop(t, "ON", inner)
             Dim sql As String = "UPDATE " & Join(t, target, inner) & " SET " & Join(t, setAt + 1, whereAt) &
                 " FROM " & Join(t, NextSig(t, inner) + 1, onAt) & " WHERE (" & Join(t, onAt + 1, setAt) & ")"
             If whereAt < t.Count Then sql &= " AND (" & Join(t, whereAt + 1, t.Count) & ")"

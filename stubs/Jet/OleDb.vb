@@ -196,6 +196,7 @@ Namespace Global.System.Data.OleDb
         ' The SQLite command for the statement: rewritten, with the first values bound to its ? markers.
         Private Function Build() As SqliteCommand
             If _connection Is Nothing OrElse _connection.Inner Is Nothing Then Throw New InvalidOperationException("ExecuteReader requires an open and available Connection.")
+            JetEngine.AttachLinks(_connection.Inner, _connection.Attached)
             Dim markers As Integer
             Dim cm As New SqliteCommand(JetSql.Rewrite(_text, _connection.Inner, _connection.Attached, markers), _connection.Inner)
             If markers > _parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
