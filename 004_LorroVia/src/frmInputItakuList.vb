@@ -1,0 +1,28 @@
+Imports Common
+
+''' <summary>委託伝票一覧（frmInputList の一種）</summary>
+Public Class frmInputItakuList
+    Inherits frmInputList
+
+    ''' <summary>フォームのインスタンス</summary>
+    Private Shared instance As frmInputItakuList = Nothing
+
+    ''' <summary>
+    ''' フォームのインスタンスを取得します
+    ''' </summary>
+    Public Shared Function GetInstance() As frmInputItakuList
+        If instance Is Nothing OrElse instance.IsDisposed Then
+            instance = New frmInputItakuList()
+        End If
+        Return instance
+    End Function
+
+    Private Sub Form_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        instance = Nothing
+    End Sub
+
+    Public Sub New()
+        MyBase.New(CommonUtil.DenType.Itaku, False)
+    End Sub
+
+End Class
