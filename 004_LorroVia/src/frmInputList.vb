@@ -27,6 +27,9 @@ Public Class frmInputList
         Me.Den = den
         Me.IsMei = isMei
         Me.Text = DenName() & If(isMei, "伝票明細一覧", "伝票一覧")
+    End Sub
+
+    Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Clear()
     End Sub
 
