@@ -144,9 +144,11 @@ Namespace HBDENLib
                                               Joken.Where(BookCondition, args) & Joken.OrderBy("ID"), args.ToArray())
             Dim items As New List(Of arrayReadData)
             For Each row As DataRow In table.Rows
-                Dim item As Object = New arrayReadData
-                CompanyDb.Fill(item, row)
-                items.Add(DirectCast(item, arrayReadData))
+                items.Add(New arrayReadData With {
+                    .plNo = CInt(row("plNo")), .pdateDenDate = CompanyDb.ToType(row("pdateDenDate"), GetType(Date)),
+                    .pdateSeiDate = CompanyDb.ToType(row("pdateSeiDate"), GetType(Date)), .plDshu = CInt(row("plDshu")),
+                    .pbstrTokShi = CStr(row("pbstrTokShi")), .pbstrTokShiNm1 = CStr(row("pbstrTokShiNm1")),
+                    .pbstrSoukoName = CStr(row("pbstrSoukoName")), .pbstrTek = CStr(row("pbstrTek"))})
             Next
             Return CompanyDb.OneBased(items)
         End Function

@@ -106,7 +106,8 @@ Namespace HbHost
         End Function
 
         ''' <summary>
-        ''' Copies each column of the row into the public field or property of the same name.
+        ''' Copies each column of the row into the public field or property of the same name of an
+        ''' object (not a structure: Visual Basic hands a boxed structure on as a copy).
         ''' </summary>
         Public Shared Sub Fill(ByVal target As Object, ByVal row As DataRow)
             For Each column As DataColumn In row.Table.Columns
@@ -299,8 +300,8 @@ Namespace HbHost
         Public Sub GetNext()
             If _position + 1 >= _ids.Count Then Throw CompanyDb.Fail("該当するデータがありません。")
             _position += 1
-            CurrentId = _ids(_position)
             ClearBuffer()
+            CurrentId = _ids(_position)
             Load(CurrentId)
         End Sub
 
