@@ -26,9 +26,9 @@ Public Class MsSql
 
     ' If the query fails, an empty list is returned instead of an error.
     If Me.QueryAndRead(sql) Then
-      While Me.Read()
+      Do
         tables.Add(Me.GetString("NAME"))
-      End While
+      Loop While Me.Read()
     End If
 
     Return tables
