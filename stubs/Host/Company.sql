@@ -507,8 +507,16 @@ CREATE TABLE NYUDEN (
 );
 -- SQL Server's catalog of user tables, read by MsSql.GetTableName.
 CREATE VIEW sysobjects AS SELECT name AS NAME, 'u' AS xtype FROM sqlite_master WHERE type = 'table';
--- The company record and the "none" entries.
-INSERT INTO SYSKAN (SMC) VALUES ('');
+-- The company record (extended layout: five categories of each kind) and the titles of the
+-- categories and masters by BUNTITFLG: 1-5 customer, 6-10 supplier, 11-15 product categories,
+-- 16-20 departments, 21 staff, 22 staff category, 23 delivery place, 24 warehouse.
+INSERT INTO SYSKAN (SMC, DATAEXTEND) VALUES ('', 1);
+INSERT INTO BUNTIT (BUNTITFLG, TIT) VALUES (1, '得意先分類１'), (2, '得意先分類２'), (3, '得意先分類３'), (4, '得意先分類４'), (5, '得意先分類５'),
+  (6, '仕入先分類１'), (7, '仕入先分類２'), (8, '仕入先分類３'), (9, '仕入先分類４'), (10, '仕入先分類５'),
+  (11, '商品分類１'), (12, '商品分類２'), (13, '商品分類３'), (14, '商品分類４'), (15, '商品分類５'),
+  (16, '部門１'), (17, '部門２'), (18, '部門３'), (19, '部門４'), (20, '部門５'),
+  (21, '担当者'), (22, '担当者分類'), (23, '納入先'), (24, '倉庫');
+-- The "none" entries.
 INSERT INTO SHOBUN1 (ICODE) VALUES (0); INSERT INTO SHOBUN2 (ICODE) VALUES (0); INSERT INTO SHOBUN3 (ICODE) VALUES (0); INSERT INTO SHOBUN4 (ICODE) VALUES (0); INSERT INTO SHOBUN5 (ICODE) VALUES (0);
 INSERT INTO SHIBUN1 (ICODE) VALUES (0); INSERT INTO SHIBUN2 (ICODE) VALUES (0); INSERT INTO SHIBUN3 (ICODE) VALUES (0); INSERT INTO SHIBUN4 (ICODE) VALUES (0); INSERT INTO SHIBUN5 (ICODE) VALUES (0);
 INSERT INTO TOKBUN1 (ICODE) VALUES (0); INSERT INTO TOKBUN2 (ICODE) VALUES (0); INSERT INTO TOKBUN3 (ICODE) VALUES (0); INSERT INTO TOKBUN4 (ICODE) VALUES (0); INSERT INTO TOKBUN5 (ICODE) VALUES (0);

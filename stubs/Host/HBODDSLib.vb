@@ -57,7 +57,7 @@ Namespace HBODDSLib
         ''' </summary>
         Public ReadOnly Property strServerName As String
             Get
-                Return Path.GetDirectoryName(_dataPath)
+                Return If(_dataPath = "", "", Path.GetDirectoryName(_dataPath))
             End Get
         End Property
 
