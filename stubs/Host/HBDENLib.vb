@@ -1,7 +1,7 @@
 ' Stand-in for HBDENLib, the host package's slip object (Denpyo) used for the sales, order,
-' purchase-order and purchase books (Application.Uriden/Jyuden/Hatden/Shiden), and its list record
-' arrayReadData. Slips live in the company database (DENPYO, lines in DENMEI). Only the members that
-' LorroVia calls, plus AddNew to write a slip from the buffer.
+' purchase-order, purchase and warehouse-transfer books (Application.Uriden/Jyuden/Hatden/Shiden/
+' Souden), and its list record arrayReadData. Slips live in the company database (DENPYO, lines in
+' DENMEI). Only the members that LorroVia calls.
 Imports HbHost
 
 Namespace HBDENLib
@@ -24,7 +24,7 @@ Namespace HBDENLib
         Inherits SlipBook
 
         ''' <summary>
-        ''' U sales, J orders, H purchase orders, S purchases.
+        ''' U sales, J orders, H purchase orders, S purchases, W warehouse transfers.
         ''' </summary>
         Private ReadOnly _book As String
 
@@ -40,6 +40,8 @@ Namespace HBDENLib
         Public strNm1 As String = ""
         Public lTan As Integer
         Public lSouko As Integer
+        ''' <summary>The receiving warehouse of a transfer.</summary>
+        Public lNyuSouko As Integer
         Public lBmn1 As Integer
         Public lBmn2 As Integer
         Public lBmn3 As Integer
@@ -73,8 +75,8 @@ Namespace HBDENLib
         End Property
 
         ''' <summary>
-        ''' The lines of the slip: HBUJMEILib.UjmeiS for sales and orders, HBSHMEILib.ShmeiS for
-        ''' purchases and purchase orders.
+        ''' The lines of the slip: HBSHMEILib.ShmeiS for purchases and purchase orders,
+        ''' HBUJMEILib.UjmeiS for the other books.
         ''' </summary>
         Public ReadOnly Property Mei As Object
             Get
@@ -84,7 +86,7 @@ Namespace HBDENLib
 
         Public Overrides Sub ClearBuffer()
             lNo = 0 : dateDenDate = Nothing : dateSei = Nothing : lDshu = 0
-            strTokShi = "" : strNm1 = "" : lTan = 0 : lSouko = 0 : lBmn1 = 0 : lBmn2 = 0 : lBmn3 = 0
+            strTokShi = "" : strNm1 = "" : lTan = 0 : lSouko = 0 : lNyuSouko = 0 : lBmn1 = 0 : lBmn2 = 0 : lBmn3 = 0
             strTek = "" : strDumBuf = "" : lDumKg = 0
             If IsPurchase Then _mei = New HBSHMEILib.ShmeiS Else _mei = New HBUJMEILib.UjmeiS
             CurrentId = 0
@@ -114,7 +116,7 @@ Namespace HBDENLib
 
         Protected Overrides Sub Load(ByVal id As Long)
             Dim header As DataTable = Db.Table("SELECT NO AS lNo, DENDATE AS dateDenDate, SEIDATE AS dateSei, DSHU AS lDshu, TOKSHI AS strTokShi, " &
-                                               "NM1 AS strNm1, TAN AS lTan, SOUKO AS lSouko, BMN1 AS lBmn1, BMN2 AS lBmn2, BMN3 AS lBmn3, " &
+                                               "NM1 AS strNm1, TAN AS lTan, SOUKO AS lSouko, NYUSOUKO AS lNyuSouko, BMN1 AS lBmn1, BMN2 AS lBmn2, BMN3 AS lBmn3, " &
                                                "TEK AS strTek, DUMBUF AS strDumBuf, DUMKG AS lDumKg FROM DENPYO WHERE ID = @p0", id)
             CompanyDb.Fill(Me, header.Rows(0))
             Dim lines As DataTable = Db.Table("SELECT GYO, MSHU AS lMshu, SHO AS strSho, NAME AS strName, NAME2 AS strName2, SUU / 10000.0 AS dSuu, " &
@@ -164,12 +166,22 @@ Namespace HBDENLib
         ''' </summary>
         Public Sub AddNew()
             If lNo = 0 Then lNo = NextNo()
-            Dim master As String = If(IsPurchase, "SHIIRE", "TOKUI")
-            Db.Exec("INSERT INTO DENPYO (BOOK, NO, DENDATE, SEIDATE, DSHU, TOKSHI, NM1, TAN, SOUKO, BMN1, BMN2, BMN3, TEK, DUMBUF, DUMKG, DATETIME2) " &
-                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, COALESCE(NULLIF(@p6, ''), (SELECT NM1 FROM " & master & " WHERE CODE = @p5), ''), " &
-                    "@p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15)",
-                    _book, lNo, dateDenDate.Date, dateSei.Date, lDshu, strTokShi, strNm1, lTan, lSouko, lBmn1, lBmn2, lBmn3, strTek, strDumBuf, lDumKg, Now)
+            Db.Exec("INSERT INTO DENPYO (BOOK) VALUES (@p0)", _book)
             CurrentId = Convert.ToInt64(Db.Scalar("SELECT last_insert_rowid()"))
+            Update()
+        End Sub
+
+        ''' <summary>
+        ''' Writes the buffer over the current slip (read by GetFirst/GetNext), lines included.
+        ''' </summary>
+        Public Sub Update()
+            If CurrentId = 0 Then Throw CompanyDb.Fail("更新する伝票がありません。")
+            Dim master As String = If(IsPurchase, "SHIIRE", "TOKUI")
+            Db.Exec("UPDATE DENPYO SET NO = @p1, DENDATE = @p2, SEIDATE = @p3, DSHU = @p4, TOKSHI = @p5, " &
+                    "NM1 = COALESCE(NULLIF(@p6, ''), (SELECT NM1 FROM " & master & " WHERE CODE = @p5), ''), TAN = @p7, SOUKO = @p8, NYUSOUKO = @p9, " &
+                    "BMN1 = @p10, BMN2 = @p11, BMN3 = @p12, TEK = @p13, DUMBUF = @p14, DUMKG = @p15, DATETIME2 = @p16 WHERE ID = @p0",
+                    CurrentId, lNo, dateDenDate.Date, dateSei.Date, lDshu, strTokShi, strNm1, lTan, lSouko, lNyuSouko, lBmn1, lBmn2, lBmn3, strTek, strDumBuf, lDumKg, Now)
+            Db.Exec("DELETE FROM DENMEI WHERE DEN = @p0", CurrentId)
             For i As Integer = 1 To GetMaxLine()
                 Dim line As Object = _mei.Item(i)
                 If line.lMshu = 0 Then Continue For

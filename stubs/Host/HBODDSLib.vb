@@ -152,6 +152,13 @@ Namespace HBODDSLib
             End Get
         End Property
 
+        ''' <summary>Warehouse-transfer slips.</summary>
+        Public ReadOnly Property Souden As HBDENLib.Denpyo
+            Get
+                Return Item("Souden", Function(d) New HBDENLib.Denpyo(d, "W"))
+            End Get
+        End Property
+
         ''' <summary>Payment slips.</summary>
         Public ReadOnly Property Nyuden As HBNHDENLib.Nhden
             Get

@@ -16,7 +16,7 @@ Namespace HBZICHILib
         Private ReadOnly _db As CompanyDb
         Private _souko As Integer
         ''' <summary>
-        ''' The kinds of dealing read: 1 sales, 2 orders, 3 purchases, 4 purchase orders.
+        ''' The books read: dealings 1 sales, 2 orders, 3 purchases, 4 purchase orders, and transfers.
         ''' </summary>
         Private ReadOnly _torihiki As New Dictionary(Of String, Boolean)
 
@@ -51,12 +51,14 @@ Namespace HBZICHILib
             _torihiki("H") = (value = 1)
         End Sub
 
-        ' Provisional movements, warehouse transfers and the order of warehouses: the stand-in keeps
-        ' no such slips, so these options change nothing.
-        Public Sub SetKeishikiKariNyuShu(ByVal value As Integer)
+        ''' <summary>1: warehouse transfers count, in and out of the warehouse.</summary>
+        Public Sub SetKeishikiSouDen(ByVal value As Integer)
+            _torihiki("W") = (value = 1)
         End Sub
 
-        Public Sub SetKeishikiSouDen(ByVal value As Integer)
+        ' Provisional movements and the order of warehouses: the stand-in keeps no provisional slips
+        ' and lists products by code, so these options change nothing.
+        Public Sub SetKeishikiKariNyuShu(ByVal value As Integer)
         End Sub
 
         Public Sub SetKeishikiSouOrder(ByVal value As Integer)
@@ -75,7 +77,7 @@ Namespace HBZICHILib
             If books.Count > 0 Then
                 Dim table As DataTable = _db.Table("SELECT DISTINCT SHO FROM DENMEI JOIN DENPYO ON DENPYO.ID = DENMEI.DEN " &
                                                    "WHERE BOOK IN (" & String.Join(",", books.ToArray()) & ") AND DENDATE BETWEEN @p0 AND @p1 " &
-                                                   "AND (@p2 = 0 OR SOUKO = @p2) AND MSHU <> 0 ORDER BY SHO", fromDate.Date, toDate.Date.AddDays(1).AddSeconds(-1), _souko)
+                                                   "AND (@p2 = 0 OR SOUKO = @p2 OR (BOOK = 'W' AND NYUSOUKO = @p2)) AND MSHU <> 0 ORDER BY SHO", fromDate.Date, toDate.Date.AddDays(1).AddSeconds(-1), _souko)
                 For Each row As DataRow In table.Rows
                     items.Add(New arrayReadData With {.pbstrShoCode = Convert.ToString(row(0))})
                 Next
