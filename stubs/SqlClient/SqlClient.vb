@@ -262,10 +262,39 @@ Namespace Global.System.Data.SqlClient
         End Sub
     End Class
 
+    Public NotInheritable Class SqlParameter
+        Inherits DbParameter
+
+        Public Sub New(ByVal parameterName As String, ByVal value As Object)
+            Me.ParameterName = parameterName
+            Me.Value = value
+        End Sub
+
+        Public Overrides Property DbType As DbType = DbType.Object
+        Public Overrides Property Direction As ParameterDirection = ParameterDirection.Input
+        Public Overrides Property IsNullable As Boolean
+        Public Overrides Property ParameterName As String = ""
+        Public Overrides Property Size As Integer
+        Public Overrides Property SourceColumn As String = ""
+        Public Overrides Property SourceColumnNullMapping As Boolean
+        Public Overrides Property SourceVersion As DataRowVersion = DataRowVersion.Current
+        Public Overrides Property Value As Object
+
+        Public Overrides Sub ResetDbType()
+            DbType = DbType.Object
+        End Sub
+    End Class
+
     Public NotInheritable Class SqlParameterCollection
         Inherits DbParameterCollection
 
         Private ReadOnly _items As New List(Of DbParameter)
+
+        Public Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As SqlParameter
+            Dim parameter As New SqlParameter(parameterName, value)
+            _items.Add(parameter)
+            Return parameter
+        End Function
 
         Public Overrides ReadOnly Property Count As Integer
             Get
