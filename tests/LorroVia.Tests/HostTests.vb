@@ -1,5 +1,6 @@
 Imports Common
 Imports DatabaseAccess
+Imports HbHost
 
 ''' <summary>
 ''' The host package as the program finds and reads it: its install entries and its database
