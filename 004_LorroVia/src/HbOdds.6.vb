@@ -47,11 +47,11 @@ Partial Public Class HbOdds
         ' kept, or when the product code type is _4桁.
         If SettingsMain.Setting().ReplaceSyoCode OrElse HbInfo.SyohinCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Syohin
-                Case DigitLenMethod.省略桁
+                Case CommonValue.DigitMethod.LeftZero
                     ' Left-pads with zeros to Digit.Syohin characters, e.g. "123" with 6 gives
                     ' "000123". Longer codes are left unchanged.
                     Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Syohin, "0")
-                Case DigitLenMethod.前ゼロ省略
+                Case CommonValue.DigitMethod.LeftDelete
                     ' Drops the first Digit.Syohin characters, e.g. "000123" with 3 gives "123". A
                     ' code shorter than that count throws ArgumentOutOfRangeException.
                     Return Convert.ToString(strSCode).Remove(0, SettingsMain.Setting().Digit.Syohin)
@@ -97,9 +97,9 @@ Partial Public Class HbOdds
         End If
         If SettingsMain.Setting().ReplaceTokuiCode OrElse HbInfo.TokuiCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Tokui
-                Case DigitLenMethod.省略桁
+                Case CommonValue.DigitMethod.LeftZero
                     Return Convert.ToString(strTCode).PadLeft(SettingsMain.Setting().Digit.Tokui, "0")
-                Case DigitLenMethod.前ゼロ省略
+                Case CommonValue.DigitMethod.LeftDelete
                     Return Convert.ToString(strTCode).Remove(0, SettingsMain.Setting().Digit.Tokui)
                 Case Else
                     Return Convert.ToString(strTCode)
@@ -143,9 +143,9 @@ Partial Public Class HbOdds
         End If
         If SettingsMain.Setting().ReplaceShiireCode OrElse HbInfo.ShiireCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Shiire
-                Case DigitLenMethod.省略桁
+                Case CommonValue.DigitMethod.LeftZero
                     Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Shiire, "0")
-                Case DigitLenMethod.前ゼロ省略
+                Case CommonValue.DigitMethod.LeftDelete
                     Return Convert.ToString(strSCode).Remove(0, SettingsMain.Setting().Digit.Shiire)
                 Case Else
                     Return Convert.ToString(strSCode)
@@ -217,7 +217,7 @@ Partial Public Class HbOdds
                         mdb.Parameters.Add("@商品コード", OleDbType.VarChar).Value = strSCode
                         ' A null count becomes Nothing, which Convert.ToInt32 turns into 0, so the
                         ' row is inserted.
-                        If Convert.ToInt32(ModKyotu.Nz(mdb.ExecuteScalar(sql), Nothing)) > 0 Then
+                        If Convert.ToInt32(CommonUtil.Nz(mdb.ExecuteScalar(sql), Nothing)) > 0 Then
                             bolUpdate = True
                             sql = "UPDATE MST_TSSYO SET 区分=?,コード=?,商品コード=?,計算式ID=?,計算数値項目1=?,計算数値項目2=?,計算数値項目3=?,計算数値項目4=?,計算数値項目5=?,計算数値項目6=?,計算数値項目7=?,計算数値項目8=?,計算数値項目9=?,計算数値項目10=?,計算数値項目11=?,計算数値項目12=?, 計算日付項目1=?,計算日付項目2=?,計算日付項目3=?,計算日付項目4=?,計算日付項目5=?,計算日付項目6=?,計算日付項目7=?,計算文字項目1=?,計算文字項目2=?,計算文字項目3=?,計算文字項目4=?,計算文字項目5=?,計算文字項目6=?,計算文字項目7=?,計算文字項目8=?,予備日付1=?,予備日付2=?,予備日付3=?,予備日付4=?,予備日付5=?,予備数値1=?,予備数値2=?,予備数値3=?,予備数値4=?,予備数値5=?,予備数値1区分=?,予備数値2区分=?,予備数値3区分=?,予備数値4区分=?,予備数値5区分=?,予備摘要1=?,予備摘要2=?,予備摘要3=?,予備摘要4=?,予備摘要5=?,更新日=? WHERE 区分=? AND コード=? AND 商品コード=?"
                         Else
@@ -389,6 +389,44 @@ Partial Public Class HbOdds
         Catch ex As Exception
             Return False
         End Try
+    End Function
+
+    ''' <summary>
+    ''' 販売大臣の得意先マスタに得意先コードがあるか。検索の失敗は「なし」とする。
+    ''' </summary>
+    Public Function ExistTokuiData(ByVal code As String) As Boolean
+        Try
+            Using da As New SqlDbAccess(HbSqlServerConnectionString)
+                da.Parameters.AddWithValue("@CODE", code)
+                Return Convert.ToInt32(CommonUtil.Nz(da.ExecuteScalar("SELECT COUNT(*) FROM TOKUI WHERE CODE=@CODE;"), Nothing)) > 0
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 販売大臣の担当者マスタに担当者コードがあるか。検索の失敗は「なし」とする。
+    ''' </summary>
+    Public Function ExistTantoData(ByVal code As Integer) As Boolean
+        Try
+            Using da As New SqlDbAccess(HbSqlServerConnectionString)
+                da.Parameters.AddWithValue("@CODE", code)
+                Return Convert.ToInt32(CommonUtil.Nz(da.ExecuteScalar("SELECT COUNT(*) FROM TANTOU WHERE CODE=@CODE;"), Nothing)) > 0
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 取り込み済みの得意先分類1マスタ(MST_TOKUIBUN1)に分類コードがあるか。
+    ''' </summary>
+    Public Function ExistTokuiBun1(ByVal code As Integer) As Boolean
+        Using mdb As New JetDbAccess(SettingsMain.Setting().strConnectLink)
+            mdb.Parameters.Add("@コード", OleDbType.Integer).Value = code
+            Return Convert.ToInt32(CommonUtil.Nz(mdb.ExecuteScalar("SELECT COUNT(*) FROM MST_TOKUIBUN1 WHERE コード=?"), Nothing)) > 0
+        End Using
     End Function
 
     ''' <summary>

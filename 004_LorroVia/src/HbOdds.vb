@@ -68,7 +68,7 @@ Partial Public Class HbOdds
             ' part is left empty.
             strBuf = strBuf & "Initial Catalog         =" & Me.HbSqlServerIncetanceName & ";"
 
-            If Common.SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.WindowsIntegrated Then
+            If Common.SettingsMain.Setting.HbLogin = SettingsMain.LoginProcess.LastSelectUser Then
                 strBuf = strBuf & "Integrated Security = TRUE;"
             End If
 
@@ -129,9 +129,9 @@ Partial Public Class HbOdds
                 ' When lAuthenticationMode is not 1, no login information is set at all.
                 If HbObj.lAuthenticationMode = 1 Then
                     Select Case SettingsMain.Setting.HbLogin
-                        Case SettingsMain.LoginProcess.WindowsIntegrated
+                        Case SettingsMain.LoginProcess.LastSelectUser
                             HbObj.lUseCurrentUserLogin = 1
-                        Case SettingsMain.LoginProcess.HbLogin
+                        Case SettingsMain.LoginProcess.InputUser
                             Using frm As New frmHbLogin
                                 frm.ShowDialog()
                                 If frm.DialogResult = Windows.Forms.DialogResult.OK Then
@@ -144,7 +144,7 @@ Partial Public Class HbOdds
                                     Return 0
                                 End If
                             End Using
-                        Case SettingsMain.LoginProcess.SettingHb
+                        Case SettingsMain.LoginProcess.SpecifyUser
                             HbObj.SetLoginInfo(SettingsHbUser.Setting.HbLoginUser, SettingsHbUser.Setting.HbLoginDecryptPassword)
                     End Select
                 Else
@@ -536,41 +536,41 @@ Partial Public Class HbOdds
         Dim returnValue As New Dictionary(Of CommonValue.MasterType, String)
         Dim saveSettings As SettingsHb = SettingsHb.Setting
         returnValue.Add(CommonValue.MasterType.Syohin, "商品")
-        returnValue.Add(CommonValue.MasterType.Tokuisaki, "得意先")
-        returnValue.Add(CommonValue.MasterType.Siiresaki, "仕入先")
+        returnValue.Add(CommonValue.MasterType.Tokui, "得意先")
+        returnValue.Add(CommonValue.MasterType.Shiire, "仕入先")
         ' Category titles are whatever GetHbSettings last stored in the settings, so they
         ' reflect the data it last read.
-        returnValue.Add(CommonValue.MasterType.SyoBunrui1, saveSettings.SyohinBun1Nm)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui2, saveSettings.SyohinBun2Nm)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui3, saveSettings.SyohinBun3Nm)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui4, saveSettings.SyohinBun4Nm)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui5, saveSettings.SyohinBun5Nm)
-        returnValue.Add(CommonValue.MasterType.TokBunrui1, saveSettings.TokuiBun1Nm)
-        returnValue.Add(CommonValue.MasterType.TokBunrui2, saveSettings.TokuiBun2Nm)
-        returnValue.Add(CommonValue.MasterType.TokBunrui3, saveSettings.TokuiBun3Nm)
-        returnValue.Add(CommonValue.MasterType.TokBunrui4, saveSettings.TokuiBun4Nm)
-        returnValue.Add(CommonValue.MasterType.TokBunrui5, saveSettings.TokuiBun5Nm)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui1, saveSettings.ShiireBun1Nm)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui2, saveSettings.ShiireBun2Nm)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui3, saveSettings.ShiireBun3Nm)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui4, saveSettings.ShiireBun4Nm)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui5, saveSettings.ShiireBun5Nm)
+        returnValue.Add(CommonValue.MasterType.SyohinBun1, saveSettings.SyohinBun1Nm)
+        returnValue.Add(CommonValue.MasterType.SyohinBun2, saveSettings.SyohinBun2Nm)
+        returnValue.Add(CommonValue.MasterType.SyohinBun3, saveSettings.SyohinBun3Nm)
+        returnValue.Add(CommonValue.MasterType.SyohinBun4, saveSettings.SyohinBun4Nm)
+        returnValue.Add(CommonValue.MasterType.SyohinBun5, saveSettings.SyohinBun5Nm)
+        returnValue.Add(CommonValue.MasterType.TokuiBun1, saveSettings.TokuiBun1Nm)
+        returnValue.Add(CommonValue.MasterType.TokuiBun2, saveSettings.TokuiBun2Nm)
+        returnValue.Add(CommonValue.MasterType.TokuiBun3, saveSettings.TokuiBun3Nm)
+        returnValue.Add(CommonValue.MasterType.TokuiBun4, saveSettings.TokuiBun4Nm)
+        returnValue.Add(CommonValue.MasterType.TokuiBun5, saveSettings.TokuiBun5Nm)
+        returnValue.Add(CommonValue.MasterType.ShiireBun1, saveSettings.ShiireBun1Nm)
+        returnValue.Add(CommonValue.MasterType.ShiireBun2, saveSettings.ShiireBun2Nm)
+        returnValue.Add(CommonValue.MasterType.ShiireBun3, saveSettings.ShiireBun3Nm)
+        returnValue.Add(CommonValue.MasterType.ShiireBun4, saveSettings.ShiireBun4Nm)
+        returnValue.Add(CommonValue.MasterType.ShiireBun5, saveSettings.ShiireBun5Nm)
         returnValue.Add(CommonValue.MasterType.Bumon1, saveSettings.Bumon1Nm)
         returnValue.Add(CommonValue.MasterType.Bumon2, saveSettings.Bumon2Nm)
         returnValue.Add(CommonValue.MasterType.Bumon3, saveSettings.Bumon3Nm)
         returnValue.Add(CommonValue.MasterType.Bumon4, saveSettings.Bumon4Nm)
         returnValue.Add(CommonValue.MasterType.Bumon5, saveSettings.Bumon5Nm)
-        returnValue.Add(CommonValue.MasterType.Tantousya, saveSettings.TantoNm)
-        returnValue.Add(CommonValue.MasterType.TantousyaBun1, saveSettings.TantoBun1Nm)
-        returnValue.Add(CommonValue.MasterType.Nounyusaki, saveSettings.NounyuNm)
+        returnValue.Add(CommonValue.MasterType.Tanto, saveSettings.TantoNm)
+        returnValue.Add(CommonValue.MasterType.TantoBun1, saveSettings.TantoBun1Nm)
+        returnValue.Add(CommonValue.MasterType.Nounyu, saveSettings.NounyuNm)
         returnValue.Add(CommonValue.MasterType.Souko, saveSettings.SoukoNm)
-        returnValue.Add(CommonValue.MasterType.Arari, "現在庫")
-        returnValue.Add(CommonValue.MasterType.KakakuRireki, "単価履歴")
-        returnValue.Add(CommonValue.MasterType.KakakuHyo, "単価表")
-        returnValue.Add(CommonValue.MasterType.TokSyo, "得意先別商品毎項目")
+        returnValue.Add(CommonValue.MasterType.Zaiko, "現在庫")
+        returnValue.Add(CommonValue.MasterType.TankRireki, "単価履歴")
+        returnValue.Add(CommonValue.MasterType.TankHyo, "単価表")
+        returnValue.Add(CommonValue.MasterType.TokShoYobi, "得意先別商品毎項目")
         ' TokSyo and TokSyoF share one title, and in GetDisplayMst they also share
         ' CanGetTokSyo.
-        returnValue.Add(CommonValue.MasterType.TokSyoF, "得意先別商品毎項目")
+        returnValue.Add(CommonValue.MasterType.TokShoCalc, "得意先別商品毎項目")
         returnValue.Add(CommonValue.MasterType.Unit, "単位")
         saveSettings = Nothing
         Return returnValue
@@ -588,37 +588,37 @@ Partial Public Class HbOdds
         Dim returnValue As New Dictionary(Of CommonValue.MasterType, Boolean)
         Dim saveSettings As SettingsMain = SettingsMain.Setting
         returnValue.Add(CommonValue.MasterType.Syohin, saveSettings.CanGetSyoMst)
-        returnValue.Add(CommonValue.MasterType.Tokuisaki, saveSettings.CanGetTokuiMst)
-        returnValue.Add(CommonValue.MasterType.Siiresaki, saveSettings.CanGetShiireMst)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui1, saveSettings.CanGetSyoBun1Mst)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui2, saveSettings.CanGetSyoBun2Mst)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui3, saveSettings.CanGetSyoBun3Mst)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui4, saveSettings.CanGetSyoBun4Mst)
-        returnValue.Add(CommonValue.MasterType.SyoBunrui5, saveSettings.CanGetSyoBun5Mst)
-        returnValue.Add(CommonValue.MasterType.TokBunrui1, saveSettings.CanGetTokuiBun1Mst)
-        returnValue.Add(CommonValue.MasterType.TokBunrui2, saveSettings.CanGetTokuiBun2Mst)
-        returnValue.Add(CommonValue.MasterType.TokBunrui3, saveSettings.CanGetTokuiBun3Mst)
-        returnValue.Add(CommonValue.MasterType.TokBunrui4, saveSettings.CanGetTokuiBun4Mst)
-        returnValue.Add(CommonValue.MasterType.TokBunrui5, saveSettings.CanGetTokuiBun5Mst)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui1, saveSettings.CanGetShiireBun1Mst)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui2, saveSettings.CanGetShiireBun2Mst)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui3, saveSettings.CanGetShiireBun3Mst)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui4, saveSettings.CanGetShiireBun4Mst)
-        returnValue.Add(CommonValue.MasterType.ShireBunrui5, saveSettings.CanGetShiireBun5Mst)
+        returnValue.Add(CommonValue.MasterType.Tokui, saveSettings.CanGetTokuiMst)
+        returnValue.Add(CommonValue.MasterType.Shiire, saveSettings.CanGetShiireMst)
+        returnValue.Add(CommonValue.MasterType.SyohinBun1, saveSettings.CanGetSyoBun1Mst)
+        returnValue.Add(CommonValue.MasterType.SyohinBun2, saveSettings.CanGetSyoBun2Mst)
+        returnValue.Add(CommonValue.MasterType.SyohinBun3, saveSettings.CanGetSyoBun3Mst)
+        returnValue.Add(CommonValue.MasterType.SyohinBun4, saveSettings.CanGetSyoBun4Mst)
+        returnValue.Add(CommonValue.MasterType.SyohinBun5, saveSettings.CanGetSyoBun5Mst)
+        returnValue.Add(CommonValue.MasterType.TokuiBun1, saveSettings.CanGetTokuiBun1Mst)
+        returnValue.Add(CommonValue.MasterType.TokuiBun2, saveSettings.CanGetTokuiBun2Mst)
+        returnValue.Add(CommonValue.MasterType.TokuiBun3, saveSettings.CanGetTokuiBun3Mst)
+        returnValue.Add(CommonValue.MasterType.TokuiBun4, saveSettings.CanGetTokuiBun4Mst)
+        returnValue.Add(CommonValue.MasterType.TokuiBun5, saveSettings.CanGetTokuiBun5Mst)
+        returnValue.Add(CommonValue.MasterType.ShiireBun1, saveSettings.CanGetShiireBun1Mst)
+        returnValue.Add(CommonValue.MasterType.ShiireBun2, saveSettings.CanGetShiireBun2Mst)
+        returnValue.Add(CommonValue.MasterType.ShiireBun3, saveSettings.CanGetShiireBun3Mst)
+        returnValue.Add(CommonValue.MasterType.ShiireBun4, saveSettings.CanGetShiireBun4Mst)
+        returnValue.Add(CommonValue.MasterType.ShiireBun5, saveSettings.CanGetShiireBun5Mst)
         returnValue.Add(CommonValue.MasterType.Bumon1, saveSettings.CanGetBumon1Mst)
         returnValue.Add(CommonValue.MasterType.Bumon2, saveSettings.CanGetBumon2Mst)
         returnValue.Add(CommonValue.MasterType.Bumon3, saveSettings.CanGetBumon3Mst)
         returnValue.Add(CommonValue.MasterType.Bumon4, saveSettings.CanGetBumon4Mst)
         returnValue.Add(CommonValue.MasterType.Bumon5, saveSettings.CanGetBumon5Mst)
-        returnValue.Add(CommonValue.MasterType.Tantousya, saveSettings.CanGetTantoMst)
-        returnValue.Add(CommonValue.MasterType.TantousyaBun1, saveSettings.CanGetTantoBun1Mst)
-        returnValue.Add(CommonValue.MasterType.Nounyusaki, saveSettings.CanGetNounyusakiMst)
+        returnValue.Add(CommonValue.MasterType.Tanto, saveSettings.CanGetTantoMst)
+        returnValue.Add(CommonValue.MasterType.TantoBun1, saveSettings.CanGetTantoBun1Mst)
+        returnValue.Add(CommonValue.MasterType.Nounyu, saveSettings.CanGetNounyusakiMst)
         returnValue.Add(CommonValue.MasterType.Souko, saveSettings.CanGetSoukoMst)
-        returnValue.Add(CommonValue.MasterType.Arari, saveSettings.CanGetZaikoMst)
-        returnValue.Add(CommonValue.MasterType.KakakuRireki, saveSettings.CanGetTankaRirekiMst)
-        returnValue.Add(CommonValue.MasterType.KakakuHyo, saveSettings.CanGetTankaHyo)
-        returnValue.Add(CommonValue.MasterType.TokSyo, saveSettings.CanGetTokSyo)
-        returnValue.Add(CommonValue.MasterType.TokSyoF, saveSettings.CanGetTokSyo)
+        returnValue.Add(CommonValue.MasterType.Zaiko, saveSettings.CanGetZaikoMst)
+        returnValue.Add(CommonValue.MasterType.TankRireki, saveSettings.CanGetTankaRirekiMst)
+        returnValue.Add(CommonValue.MasterType.TankHyo, saveSettings.CanGetTankaHyo)
+        returnValue.Add(CommonValue.MasterType.TokShoYobi, saveSettings.CanGetTokSyo)
+        returnValue.Add(CommonValue.MasterType.TokShoCalc, saveSettings.CanGetTokSyo)
         returnValue.Add(CommonValue.MasterType.Unit, saveSettings.CanGetUnit)
 
         saveSettings = Nothing

@@ -169,7 +169,7 @@ Public Class frmRegiImport
             Using regi As New Regi()
 
                 'データ取得先情報を設定
-                If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_DB Then
+                If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Database Then
                     ' DB mode checks and reads PosDbFolder. Text mode checks PosDataOutPutFolder
                     ' and passes it as an argument below.
                     dataSource = Common.SettingsMain.Setting().PosDbFolder
@@ -181,14 +181,14 @@ Public Class frmRegiImport
                 'データベースが存在している場合
                 If IO.Directory.Exists(dataSource) Then
                     '取込日付を取得
-                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_DB Then
+                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Database Then
                         ' Only the DB read uses the checkbox. Both modes are then filtered again
                         ' by the RowFilter below.
                         dt = regi.GetSysDateFromDb(Me.chkAllData.Checked)
                     End If
                     ' If UriageGet is neither mode, dt stays empty and the "not found" error below
                     ' is raised.
-                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_TEXT Then
+                    If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Text Then
                         dt = regi.GetSysDateFromText(Common.SettingsMain.Setting().PosDataOutPutFolder)
                     End If
                 Else
@@ -315,7 +315,7 @@ Public Class frmRegiImport
                             Dim regiNo As Integer = Convert.ToInt32(dgRow.Cells("clmRegiNo").Value)
 
                             'データベースから取込の場合
-                            If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.GET_DB Then
+                            If Common.SettingsMain.Setting().UriageGet = SettingsMain.DataType.Database Then
 
                                 ' Each row adds 1 and the two table loads below add 2. With 2
                                 ' rows, Maximum is 5 and Value ends at 4. In text mode (+2),
@@ -504,7 +504,7 @@ Public Class frmRegiImport
                                 End If
                             Next
                             'データがファイルの場合は作成されたデータをバックアップフォルダへ移動する
-                            If SettingsMain.Setting.UriageGet = SettingsMain.DataType.GET_TEXT Then
+                            If SettingsMain.Setting.UriageGet = SettingsMain.DataType.Text Then
 
                                 ' Copy first, then delete, so a failed copy leaves the source in
                                 ' place. An existing backup is overwritten. The target is
@@ -995,25 +995,25 @@ Public Class frmRegiImport
     ''' </summary>
     Private Function GetKoumoku(ByVal value As CommonValue.DeleteConditionItem) As String
         Select Case value
-            Case CommonValue.DeleteConditionItem.Shubetsu
+            Case CommonValue.DeleteConditionItem.Densyu
                 Return "[伝票種]"
-            Case CommonValue.DeleteConditionItem.TokuisakiCode
+            Case CommonValue.DeleteConditionItem.Tokui
                 Return "[得意先コード]"
-            Case CommonValue.DeleteConditionItem.TantoCode
+            Case CommonValue.DeleteConditionItem.Tanto
                 Return "[担当者コード]"
-            Case CommonValue.DeleteConditionItem.Bumon01Code
+            Case CommonValue.DeleteConditionItem.Bumon1
                 Return "[部門1コード]"
-            Case CommonValue.DeleteConditionItem.Bumon02Code
+            Case CommonValue.DeleteConditionItem.Bumon2
                 Return "[部門2コード]"
-            Case CommonValue.DeleteConditionItem.Bumon03Code
+            Case CommonValue.DeleteConditionItem.Bumon3
                 Return "[部門3コード]"
-            Case CommonValue.DeleteConditionItem.SoukoCode
+            Case CommonValue.DeleteConditionItem.Souko
                 Return "[倉庫コード]"
-            Case CommonValue.DeleteConditionItem.Tekiyou
+            Case CommonValue.DeleteConditionItem.Tekiyo
                 Return "[摘要]"
-            Case CommonValue.DeleteConditionItem.YobiSuuti
+            Case CommonValue.DeleteConditionItem.YobiSu
                 Return "[予備数値]"
-            Case CommonValue.DeleteConditionItem.YobiTekiyou
+            Case CommonValue.DeleteConditionItem.YobiTeki
                 Return "[予備摘要]"
             Case Else
                 Return ""
@@ -1037,7 +1037,7 @@ Public Class frmRegiImport
                             "一覧を表示します。")
 
             Using form2 As New frmRegiMasterImport()
-                form2.Master = CommonValue.MasterType.RegiNounyuMst
+                form2.Master = CommonValue.MasterType.Nounyu
                 form2.FileList = fileList
                 form2.ShowDialog(Me)
 
@@ -1075,7 +1075,7 @@ Public Class frmRegiImport
                             "一覧を表示します。")
 
             Using form2 As New frmRegiMasterImport()
-                form2.Master = CommonValue.MasterType.RegiYobiCode
+                form2.Master = CommonValue.MasterType.YobiCodeAndTanaNo
                 form2.FileList = fileList
                 form2.ShowDialog(Me)
 

@@ -211,7 +211,7 @@ Public Class frmSelectHatcyuu
 
         mtxtStartDate.Select()
         'ステータスバー非表示
-        Call StatusToolStrip("", False, Me.ParentForm, False)
+        Call MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
 
     ''' <summary> listViewのSQL </summary>
@@ -351,7 +351,7 @@ Public Class frmSelectHatcyuu
         Try
             Listdt = New DataTable
             'DBから読込
-            Using db As DatabaseAccess.JetDbAccess = New DatabaseAccess.JetDbAccess(Common.SettingsMain.Setting.strConnectLink)
+            Using db As LorroVia.JetDbAccess = New LorroVia.JetDbAccess(Common.SettingsMain.Setting.strConnectLink)
                 Listdt = db.GetDataTable(strSQL, "")
             End Using
 
@@ -548,7 +548,7 @@ Public Class frmSelectHatcyuu
 
         'エラー処理
         If Not myRtn Then
-            Call StatusToolStrip("入力しているデータに不正なデータが見つかりました。", False, Me.ParentForm, False)
+            Call MenuUtils.StatusToolStrip("入力しているデータに不正なデータが見つかりました。", False, Me.ParentForm, False)
             If TypeOf myControl Is TextBox Then
                 DirectCast(myControl, TextBox).SelectAll()
             End If
