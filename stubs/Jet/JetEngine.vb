@@ -48,12 +48,10 @@ Namespace Global.System.Data.OleDb
         ' Opens an existing database file; with links, every linked file is attached.
         Friend Shared Function OpenFile(ByVal path As String, ByVal withLinks As Boolean, ByVal attached As Dictionary(Of String, String)) As SqliteConnection
             If Not File.Exists(path) Then Throw New FileNotFoundException("Could not find file '" & path & "'.", path)
-            Dim cn As New SqliteConnection("Data Source=" & path)
-            cn.Open()
-            Exec(cn, "PRAGMA busy_timeout=3000")
-            If withLinks Then AttachLinks(cn, attached)
             ' WAL lets a second connection read while a reader or a transaction is open on another.
-            Exec(cn, "PRAGMA journal_mode=WAL")
+            Dim cn As New SqliteConnection("Data Source=" & path & ";Journal Mode=WAL;Default Timeout=3")
+            cn.Open()
+            If withLinks Then AttachLinks(cn, attached)
             Return cn
         End Function
 
@@ -62,8 +60,7 @@ Namespace Global.System.Data.OleDb
             If Not HasTable(cn, LinkTable) Then Return
             For Each source As String In Query(cn, "SELECT DISTINCT Datasource FROM main." & LinkTable, 0)
                 If File.Exists(NativePath(source)) AndAlso Not attached.ContainsKey(Global.System.IO.Path.GetFullPath(NativePath(source)).ToUpperInvariant()) Then
-                    Attach(cn, source, attached)
-                    Exec(cn, "PRAGMA journal_mode=WAL")
+                    Exec(cn, "PRAGMA " & Attach(cn, source, attached) & ".journal_mode=WAL")
                 End If
             Next
         End Sub
