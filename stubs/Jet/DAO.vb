@@ -68,9 +68,6 @@ Namespace Global.DAO
             Return New Recordset(Me, name)
         End Function
 
-        Public Sub Close()
-            Connection.Close()
-        End Sub
     End Class
 
     ' The rows of a query on one table, positioned on the first; AddNew/Edit then Update write a row.
@@ -93,12 +90,6 @@ Namespace Global.DAO
         End Sub
 
         Public ReadOnly Property BOF As Boolean
-            Get
-                Return _rows.Rows.Count = 0
-            End Get
-        End Property
-
-        Public ReadOnly Property EOF As Boolean
             Get
                 Return _rows.Rows.Count = 0
             End Get

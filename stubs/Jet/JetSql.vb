@@ -1,8 +1,9 @@
 ' Stand-in for the Jet SQL dialect: turns one Jet statement, as the program sends it, into SQLite
 ' SQL. #date# literals become stored-form text, & a null-safe text join, ISNULL/LEFT/Format the
 ' JetFunctions, DELETE * a DELETE, @@IDENTITY last_insert_rowid(), "..." strings '...', named @markers
-' positional ?, full-width digits in names ASCII, [file].[table] an attached schema,
-' UPDATE a INNER JOIN b ON c SET .. an UPDATE .. FROM, and INSERT INTO t SELECT s.* a by-name column list.
+' positional ?, full-width digits in names ASCII, [file].[table] an attached schema, SET a.x = .. a
+' SET x = .., UPDATE a INNER JOIN b ON c SET .. an UPDATE .. FROM, and INSERT INTO t SELECT s.* a
+' by-name column list.
 Option Strict On
 Imports System.Collections.Generic
 Imports System.Text
@@ -67,7 +68,7 @@ Namespace Global.System.Data.OleDb
                 If t(i).Kind = "o"c AndAlso t(i).Text = "&" Then JoinText(t, i)
             Next
             Dim first As Integer = NextSig(t, -1)
-            If first >= 0 AndAlso t(first).Is_("UPDATE") Then Return UpdateJoin(t)
+            If first >= 0 AndAlso t(first).Is_("UPDATE") Then Return UpdateSet(t)
             If first >= 0 AndAlso t(first).Is_("INSERT") Then InsertStar(t, cn)
             Return Join(t, 0, t.Count)
         End Function
@@ -222,7 +223,7 @@ Namespace Global.System.Data.OleDb
 
         ' UPDATE a SET a.x = e: a qualified name on the left of an assignment is the target's own column.
         ' UPDATE a INNER JOIN b ON c SET a.x = e [WHERE w]  ->  UPDATE a SET x = e FROM b WHERE (c) [AND (w)]
-        Private Shared Function UpdateJoin(ByVal t As List(Of Tok)) As String
+        Private Shared Function UpdateSet(ByVal t As List(Of Tok)) As String
             Dim setAt As Integer = FindTop(t, "SET", 0)
             If setAt < 0 Then Return Join(t, 0, t.Count)
             Dim whereAt As Integer = FindTop(t, "WHERE", setAt)

@@ -458,10 +458,6 @@ Namespace Global.System.Data.OleDb
             SelectCommand = New OleDbCommand(selectCommandText, New OleDbConnection(selectConnectionString))
         End Sub
 
-        Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
-            SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
-        End Sub
-
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             Dim cm As OleDbCommand = TryCast(SelectCommand, OleDbCommand)
             If disposing AndAlso cm IsNot Nothing AndAlso cm.Connection IsNot Nothing AndAlso cm.Connection.State = ConnectionState.Closed Then cm.Connection.Dispose()
@@ -513,10 +509,6 @@ Namespace Global.System.Data.OleDb
 
         Public Overloads Function Add(ByVal name As String, ByVal dataType As OleDbType) As OleDbParameter
             Return Add(New OleDbParameter(name, dataType))
-        End Function
-
-        Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
-            Return Add(New OleDbParameter(name, value))
         End Function
 
         Default Public Shadows Property Item(ByVal index As Integer) As OleDbParameter
