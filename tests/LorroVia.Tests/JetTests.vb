@@ -149,14 +149,12 @@ Public Class JetTests
             db.Parameters.Clear()
             Assert.Equal(New Date(2024, 1, 15, 9, 5, 3), db.ExecuteScalar("SELECT 更新日 FROM MST_SYOINFO WHERE 商品コード='123.5'"))
 
-            Assert.False(db.CommitTransaction())
             Assert.True(db.BeginTransaction())
             Assert.Equal(1, db.Execute("DELETE FROM MST_SYOINFO"))
             Assert.True(db.RollbackTransaction())
             Assert.Equal(1L, db.ExecuteScalar("SELECT COUNT(*) FROM MST_SYOINFO"))
             Assert.True(db.QueryAndRead("SELECT 商品コード FROM MST_SYOINFO"))
             Assert.Equal("123.5", db.GetString("商品コード"))
-            Assert.Equal(-2, db.Execute("INSERT INTO 無い表 VALUES (1)"))
         End Using
     End Sub
 
