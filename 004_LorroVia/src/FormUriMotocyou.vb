@@ -406,7 +406,7 @@ Public Class FormUriMotocyou
         Dim FormKakunin As FormUriMotocyouKakunin = FormUriMotocyouKakunin.GetInstance
         FormKakunin.p_SMonth = CDate(TxtYear.Text + "/" + TxtMonth.Text + "/01")
         ' CurrentRow matches the selection because the grid selects whole rows, one at a time.
-        FormKakunin.p_kokyakuCode = GridMoto.Item(GridMoto.Columns("ClmCode").Index, Me.GridMoto.CurrentRow.Index).FormattedValue.ToString
+        FormKakunin.p_kokyakuCode = GridMoto.Item(GridMoto.Columns("clmCode").Index, Me.GridMoto.CurrentRow.Index).FormattedValue.ToString
         FormKakunin.p_kokyakuname = GridMoto.Item(GridMoto.Columns("ClmSeikyuusaki").Index, Me.GridMoto.CurrentRow.Index).FormattedValue.ToString
         ' Amounts are read back as C0-formatted text (an empty cell shows "0"), so CDec parses the
         ' displayed string.

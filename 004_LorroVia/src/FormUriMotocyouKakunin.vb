@@ -171,7 +171,7 @@ Public Class FormUriMotocyouKakunin
         'データグリッドの設定
         GridMoto.AutoGenerateColumns = False
 
-        GridMoto.Columns(GridMoto.Columns("ClmDate").Index).DataPropertyName = "日付"
+        GridMoto.Columns(GridMoto.Columns("clmDate").Index).DataPropertyName = "日付"
         GridMoto.Columns(GridMoto.Columns("ClmDenno").Index).DataPropertyName = "伝票番号"
         GridMoto.Columns(GridMoto.Columns("ClmSyubetu").Index).DataPropertyName = "明細種別"
         GridMoto.Columns(GridMoto.Columns("ClmCode").Index).DataPropertyName = "商品コード"

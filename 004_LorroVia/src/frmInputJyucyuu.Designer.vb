@@ -550,7 +550,7 @@ Partial Class frmInputJyucyuu
         Me.ClmUnitId.FillWeight = 65.0!
         Me.ClmUnitId.Frozen = True
         Me.ClmUnitId.HeaderText = "単位ID"
-        Me.ClmUnitId.Name = "ClmUnitId"
+        Me.ClmUnitId.Name = "clmUnitId"
         Me.ClmUnitId.ReadOnly = True
         Me.ClmUnitId.Visible = False
         Me.ClmUnitId.Width = 65

@@ -443,7 +443,7 @@ Public Class frmInputJyucyuu
                 gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value = ""
             ElseIf String.IsNullOrEmpty(Convert.ToString( _
                                         gridMeisai.Item(gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) _
-            OrElse PreviousValue <> Convert.ToString(gridview.Item(gridview.Columns("clmcode").Index, e.RowIndex).Value) Then
+            OrElse PreviousValue <> Convert.ToString(gridview.Item(gridview.Columns("clmCode").Index, e.RowIndex).Value) Then
                 Dim str As String = gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value.ToString
                 If Not LoadSyohin(str, e.RowIndex) Then
                     SyohinClear(e.RowIndex)

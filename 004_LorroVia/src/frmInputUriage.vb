@@ -440,7 +440,7 @@ Public Class frmInputUriage
         If dgv.Columns(e.ColumnIndex).Name = "clmCode" Then
             If gridMeisai(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
                 gridMeisai(e.ColumnIndex, e.RowIndex).Value = ""
-            ElseIf (String.IsNullOrEmpty(Convert.ToString(gridMeisai(Me.gridMeisai.Columns.Item("clmCode").Index, e.RowIndex).Value)) OrElse PreviousValue <> Convert.ToString(dgv(dgv.Columns.Item("clmcode").Index, e.RowIndex).Value)) Then
+            ElseIf (String.IsNullOrEmpty(Convert.ToString(gridMeisai(Me.gridMeisai.Columns.Item("clmCode").Index, e.RowIndex).Value)) OrElse PreviousValue <> Convert.ToString(dgv(dgv.Columns.Item("clmCode").Index, e.RowIndex).Value)) Then
                 Dim code As String = gridMeisai(e.ColumnIndex, e.RowIndex).Value.ToString
                 If Not LoadSyohin(code, e.RowIndex) Then
                     SyohinClear(e.RowIndex)

@@ -493,7 +493,7 @@ Public Class frmSelect
                 .Visible = True
 
                 listViewItemCollection = New System.Windows.Forms.ListView.ListViewItemCollection(Me.listItem)
-                listViewItemSelection = New System.Windows.Forms.ListView.SelectedIndexCollection(Me.listItem)
+                listViewItemSelection = Me.listItem.SelectedIndices
 
                 Return .Items.Count
 

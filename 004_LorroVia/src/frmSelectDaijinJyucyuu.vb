@@ -468,7 +468,7 @@ Public Class frmSelectDaijinJyucyuu
                 .Visible = True
 
                 listViewItemCollection = New ListView.ListViewItemCollection(Me.listItem)
-                listViewItemSelection = New ListView.SelectedIndexCollection(Me.listItem)
+                listViewItemSelection = Me.listItem.SelectedIndices
             End With
         Catch ex As Exception
             MessageBoxEx.Show(Me.ParentForm, ex.ToString)

@@ -466,7 +466,7 @@ Public Class frmSelectDaijinUriage
 
 
                 Me.listViewItemCollection = New ListView.ListViewItemCollection(listItem)
-                Me.listViewItemSelection = New ListView.SelectedIndexCollection(listItem)
+                Me.listViewItemSelection = listItem.SelectedIndices
 
             End With
         Catch ex As Exception
