@@ -1030,7 +1030,8 @@ Public Class frmInputJyucyuu
         End If
     End Sub
 
-    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellValidated
+    ' Runs at CellEndEdit, once the edited value is committed (Mono raises CellValidated before it).
+    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellEndEdit
         '単価、数量から金額の自動計算
         If e.ColumnIndex = gridMeisai.Columns("clmTanka").Index OrElse e.ColumnIndex = gridMeisai.Columns("clmSuryo").Index Then
 

@@ -960,7 +960,8 @@ Public Class frmInputUriage
     ''' <summary>
     ''' Amount is price times quantity, e.g. 1,200 × 3 = 3,600. Empty cells count as 0.
     ''' </summary>
-    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellValidated
+    ' Runs at CellEndEdit, once the edited value is committed (Mono raises CellValidated before it).
+    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellEndEdit
         If e.ColumnIndex = gridMeisai.Columns.Item("clmTanka").Index OrElse e.ColumnIndex = gridMeisai.Columns.Item("clmSuryo").Index Then
             Dim tanka As Decimal = Convert.ToDecimal(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmTanka").Index, e.RowIndex).Value.ToString, "0"))
             Dim suryo As Integer = Convert.ToInt32(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmSuryo").Index, e.RowIndex).Value.ToString, "0"))

@@ -473,6 +473,8 @@ Public Class frmSelect
                 .Visible = False
                 .BeginUpdate()
 
+                ' Leaves virtual mode first: a list in virtual mode refuses Items.Clear (Mono).
+                .VirtualMode = False
                 .Items.Clear()
                 .Columns.Clear()
 
