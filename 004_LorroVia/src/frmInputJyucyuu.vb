@@ -588,7 +588,7 @@ Public Class frmInputJyucyuu
 
             Try
                 Using hb As New HbOdds
-                    hb.Connect()
+                    hb.Connect(False)
                     hb.ProgressBaseForm = Me.ParentForm
                     Dim msg As String = ""
                     Dim denDate As Date
@@ -617,7 +617,7 @@ Public Class frmInputJyucyuu
             ' Validation runs again here, so the save from Form_FormClosing is checked as well.
             If InputCheck() Then
                 Using hb As New HbOdds
-                    hb.Connect()
+                    hb.Connect(False)
                     hb.ProgressBaseForm = Me.ParentForm
 
                     '伝票データ
@@ -722,7 +722,7 @@ Public Class frmInputJyucyuu
 
             Try
                 Using HBODD As New HbOdds
-                    HBODD.Connect()
+                    HBODD.Connect(False)
                     If HBODD.GetHbJyucyuuDen(info.denNo, info.tCode, info.denDate, denObj) Then
 
                         txtDenNum.Text = Convert.ToString(denObj.DenNo).PadLeft(10, "0"c)
@@ -771,6 +771,8 @@ Public Class frmInputJyucyuu
                                 .Item("備考") = denObj.DetailNote.Item(i)
                             End With
                         Next
+                        ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                        gridMeisai.RefreshEdit()
 
                         Return True
                     Else
@@ -1525,7 +1527,7 @@ Public Class frmInputJyucyuu
 
     Private Sub GetDenRireki()
         Using HBODD As New HbOdds
-            HBODD.Connect()
+            HBODD.Connect(False)
             wd.WaitString = "受注伝票履歴を取得しています"
             wd.Start()
             gDenNoBuf.Clear()

@@ -720,6 +720,8 @@ Public Class frmInputUriage
                                 .Item("備考") = cUri.DetailNote(i)
                             End With
                         Next
+                        ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                        gridMeisai.RefreshEdit()
 
                         Return True
                     Else
