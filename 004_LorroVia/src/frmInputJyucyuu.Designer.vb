@@ -579,7 +579,6 @@ Partial Class frmInputJyucyuu
         Me.BtnAdd.TabIndex = 277
         Me.BtnAdd.Text = "商品登録"
         Me.BtnAdd.UseVisualStyleBackColor = True
-        Me.BtnAdd.Visible = False
         '
         'Label1
         '

@@ -707,7 +707,6 @@ Partial Class frmInputUriage
         Me.BtnAdd.TabIndex = 278
         Me.BtnAdd.Text = "商品登録"
         Me.BtnAdd.UseVisualStyleBackColor = True
-        Me.BtnAdd.Visible = False
         '
         'Label1
         '
