@@ -294,6 +294,7 @@ Public Class HbOddsTransferTests
         uri.Columns.Add("システム日付", GetType(Date))
         uri.Rows.Add(1, 1, 0, 101, 0, 0, 1080, 500, 0, 0, 0, 0, closing)
         uri.Rows.Add(2, 1, 0, 102, 0, 0, 300, 0, 0, 0, 0, 0, closing.AddDays(1))
+        uri.Rows.Add(3, 1, 0, 103, 7, 0, 0, 0, 0, 0, 0, 0, closing)
         Dim mei As DataTable = ds.Tables.Add("t_RegiUriMei")
         For Each c As String In {"売上伝票登録番号", "行", "数量", "単価", "金額"}
             mei.Columns.Add(c, GetType(Decimal))
@@ -311,7 +312,9 @@ Public Class HbOddsTransferTests
         ' A product the host does not hold goes as a line without code (諸口), named レジ売上 when the
         ' register gives no name.
         Assert.Equal({"4901:お茶", ":レジ売上"}, slip.Items())
-        Assert.Null(ReadUriage(2, "", closing.Date.AddDays(1)))
+        ' A customer the host does not hold is sold to the register customer.
+        Assert.NotNull(ReadUriage(2, "900", closing.Date))
+        Assert.Null(ReadUriage(3, "", closing.Date.AddDays(1)))
         Dim payments As New DataTable()
         For i As Integer = 1 To 11
             payments.Columns.Add("c" & i, GetType(Object))
