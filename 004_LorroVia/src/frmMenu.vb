@@ -290,14 +290,18 @@ Public Class frmMenu
                             Call RunInputConsignUriage(Me.ParentForm, False, "", 0)
                         Case Keys.NumPad4 '受注伝票入力
                             Call RunInputConsignJyucyuu(Me.ParentForm, False, "", 0)
-                        Case Keys.NumPad5
+                        Case Keys.NumPad5 '伝票入力
+                            ShowSlipMenu()
                         Case Keys.NumPad6 '売掛元帳
                             Call RunInputConsignUriMotocyou(Me.ParentForm, False, "")
                         Case Keys.NumPad7 '買掛元帳
                             Call RunInputConsignkaiMotocyou(Me.ParentForm, "")
-                        Case Keys.NumPad8
-                        Case Keys.NumPad9
-                        Case Keys.NumPad0
+                        Case Keys.NumPad8 '入力伝票一覧
+                            ShowDenLineUpMenu()
+                        Case Keys.NumPad9 'ハンディ・レジ
+                            ShowHandyMenu()
+                        Case Keys.NumPad0 '印刷
+                            ShowPrintMenu()
                     End Select
                 Case MenuIndex.Master
                     Select Case key
@@ -315,11 +319,22 @@ Public Class frmMenu
                         Case Else
                     End Select
                 Case MenuIndex.Handy
+                    Select Case key
+                        Case Keys.NumPad1 'ハンディ送受信
+                            Call RunHandyRecvSend(Me.ParentForm)
+                        Case Keys.NumPad2 'ハンディデータ編集
+                            Call RunHandyDateEdit(Me.ParentForm)
+                        Case Keys.NumPad3 'ハンディデータ転送
+                            Call RunHandyDateTransfer(Me.ParentForm)
+                        Case Keys.NumPad4 'レジデータ取込
+                            Call RunGetPosData(Me.ParentForm)
+                    End Select
                 Case MenuIndex.Print
                     Select Case key
                         Case Keys.NumPad1 'バーコード出力
                             exec_barcode()
-                        Case Keys.NumPad2
+                        Case Keys.NumPad2 '棚番登録
+                            Call RunInputTanaNumber(Me.ParentForm)
                         Case Keys.NumPad3
                         Case Keys.NumPad4
                         Case Keys.NumPad5
@@ -336,11 +351,16 @@ Public Class frmMenu
                             Call RunInputConsignJyucyuu(Me.ParentForm, False, "", 0)
                         Case Keys.NumPad2 '売上伝票新規作成
                             Call RunInputConsignUriage(Me.ParentForm, False, "", 0)
-                        Case Keys.NumPad3
-                        Case Keys.NumPad4
-                        Case Keys.NumPad5
-                        Case Keys.NumPad6
-                        Case Keys.NumPad7
+                        Case Keys.NumPad3 '発注伝票入力
+                            Call RunInputConsignHatcyuu(Me.ParentForm)
+                        Case Keys.NumPad4 '仕入伝票入力
+                            Call RunInputConsignShiire(Me.ParentForm)
+                        Case Keys.NumPad5 '委託伝票入力
+                            Call RunInputConsignSlip(Me.ParentForm)
+                        Case Keys.NumPad6 '大臣発注伝票
+                            Call RunInputDaijinHatcyuu(Me.ParentForm)
+                        Case Keys.NumPad7 '大臣仕入伝票
+                            Call RunInputDaijinShiire(Me.ParentForm)
                         Case Keys.NumPad8
                         Case Keys.NumPad9
                         Case Keys.NumPad0
@@ -362,7 +382,7 @@ Public Class frmMenu
                         Case Keys.NumPad4
                             Call RunInputConsignUriageMeiList(Me.ParentForm)
                         Case Keys.NumPad5
-
+                            Call RunInputConsignSlipList(Me.ParentForm)
                         Case Keys.NumPad6
                             Call RunInputConsignHatcyuuList(Me.ParentForm)
                         Case Keys.NumPad7
@@ -372,6 +392,7 @@ Public Class frmMenu
                         Case Keys.NumPad9
                             Call RunInputConsignShiireMeiList(Me.ParentForm)
                         Case Keys.NumPad0
+                            Call RunInputConsignSlipMeiList(Me.ParentForm)
                     End Select
             End Select
         Catch ex As Exception
@@ -390,14 +411,14 @@ Public Class frmMenu
         btnMenu2.Text = "　２. マスタメンテナンス"
         btnMenu3.Text = "　３. 売上伝票入力"
         btnMenu4.Text = "  ４. 受注伝票入力"
-        btnMenu5.Text = ""
+        btnMenu5.Text = "  ５. 伝票入力"
         btnMenu6.Text = "  ６. 売掛元帳"
         ' Button 7 has an empty label but keeps a status message. Its screen is still reachable
         ' through NumPad7.
         btnMenu7.Text = ""
-        btnMenu8.Text = ""
-        btnMenu9.Text = ""
-        btnMenu10.Text = ""
+        btnMenu8.Text = "  ８. 入力伝票一覧"
+        btnMenu9.Text = "  ９. ハンディ・レジ"
+        btnMenu10.Text = "  ０. 印刷"
         btnMenu1.StatusMessage = "着信履歴確認画面を開きます。"
         btnMenu2.StatusMessage = "マスタメンテナンスメニューを開きます。"
         btnMenu3.StatusMessage = "各種伝票入力メニューを開きます。"
@@ -421,11 +442,11 @@ Public Class frmMenu
         lblTitle.Text = "伝票入力"
         btnMenu1.Text = "  １．受注伝票入力"
         btnMenu2.Text = "  ２. 売上伝票入力"
-        btnMenu3.Text = ""
-        btnMenu4.Text = ""
-        btnMenu5.Text = ""
-        btnMenu6.Text = ""
-        btnMenu7.Text = ""
+        btnMenu3.Text = "  ３. 発注伝票入力"
+        btnMenu4.Text = "  ４. 仕入伝票入力"
+        btnMenu5.Text = "  ５. 委託伝票入力"
+        btnMenu6.Text = "  ６. 大臣発注伝票"
+        btnMenu7.Text = "  ７. 大臣仕入伝票"
         btnMenu8.Text = ""
         btnMenu9.Text = ""
         btnMenu10.Text = ""
@@ -446,15 +467,57 @@ Public Class frmMenu
         btnMenu2.Text = "　２. 受注伝票明細一覧 "
         btnMenu3.Text = "　３. 売上伝票一覧 "
         btnMenu4.Text = "　４. 売上伝票明細一覧 "
-        ' Two spaces count as non-empty text, so button 5 stays enabled here even though no action
-        ' is assigned to NumPad5.
-        btnMenu5.Text = "  "
+        btnMenu5.Text = "　５. 委託伝票一覧 "
         btnMenu6.Text = "　６. 発注伝票一覧 "
         btnMenu7.Text = "　７. 発注伝票明細一覧 "
         btnMenu8.Text = "　８. 仕入伝票一覧 "
         btnMenu9.Text = "　９. 仕入伝票明細一覧 "
-        btnMenu10.Text = ""
+        btnMenu10.Text = "　０. 委託伝票明細一覧 "
         btnMenu1.StatusMessage = "入力した伝票一覧を表示します。"
+
+        ButtonF12.Text = "戻 る(&B)"
+
+        For i As Integer = 0 To MenuButtons.Length - 1
+            MenuButtons(i).Enabled = Not String.IsNullOrEmpty(MenuButtons(i).Text)
+        Next
+    End Sub
+
+    'ハンディ・レジ
+    Private Sub ShowHandyMenu()
+        PresetMenu = MenuIndex.Handy
+        lblTitle.Text = "ハンディ・レジ"
+        btnMenu1.Text = "  １. ハンディ送受信"
+        btnMenu2.Text = "  ２. ハンディデータ編集"
+        btnMenu3.Text = "  ３. ハンディデータ転送"
+        btnMenu4.Text = "  ４. レジデータ取込"
+        btnMenu5.Text = ""
+        btnMenu6.Text = ""
+        btnMenu7.Text = ""
+        btnMenu8.Text = ""
+        btnMenu9.Text = ""
+        btnMenu10.Text = ""
+
+        ButtonF12.Text = "戻 る(&B)"
+
+        For i As Integer = 0 To MenuButtons.Length - 1
+            MenuButtons(i).Enabled = Not String.IsNullOrEmpty(MenuButtons(i).Text)
+        Next
+    End Sub
+
+    '印刷
+    Private Sub ShowPrintMenu()
+        PresetMenu = MenuIndex.Print
+        lblTitle.Text = "印刷"
+        btnMenu1.Text = "  １. バーコード出力"
+        btnMenu2.Text = "  ２. 棚番登録"
+        btnMenu3.Text = ""
+        btnMenu4.Text = ""
+        btnMenu5.Text = ""
+        btnMenu6.Text = ""
+        btnMenu7.Text = ""
+        btnMenu8.Text = ""
+        btnMenu9.Text = ""
+        btnMenu10.Text = ""
 
         ButtonF12.Text = "戻 る(&B)"
 
@@ -484,6 +547,7 @@ Public Class frmMenu
 
     'バーコード出力
     Private Sub exec_barcode()
+        Call RunBarcodePrint(Me.ParentForm)
     End Sub
 
 
