@@ -1,5 +1,7 @@
 Imports Common
 Imports Report
+Imports System.Drawing
+Imports DataDynamics.ActiveReports
 
 ''' <summary>
 ''' The reports of 003 run through RptPrint as the program hands them a table: the preview opens on the
@@ -89,9 +91,54 @@ Public Class ReportTests
         For n As Integer = 0 To pages.Count - 2
             Assert.Equal(2, pages(n).Where(Function(s) s = "********").Count())
         Next
-        Assert.Contains("18000", pages.Last())
+        Assert.Contains("18,000", pages.Last())
         Assert.Contains("120", pages.Last())
         Assert.Contains("Page " & pages.Count & " of " & pages.Count, pages.Last())
+    End Sub
+
+    ''' <summary>
+    ''' The lists whose layout comes from their .resx: over rows with a value in each field they bind,
+    ''' every text control shown has a size, stays on the page and overlaps no other one.
+    ''' </summary>
+    <Fact>
+    Public Sub ListLayoutsKeepTheirTextsApart()
+        SettingsHb.Setting().HbSyoLimitKomoku("商品名１") = "商品名"
+        For Each info As RptPrint.PrintInfo In {RptPrint.PrintInfo.HtUriage, RptPrint.PrintInfo.HtShiire, RptPrint.PrintInfo.HtFurikae,
+                                                RptPrint.PrintInfo.HtTana, RptPrint.PrintInfo.HtItaku, RptPrint.PrintInfo.ItakuNouhinList,
+                                                RptPrint.PrintInfo.ItakuMeiList, RptPrint.PrintInfo.TanaNoList}
+            Dim rp As New RptPrint(info, True)
+            Dim table As New DataTable()
+            For Each s As Section In rp.PrintObj.Sections
+                Dim fields As IEnumerable(Of String) = s.Controls.Cast(Of ARControl)().Select(Function(c) c.DataField)
+                If TypeOf s Is GroupHeader Then fields = fields.Concat({DirectCast(s, GroupHeader).DataField})
+                For Each f As String In fields
+                    If f <> "" AndAlso Not f.StartsWith("=") AndAlso Not table.Columns.Contains(f) Then table.Columns.Add(f)
+                Next
+            Next
+            For n As Integer = 1 To 2
+                table.Rows.Add(Enumerable.Repeat(CObj(CStr(n)), table.Columns.Count).ToArray())
+            Next
+            rp.DataTableSource = table
+            Assert.True(PrintPreview(rp))
+
+            Dim page As DataDynamics.ActiveReports.Document.Page = Assert.Single(rp.PrintObj.Document.Pages)
+            Dim boxes As New Dictionary(Of String, RectangleF)
+            For Each pl As Placement In page.Placements
+                For i As Integer = 0 To pl.Section.Controls.Count - 1
+                    Dim c As ARControl = pl.Section.Controls(i)
+                    If Not pl.Visibles(i) OrElse Not TypeOf c Is TextControl Then Continue For
+                    Dim r As New RectangleF(pl.X + c.Left, pl.Y + c.Top, c.Width, c.Height)
+                    Dim where As String = info.ToString() & " " & pl.Section.Name & "(" & pl.Y & ")." & c.Name
+                    Assert.True(r.Width > 0 AndAlso r.Height > 0, where & " has no size")
+                    Assert.True(r.Right <= page.Width AndAlso r.Bottom <= page.Height, where & " runs off the page")
+                    For Each other As KeyValuePair(Of String, RectangleF) In boxes
+                        Dim both As RectangleF = RectangleF.Intersect(r, other.Value)
+                        Assert.False(both.Width > 0.001 AndAlso both.Height > 0.001, where & " overlaps " & other.Key)
+                    Next
+                    boxes.Add(where, r)
+                Next
+            Next
+        Next
     End Sub
 
     <Fact>
