@@ -469,6 +469,22 @@ Public Class frmMain
         Dim frmTest As New FormTest
         frmTest.Show()
 
+        'CTI装置のシリアルポート（設定のポート名・ボーレート）
+        If Not String.IsNullOrEmpty(SettingsMain.Setting().PortNo) Then
+            Try
+                SerialPort.PortName = SettingsMain.Setting().PortNo
+                If SettingsMain.Setting().BaudRate > 0 Then SerialPort.BaudRate = SettingsMain.Setting().BaudRate
+                SerialPort.Open()
+                ' Mono never raises DataReceived: a timer on this thread hands the waiting bytes to its handler.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    Dim poll As New System.Windows.Forms.Timer(Me.components) With {.Interval = 100, .Enabled = True}
+                    AddHandler poll.Tick, Sub() If SerialPort.IsOpen AndAlso SerialPort.BytesToRead > 0 Then SerialPort_DataReceived(SerialPort, Nothing)
+                End If
+            Catch ex As Exception
+                CommonUtil.Err_Write("FormMain", ex.Message, SettingsMain.Setting().PortNo, "")
+            End Try
+        End If
+
     End Sub
 
     '''=========================================================================
