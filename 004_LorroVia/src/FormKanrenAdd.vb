@@ -82,8 +82,9 @@ Public Class FormKanrenAdd
         '上下のマージンはHeaderのPaddingの値とする
         indexRect.Inflate(e.InheritedRowStyle.Padding.Left, e.InheritedRowStyle.Padding.Top)
         '行番号を描く
+        ' Mono leaves the inherited row font empty; the grid's own font stands in.
         TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), _
-            e.InheritedRowStyle.Font, indexRect, _
+            If(e.InheritedRowStyle.Font, dgv.Font), indexRect, _
             e.InheritedRowStyle.ForeColor, _
             TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
     End Sub

@@ -60,7 +60,8 @@ Public Class FormKanrenEdit
                 e.RowBounds.Height)
             rect.Inflate(e.InheritedRowStyle.Padding.Left, _
                 e.InheritedRowStyle.Padding.Top)
-            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, _
+            ' Mono leaves the inherited row font empty; the grid's own font stands in.
+            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), If(e.InheritedRowStyle.Font, dgv.Font), _
                 rect, e.InheritedRowStyle.ForeColor, _
                 TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
         End If

@@ -21,7 +21,9 @@ Public Class FormKanrenSelect
         m_cid = cid
     End Sub
     Public Sub FormkanrenAddClosed(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.Close()
+        ' This dialog is still disabled by the add dialog here, and Mono ignores Close on a disabled
+        ' form; a dialog result closes it all the same.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click

@@ -105,8 +105,9 @@ Public Class FormRireki
         Dim p As Integer = e.InheritedRowStyle.Padding.Top
         Dim p2 As Integer = e.InheritedRowStyle.Padding.Left
         headerBounds.Inflate(p2, p)
+        ' Mono leaves the inherited row font empty; the grid's own font stands in.
         TextRenderer.DrawText(e.Graphics, _
-            (e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, _
+            (e.RowIndex + 1).ToString(), If(e.InheritedRowStyle.Font, dgv.Font), _
             headerBounds, e.InheritedRowStyle.ForeColor, _
             TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
     End Sub
