@@ -171,6 +171,8 @@ Public Class FormCustomerInfo
         If Not (IsNumeric(gChakusinNumber)) Then
             '不明着信なら関連付け追加ボタンを無効にする
             Me.BtnKanrenAdd.Enabled = False
+        Else
+            Me.BtnKanrenAdd.Enabled = True
         End If
 
         If Not Me.m_CallByRireki Then
@@ -270,6 +272,11 @@ Public Class FormCustomerInfo
         TxtComment1.Text = ""
         TxtComment2.Text = ""
         TxtComment3.Text = ""
+        ' The unregistered layout below disables the memos, and a line's card is shown again for the
+        ' line's next call.
+        TxtComment1.Enabled = True
+        TxtComment2.Enabled = True
+        TxtComment3.Enabled = True
 
         ' Defaults cover fields that the master lookup or GetHenkanInfo do not fill.
         Tokuisaki_Clr(tDat)

@@ -144,14 +144,6 @@ Public Class CallerIdTests
         Assert.Equal("000101", Ctl(Of TextBox)(Card(0), "TxtCode").Text)
     End Sub
 
-    ' A withheld number (P) rings the line as 非通知, which no master holds.
-    <Fact>
-    Public Sub WithheldNumberFrameRingsAsUnknown()
-        Receive(MainForm(), Frame("1"c, 2, "P"))
-
-        Assert.Equal("着信|非通知|不明", LineText(2))
-    End Sub
-
     ' Job 30: FormTest's ring, pick-up and hang-up buttons of line 1.
     <Fact>
     Public Sub FormTestRingsPicksUpAndHangsUp()
@@ -306,6 +298,26 @@ Public Class CallerIdTests
         Assert.Equal(ColorTranslator.ToWin32(Color.Orange), Convert.ToInt32(link("Color")))
         Assert.Equal(4, Convert.ToInt32(link("Level")))
         Assert.Equal("月末締め", link("comment1"))
+    End Sub
+
+    ' A line keeps its card for the next call: a withheld caller's card, with no link to keep memos
+    ' in and no number to link, is shown for a known caller with its memos and linking open again.
+    <Fact>
+    Public Sub LinesCard_OpensItsMemosAndLinkingAgainForAKnownCaller()
+        Receive(MainForm(), Frame("1"c, 1, "P"))
+        Assert.Equal("着信|非通知|不明", LineText(1))
+        lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
+        Dim info As FormCustomerInfo = Card(0)
+        Assert.False(Ctl(Of TextBox)(info, "TxtComment1").Enabled)
+        Assert.False(Ctl(Of Button)(info, "BtnKanrenAdd").Enabled)
+        lineStatus.DoAnything(TORLETROMsg.EV_DISCONNECT, 0, "")
+
+        Ring(0, CustomerTel)
+        lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
+
+        Assert.Same(info, Card(0))
+        Assert.Equal("山田商店", Ctl(Of TextBox)(info, "TxtCustmerName1").Text)
+        Assert.True({"TxtComment1", "TxtComment2", "TxtComment3", "BtnKanrenAdd"}.All(Function(n) Ctl(Of Control)(info, n).Enabled))
     End Sub
 
     ' A number linked to several records: 次 walks to the next one.
