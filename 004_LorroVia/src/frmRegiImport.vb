@@ -430,7 +430,8 @@ Public Class frmRegiImport
                                                     "一覧をファイルで表示します", "未登録データ", _
                                                     MessageBoxButtons.OK, MessageBoxIcon.Warning, _
                                                     MessageBoxDefaultButton.Button1)
-                                    Process.Start(SettingsMain.Setting.TempFolder & "未登録商品.txt")
+                                    ' Mono opens no document through Process.Start(file): on Unix xdg-open shows it.
+                                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (SettingsMain.Setting.TempFolder & "未登録商品.txt").Replace("\", "/") & """") Else Process.Start(SettingsMain.Setting.TempFolder & "未登録商品.txt")
                                     MenuUtils.StatusToolStrip("未登録データは販売大臣でマスタ情報を追加して下さい。", False, Me.ParentForm, False)
                                     If MessageBoxEx.Show(Me, "※未登録データが見つかりました。" + ControlChars.CrLf + ControlChars.CrLf + _
                                                 "このまま処理を続行してもデータの書込は行いますが、" + ControlChars.CrLf + _
