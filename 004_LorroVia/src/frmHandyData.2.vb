@@ -119,7 +119,7 @@ Partial Public Class frmHandyData
         ' designer column name that is not found returns Nothing and throws here.
         Me.gridUri.Columns(Me.gridUri.Columns("clmUriId").Index).DataPropertyName = "ID"
         Me.gridUri.Columns(Me.gridUri.Columns("clmUriInputDate").Index).DataPropertyName = "入力日付"
-        Me.gridUri.Columns(Me.gridUri.Columns("clmUriTerminalID").Index).DataPropertyName = "端末ID"
+        Me.gridUri.Columns(Me.gridUri.Columns("clmUriTerminalId").Index).DataPropertyName = "端末ID"
         Me.gridUri.Columns(Me.gridUri.Columns("clmUriDenNo").Index).DataPropertyName = "伝票番号"
         Me.gridUri.Columns(Me.gridUri.Columns("clmUriDenDate").Index).DataPropertyName = "日付"
         Me.gridUri.Columns(Me.gridUri.Columns("clmUriTantoCode").Index).DataPropertyName = "担当者コード"
@@ -152,7 +152,7 @@ Partial Public Class frmHandyData
         Me.gridShi.Columns(Me.gridShi.Columns("clmShiId").Index).DataPropertyName = "ID"
         Me.gridShi.Columns(Me.gridShi.Columns("clmShiDenNo").Index).DataPropertyName = "伝票番号"
         Me.gridShi.Columns(Me.gridShi.Columns("clmShiInputDate").Index).DataPropertyName = "入力日付"
-        Me.gridShi.Columns(Me.gridShi.Columns("clmShiTerminalID").Index).DataPropertyName = "端末ID"
+        Me.gridShi.Columns(Me.gridShi.Columns("clmShiTerminalId").Index).DataPropertyName = "端末ID"
         Me.gridShi.Columns(Me.gridShi.Columns("clmShiDenDate").Index).DataPropertyName = "日付"
         Me.gridShi.Columns(Me.gridShi.Columns("clmShiTantoCode").Index).DataPropertyName = "担当者コード"
         Me.gridShi.Columns(Me.gridShi.Columns("clmShiTantoNm").Index).DataPropertyName = "担当者名"
@@ -173,7 +173,7 @@ Partial Public Class frmHandyData
         Me.gridFuri.AutoGenerateColumns = False
         Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriId").Index).DataPropertyName = "ID"
         Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriInputDate").Index).DataPropertyName = "入力日付"
-        Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriTerminalID").Index).DataPropertyName = "端末ID"
+        Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriTerminalId").Index).DataPropertyName = "端末ID"
         Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriDenDate").Index).DataPropertyName = "日付"
         Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriTantoCode").Index).DataPropertyName = "担当者コード"
         Me.gridFuri.Columns(Me.gridFuri.Columns("clmFuriTantoNm").Index).DataPropertyName = "担当者名"
@@ -192,7 +192,7 @@ Partial Public Class frmHandyData
         Me.gridTana.AutoGenerateColumns = False
         Me.gridTana.Columns(Me.gridTana.Columns("clmTanaId").Index).DataPropertyName = "ID"
         Me.gridTana.Columns(Me.gridTana.Columns("clmTanaInputDate").Index).DataPropertyName = "入力日付"
-        Me.gridTana.Columns(Me.gridTana.Columns("clmTanaTerminalID").Index).DataPropertyName = "端末ID"
+        Me.gridTana.Columns(Me.gridTana.Columns("clmTanaTerminalId").Index).DataPropertyName = "端末ID"
         Me.gridTana.Columns(Me.gridTana.Columns("clmTanaDenDate").Index).DataPropertyName = "日付"
         Me.gridTana.Columns(Me.gridTana.Columns("clmTanaTantoCode").Index).DataPropertyName = "担当者コード"
         Me.gridTana.Columns(Me.gridTana.Columns("clmTanaTantoNm").Index).DataPropertyName = "担当者名"
@@ -209,7 +209,7 @@ Partial Public Class frmHandyData
         Me.gridItaku.AutoGenerateColumns = False
         Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuId").Index).DataPropertyName = "ID"
         Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuInputDate").Index).DataPropertyName = "入力日付"
-        Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuTerminalID").Index).DataPropertyName = "端末ID"
+        Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuTerminalId").Index).DataPropertyName = "端末ID"
         Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuDenDate").Index).DataPropertyName = "日付"
         Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuTantoCode").Index).DataPropertyName = "担当者コード"
         Me.gridItaku.Columns(Me.gridItaku.Columns("clmItakuTantoNm").Index).DataPropertyName = "担当者名"

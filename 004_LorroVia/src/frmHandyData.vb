@@ -76,11 +76,8 @@ Partial Public Class frmHandyData
     Private FinishedFlg As Boolean
     ''' <summary>グリッド群</summary>
     Private dgv As DataGridView()
-    ''' <summary>
-    ''' ds has no initializer and stays Nothing until it is assigned, so any use before that throws
-    ''' NullReferenceException.
-    ''' </summary>
-    Private ds As DataSet
+    ''' <summary>各タブのハンディデータ（タブ種別名のテーブル）</summary>
+    Private ds As New DataSet
 
 #End Region
 
