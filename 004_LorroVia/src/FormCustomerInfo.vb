@@ -720,8 +720,9 @@ Public Class FormCustomerInfo
         ' UrlEncode uses UTF-8 by default, matching ie=UTF-8, and turns spaces into "+".
         strURL = strURL & HttpUtility.UrlEncode(Address) & "&lr=lang_ja&um=1&ie=UTF-8&sa=N&tab=wl&z=15"
 
-        ' Starting a URL opens it in the default browser.
-        Process.Start(strURL)
+        ' Starting a URL opens it in the default browser. Mono opens no URL through Process.Start(url):
+        ' on Unix xdg-open does.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & strURL & """") Else Process.Start(strURL)
 
     End Sub
 

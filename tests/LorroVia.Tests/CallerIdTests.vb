@@ -377,6 +377,36 @@ Public Class CallerIdTests
         Assert.Equal(0, Table("SELECT * FROM T_変換").Rows.Count)
     End Sub
 
+    ' Job 38: double-clicking the address opens its map in the browser (here a stand-in xdg-open
+    ' that writes down what it is given).
+    <Fact>
+    Public Sub Address_OpensItsMap()
+        Dim bin As String = Path.Combine(folder, "bin")
+        Directory.CreateDirectory(bin)
+        Dim opened As String = Path.Combine(folder, "opened.txt")
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & "'" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim savedPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & savedPath)
+        Try
+            Ring(0, CustomerTel)
+            lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
+
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl(Of TextBox)(Card(0), "TxtAddr1"), New Object() {EventArgs.Empty})
+
+            Dim waited As Integer = 0
+            While Not File.Exists(opened) AndAlso waited < 50
+                Threading.Thread.Sleep(100)
+                waited += 1
+            End While
+            Dim url As String = File.ReadAllText(opened).Trim()
+            Assert.StartsWith("http://maps.google.co.jp/maps?hl=ja&q=", url)
+            Assert.Contains("q=東京都千代田区1-1&", Uri.UnescapeDataString(url))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", savedPath)
+        End Try
+    End Sub
+
     ' Job 40: the history of one day, the day before, and a range.
     <Fact>
     Public Sub History_ListsCallsByDayAndRange()
