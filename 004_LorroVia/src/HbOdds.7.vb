@@ -244,9 +244,8 @@ Partial Public Class HbOdds
             Try
                 Dim sho As HBSHOLib.Shohin = HbObj.Sho
                 For Each dr As DataRow In dt.Rows
-                    ' The code is converted to an integer for the existence check, so a
-                    ' non-numeric product code raises and the function returns False.
-                    Dim blnExists = ExistShohinData(Convert.ToInt32(dr("商品コード")))
+                    ' A product the host holds under this code is rewritten; any other code is added.
+                    Dim blnExists = ExistShohinData(Convert.ToString(dr("商品コード")))
                     If Not blnExists Then sho.ClearBuffer()
                     sho.strCode = Convert.ToString(dr("商品コード"))
                     sho.strNm1 = Convert.ToString(dr("商品名"))
