@@ -16,7 +16,7 @@ Public Class SettingsHbUser
     ''' 読込時のパスワード復号化済み
     ''' </summary>
     ''' <remarks></remarks>
-    <NonSerialized()> _
+    <Xml.Serialization.XmlIgnore()> _
     Public HbLoginDecryptPassword As String = ""
 #End Region
 

@@ -464,7 +464,7 @@ Public Class StartProgram
                     ' Keeps the last DataDelDate backups in name order; oldest-first holds only if
                     ' the file names sort by date. E.g. 10 files with DataDelDate 7 deletes
                     ' indexes 0 to 2. Any error here is ignored.
-                    Dim ff As String() = Directory.GetFiles(SettingsMain.Setting.BkFolder, "_*.Zip", SearchOption.TopDirectoryOnly)
+                    Dim ff As String() = Directory.GetFiles(SettingsMain.Setting.BkFolder, "_*", SearchOption.TopDirectoryOnly).Where(Function(f) f.EndsWith(".Zip", StringComparison.OrdinalIgnoreCase)).ToArray()
 
                     If ff.Length > SettingsMain.Setting.DataDelDate Then
                         Array.Sort(ff)
