@@ -78,6 +78,12 @@ Public Class StartupTests
     End Function
 
     Private Shared Sub RunMain(ByVal dialogs As Dialogs)
+        ' The single-instance mutex of an earlier start in this process is closed first, as the
+        ' end of that process would.
+        GC.Collect()
+        Dim finalizers As New Threading.Thread(AddressOf GC.WaitForPendingFinalizers)
+        finalizers.Start()
+        finalizers.Join(3000)
         Using dialogs
             StartProgram.Main(New String() {})
             dialogs.AssertDone()
@@ -89,12 +95,13 @@ Public Class StartupTests
     ''' each empty database is copied, the host's data is new to it, the version is picked and the
     ''' links are made again without clearing the data.
     ''' </summary>
-    Private Shared Function FirstStartSteps() As Dialogs
-        Return New Dialogs().
-            Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").
+    Private Shared Function FirstStartSteps(ByVal dialogs As Dialogs, Optional ByVal login As Action(Of Form) = Nothing) As Dialogs
+        dialogs.Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK")
+        If login IsNot Nothing Then dialogs.Act("販売大臣ログイン情報入力", login)
+        Return dialogs.
             Click("情報", "OK").
             Act("販売大臣のバージョンを選択して下さい", Sub(f)
-                                                    CType(f.Controls.Find("listDaijinVer", True)(0), ListBox).SelectedItem = HostSetup.VersionKey
+                                                    Dialogs.Find(Of ListBox)(f, "listDaijinVer").SelectedItem = HostSetup.VersionKey
                                                     Dialogs.Press(f, "btnOK")
                                                 End Sub).
             Click("確認", "Yes").
@@ -115,7 +122,7 @@ Public Class StartupTests
         RunMain(New Dialogs().
                 Click("設定ファイル読込エラー", "OK").
                 Act("環境設定", Sub(f)
-                                  f.Controls.Find("txtDbFolder", True)(0).Text = root & "MyData"
+                                  Dialogs.Find(Of TextBox)(f, "txtDbFolder").Text = root & "MyData"
                                   Dialogs.Press(f, "btnOK")
                               End Sub))
 
@@ -130,7 +137,7 @@ Public Class StartupTests
     <Fact>
     Public Sub StartCopiesTheDatabasesAndTakesInTheHost()
         SaveSettings()
-        Dim dialogs As Dialogs = FirstStartSteps()
+        Dim dialogs As Dialogs = FirstStartSteps(New Dialogs())
         CloseMain(dialogs, "No")
         RunMain(dialogs)
 
@@ -148,6 +155,199 @@ Public Class StartupTests
         Assert.Equal("001", HbInfo.DataCode)
         Assert.Equal("HB0001_001", HbInfo.HbDatabaseName)
         Assert.Equal(Environment.UserName, HbInfo.UserName)
+    End Sub
+
+    ''' <summary>
+    ''' A start through to the main window with the databases, the links and the host settings made;
+    ''' the window is closed without a backup.
+    ''' </summary>
+    Private Sub FirstStart()
+        SaveSettings()
+        Dim dialogs As Dialogs = FirstStartSteps(New Dialogs())
+        CloseMain(dialogs, "No")
+        RunMain(dialogs)
+    End Sub
+
+    ''' <summary>The running main window, for steps that act on it.</summary>
+    Private Shared Function Main() As frmMain
+        Return Application.OpenForms.OfType(Of frmMain)().Single()
+    End Function
+
+    ''' <summary>A member the designer keeps Friend (a menu item, a label), read by its name.</summary>
+    Private Shared Function Member(Of T)(ByVal f As Object, ByVal name As String) As T
+        Return CType(f.GetType().GetField("_" & name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), T)
+    End Function
+
+    ' Job 2: Ctrl+Shift at the start asks to delete every settings file; Yes deletes the six.
+    <Fact>
+    Public Sub DeleteSettingsRemovesEverySettingsFile()
+        FirstStart()
+        SettingsHbUser.Save()
+        Assert.True(Exists(Of SettingsHbUser)() AndAlso Exists(Of HbLastSelectData)())
+
+        Using dialogs As Dialogs = New Dialogs().Click("確認", "Yes")
+            GetType(StartProgram).GetMethod("DeleteSettings", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+            dialogs.AssertDone()
+        End Using
+
+        Assert.False(Exists(Of SettingsMain)() OrElse Exists(Of SettingsHbVer)() OrElse Exists(Of SettingsHb)() OrElse
+                     Exists(Of HbMstLastDate)() OrElse Exists(Of HbLastSelectData)() OrElse Exists(Of SettingsHbUser)())
+    End Sub
+
+    ' Job 4: the login asked for at the start (InputUser) is given to the host.
+    <Fact>
+    Public Sub StartLogsInWithTheUserTyped()
+        SettingsMain.Setting().HbLogin = SettingsMain.LoginProcess.InputUser
+        SaveSettings()
+        Dim dialogs As Dialogs = FirstStartSteps(New Dialogs(), Sub(f)
+                                                                  Dialogs.Find(Of TextBox)(f, "txtUserName").Text = "admin"
+                                                                  Dialogs.Find(Of TextBox)(f, "txtPassword").Text = "admin"
+                                                                  Dialogs.Press(f, "btnOk")
+                                                              End Sub)
+        CloseMain(dialogs, "No")
+        RunMain(dialogs)
+
+        Assert.Equal("admin", HbInfo.UserName)
+    End Sub
+
+    ' A wrong password typed at the start is refused by the host and the start ends there.
+    <Fact>
+    Public Sub WrongPasswordEndsTheStart()
+        SettingsMain.Setting().HbLogin = SettingsMain.LoginProcess.InputUser
+        SaveSettings()
+        RunMain(New Dialogs().
+                Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").
+                Act("販売大臣ログイン情報入力", Sub(f)
+                                               Dialogs.Find(Of TextBox)(f, "txtUserName").Text = "admin"
+                                               Dialogs.Find(Of TextBox)(f, "txtPassword").Text = "wrong"
+                                               Dialogs.Press(f, "btnOk")
+                                           End Sub).
+                Click("接続エラー", "No").
+                Click("認証エラー", "OK"))
+
+        Assert.False(Exists(Of HbLastSelectData)())
+    End Sub
+
+    ' Job 6: a later start makes the folders, keeps the newest backups and deletes the log of the
+    ' day three years ago.
+    <Fact>
+    Public Sub StartPrunesOldBackupsAndLogs()
+        FirstStart()
+        SettingsMain.Setting().DataDelDate = 2
+        SettingsMain.Setting().SendToRecycle = FileIO.RecycleOption.DeletePermanently
+        SettingsMain.Save()
+        Directory.Delete(root & "HT", True)
+        For Each name As String In {"_DB20200101_000000.zip", "_DB20210101_000000.ZIP", "_DB20220101_000000.zip", "keep.zip"}
+            File.WriteAllText(root & "Bk\" & name, "")
+        Next
+        Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
+            db.Execute("INSERT INTO TBL_LOG(日付, 操作) VALUES(#" & Today.AddYears(-3) & "#, 'a')")
+            db.Execute("INSERT INTO TBL_LOG(日付, 操作) VALUES(#" & Today.AddYears(-3).AddDays(-1) & "#, 'b')")
+        End Using
+
+        Dim dialogs As New Dialogs()
+        CloseMain(dialogs, "No")
+        RunMain(dialogs)
+
+        Assert.Equal({"_DB20210101_000000.ZIP", "_DB20220101_000000.zip", "keep.zip"},
+                     Directory.GetFiles(root & "Bk").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray())
+        Assert.Equal("b", Scalar("SELECT 操作 FROM TBL_LOG WHERE 操作 IN ('a', 'b')"))
+        Assert.True(Directory.Exists(SettingsMain.Setting().HtBkFolder))
+    End Sub
+
+    ' Job 7: the main window fetches the masters the host changed and reports it on the status bar.
+    <Fact>
+    Public Sub MainWindowFetchesChangedMasters()
+        FirstStart()
+        Dim host As HBODDSLib.Application = New HBODDSLib.ApplicationClass()
+        host.lUseCurrentUserLogin = 1
+        host.SetCurrentData(dataPath)
+        Dim sho As HBSHOLib.Shohin = host.Sho
+        sho.ClearBuffer()
+        sho.strCode = "000123"
+        sho.strNm1 = "りんご"
+        sho.AddNew()
+
+        Dim status As String = Nothing
+        RunMain(New Dialogs().
+                Act("通信事務次官テスト", Sub(f)
+                                           status = Main().StatusMessage
+                                           Main().AppClose()
+                                       End Sub).
+                Click("確認", "No"))
+
+        Assert.Equal("りんご", Scalar("SELECT 名称1 FROM MST_SYOHIN WHERE 商品コード='000123'"))
+        Assert.Equal("取込処理が終了しました。", status)
+    End Sub
+
+    ' Jobs 8 and 9: the main window goes to the tray with the line windows open, and the tray's
+    ' menu brings it back with the main menu inside it.
+    <Fact>
+    Public Sub MainWindowGoesToTheTrayAndComesBack()
+        FirstStart()
+        Dim hidden, shownAgain As Boolean
+        Dim menuState As FormWindowState
+        RunMain(New Dialogs().
+                Act("通信事務次官テスト", Sub(f)
+                                           hidden = Not Main().Visible AndAlso Application.OpenForms.OfType(Of FormLineStatus)().Any()
+                                           Member(Of ToolStripMenuItem)(Main(), "MenuItemMainMenuView").PerformClick()
+                                           shownAgain = Main().Visible
+                                           menuState = frmMenu.GetInstance().WindowState
+                                           Main().AppClose()
+                                       End Sub).
+                Click("確認", "No"))
+
+        Assert.True(hidden)
+        Assert.True(shownAgain)
+        Assert.Equal(FormWindowState.Maximized, menuState)
+    End Sub
+
+    ' Job 10: leaving with Yes compacts the databases and zips them into the backup folder.
+    <Fact>
+    Public Sub ExitWithBackupZipsTheDatabases()
+        FirstStart()
+        Dim dialogs As New Dialogs()
+        CloseMain(dialogs, "Yes")
+        RunMain(dialogs)
+
+        Dim zip As String = Directory.GetFiles(root & "Bk", "_DB*").Single()
+        Using z As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zip)
+            Assert.Equal({"DATA.dat", "LINK.dat", "LOG.dat", "MST.dat", "TMP.dat"}, z.EntryFileNames.OrderBy(Function(n) n).ToArray())
+        End Using
+    End Sub
+
+    ' Jobs 12 and 13: the version box shows the host's company; the operator change takes a code
+    ' of the host's staff and shows the name on the status bar.
+    <Fact>
+    Public Sub VersionBoxAndOperatorChange()
+        Dim company As New CompanyDb(dataPath)
+        company.Exec("UPDATE SYSKAN SET SMC = @p0", "テスト商店")
+        company.Exec("INSERT INTO TANTOU(CODE, NAME, DATETIME2) VALUES(7, '佐藤', @p0)", Now)
+        FirstStart()
+
+        Dim shownCompany As String = Nothing
+        Dim operatorName As String = Nothing
+        RunMain(New Dialogs().
+                Act("通信事務次官テスト", Sub(f)
+                                           MenuUtils.RunVersion(Main())
+                                           MenuUtils.RunManagerChange(Main())
+                                           operatorName = Main().StatusManagerName
+                                           Main().AppClose()
+                                       End Sub).
+                Act("バージョン情報", Sub(f)
+                                       shownCompany = Dialogs.Find(Of Label)(f, "lblCompanyName").Text
+                                       f.Close()
+                                   End Sub).
+                Act("担当者コードを入力して下さい。", Sub(f)
+                                                     Dialogs.Find(Of TextBox)(f, "txtTantoCode").Text = "7"
+                                                     Dialogs.Press(f, "btnOK")
+                                                 End Sub).
+                Click("確認", "No"))
+
+        Assert.Equal("テスト商店", shownCompany)
+        Assert.Equal("担当者:佐藤", operatorName)
+        SettingsMain.Load()
+        Assert.Equal(7, SettingsMain.Setting().InputManagerCode)
     End Sub
 
 End Class
@@ -180,6 +380,11 @@ Friend Class Dialogs
         Return Act(caption, Sub(f) Press(f, button))
     End Function
 
+    ''' <summary>A control of the window by its name.</summary>
+    Public Shared Function Find(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
     Public Shared Sub Press(ByVal f As Form, ByVal button As String)
         Dim found As Button = CommonUtil.GetAllControls(f).OfType(Of Button)().
             FirstOrDefault(Function(b) b.Name = button OrElse b.Text.Replace("&", "") = button)
@@ -189,10 +394,13 @@ Friend Class Dialogs
 
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
         If busy Then Return
-        If steps.Count = 0 Then Return
-        If (Now - started).TotalSeconds > 30 Then
+        If failure Is Nothing AndAlso steps.Count > 0 AndAlso (Now - started).TotalSeconds > 30 Then
             failure = "no window """ & steps.Peek().Key & """; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) """" & f.Text & """"))
             steps.Clear()
+        End If
+        If steps.Count = 0 Then
+            If failure Is Nothing Then Return
+            ' After a failure every window is closed until the program's start ends.
             For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToArray()
                 f.DialogResult = DialogResult.Cancel
                 f.Close()
@@ -211,6 +419,7 @@ Friend Class Dialogs
                                                      stepAction(target)
                                                  Catch ex As Exception
                                                      If failure Is Nothing Then failure = ex.ToString()
+                                                     steps.Clear()
                                                  End Try
                                              End Sub))
     End Sub
