@@ -517,6 +517,16 @@ INSERT INTO BUNTIT (BUNTITFLG, TIT) VALUES (1, '得意先分類１'), (2, '得�
   (11, '商品分類１'), (12, '商品分類２'), (13, '商品分類３'), (14, '商品分類４'), (15, '商品分類５'),
   (16, '部門１'), (17, '部門２'), (18, '部門３'), (19, '部門４'), (20, '部門５'),
   (21, '担当者'), (22, '担当者分類'), (23, '納入先'), (24, '倉庫');
+-- The titles of the limited items by ID (1 customer, 3 product, 11 sales slip) and ADMIT (item number).
+INSERT INTO ADMIT (ID, ADMIT, TITLE) VALUES (1, 1, '得意先コード'), (1, 2, '得意先名１'), (1, 3, '得意先名２'), (1, 4, '検索用コード'),
+  (1, 7, '住所１'), (1, 8, '住所２'), (1, 9, '電話番号'), (1, 10, 'FAX番号'), (1, 14, '得意先分類１'), (1, 15, '得意先分類２'),
+  (1, 50, '得意先分類３'), (1, 44, '予備数値'), (1, 45, '予備摘要'),
+  (3, 1, '商品コード'), (3, 2, '商品名１'), (3, 3, '商品名２'), (3, 4, '商品名３'), (3, 5, '商品名４'), (3, 6, '商品名５'),
+  (3, 7, '検索用コード'), (3, 8, '摘要'), (3, 9, '商品分類１'), (3, 10, '商品分類２'), (3, 66, '商品分類３'), (3, 13, '予備数値'),
+  (3, 28, '標準単価'), (3, 29, '原価'), (3, 30, '売価１'), (3, 31, '売価２'), (3, 32, '売価３'), (3, 33, '売価４'), (3, 34, '売価５'),
+  (3, 42, '在庫管理'),
+  (11, 27, '摘要'), (11, 30, '予備摘要'), (11, 108, '数値１'), (11, 109, '数値２'), (11, 110, '数値３'), (11, 111, '数値４'),
+  (11, 112, '数値５'), (11, 113, '数値６'), (11, 122, '入数'), (11, 123, '箱数'), (11, 124, '数量');
 -- The "none" entries.
 INSERT INTO SHOBUN1 (ICODE) VALUES (0); INSERT INTO SHOBUN2 (ICODE) VALUES (0); INSERT INTO SHOBUN3 (ICODE) VALUES (0); INSERT INTO SHOBUN4 (ICODE) VALUES (0); INSERT INTO SHOBUN5 (ICODE) VALUES (0);
 INSERT INTO SHIBUN1 (ICODE) VALUES (0); INSERT INTO SHIBUN2 (ICODE) VALUES (0); INSERT INTO SHIBUN3 (ICODE) VALUES (0); INSERT INTO SHIBUN4 (ICODE) VALUES (0); INSERT INTO SHIBUN5 (ICODE) VALUES (0);
