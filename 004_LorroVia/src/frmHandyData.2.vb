@@ -79,6 +79,7 @@ Partial Public Class frmHandyData
         Next
 
         CommonUtil.WriteLog(CommonUtil.GetTanto(Common.SettingsMain.Setting.InputManagerCode.ToString), "ハンディデータ編集起動", Date.MinValue)
+        FinishedFlg = True
     End Sub
 
     Private Sub Initialize()
@@ -270,14 +271,9 @@ Partial Public Class frmHandyData
             Case 9
                 Call SelectLineDelete()
             Case 10 'データ編集
-                ' Tab 0 edits the selected sales row and every other tab goes to the purchase
-                ' grid. The chosen grid needs at least one selected row, or SelectedRows(0)
-                ' throws.
-                If Me.tabControl1.SelectedIndex = 0 Then
-                    DataEdit(Me.gridUri.SelectedRows(0).Index)
-                Else
-                    DataEdit(Me.gridShi.SelectedRows(0).Index)
-                End If
+                ' Edits the selected row of the current tab's grid. That grid needs at least one
+                ' selected row, or SelectedRows(0) throws.
+                DataEdit(dgv(Me.tabControl1.SelectedIndex).SelectedRows(0).Index)
             Case 11
                 ' Filters are cleared before reloading, so this shows the current tab with no
                 ' filter.
