@@ -127,8 +127,8 @@ Partial Public Class frmHandyData
                                         .DenDate = frm.DenDate
                                         .TantoCode = frm.TantoCode
                                         .SyohinCode = frm.SyoCode
-                                        .SyuSoukoCode = frm.KoumokuCode1
-                                        .NyuSoukoCode = frm.KoumokuCode2
+                                        .SyuSoukoCode = frm.KoumokuCode2
+                                        .NyuSoukoCode = frm.KoumokuCode1
                                         .Suryo = frm.Suryo
                                         flg = .Edit(Convert.ToInt32(drv("ID")))
                                     End With
@@ -157,8 +157,8 @@ Partial Public Class frmHandyData
                                         .DenDate = frm.DenDate
                                         .TantoCode = frm.TantoCode
                                         .SyohinCode = frm.SyoCode
-                                        .SyuSoukoCode = frm.KoumokuCode1
-                                        .NyuSoukoCode = frm.KoumokuCode2
+                                        .SyuSoukoCode = frm.KoumokuCode2
+                                        .NyuSoukoCode = frm.KoumokuCode1
                                         .Suryo = frm.Suryo
                                         .Tanka = frm.Tanka
                                         flg = .Edit(Convert.ToInt32(drv("ID")))
