@@ -86,12 +86,4 @@ Public Class frmProgress
         Me.StatusText = "キャンセルしています...."
     End Sub
 
-    Private Sub frmProgress_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing by hand counts as a cancel; the window itself goes when its owner disposes it.
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            If Me.btnCancel.Visible AndAlso Not _Canceled Then btnCancel_Click(Me.btnCancel, EventArgs.Empty)
-        End If
-    End Sub
-
 End Class
