@@ -16,6 +16,8 @@ Public Class HandyPosTests
     Private ReadOnly folder As String
     Private ReadOnly regi As String
     Private ReadOnly savedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+    ''' <summary>The main window the screens open in (the owner of their message boxes and of HbOdds' progress).</summary>
+    Private Shared ReadOnly mdi As New Form With {.IsMdiContainer = True}
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
@@ -35,6 +37,7 @@ Public Class HandyPosTests
         End With
         Directory.CreateDirectory(SettingsMain.Setting().HtRecvFolder)
         CommonUtil.SetConnectionString()
+        mdi.Show()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -132,9 +135,7 @@ Public Class HandyPosTests
     ' Job 64: the review screen lists the imported handy data.
     <Fact>
     Public Sub HandyDataScreenListsTheImportedRows()
-        For Each key As String In {"商品名１", "商品名２", "商品名３", "商品名４", "商品名５"}
-            SettingsHb.Setting().HbSyoLimitKomoku(key) = key.Replace("商品名", "品名")
-        Next
+        SetItemTitles()
         Assert.True(Import(TerminalFile(SettingsMain.Setting().HtRecvFiles.Uri,
                                         "20261210,0930,15,HT01,2026/12/10,1,1,2,000123,3,100",
                                         "20261210,0931,20,HT01,2026/12/10,1,1,2,000456,2,300")))
@@ -219,6 +220,247 @@ Public Class HandyPosTests
         Dim text As String = File.ReadAllText(csv & SettingsMain.Setting().SendRegiMaster.Tanto, Encoding.GetEncoding(932))
         Assert.Contains("佐藤", text)
         Assert.Equal(0, CInt(Table(SettingsMain.Setting().strConnectLink, "SELECT 転送フラグ FROM MST_TANTO").Rows(0)(0)))
+    End Sub
+
+    ''' <summary>The product-name titles the handy data screen uses as column names.</summary>
+    Private Shared Sub SetItemTitles()
+        For Each key As String In {"商品名１", "商品名２", "商品名３", "商品名４", "商品名５"}
+            SettingsHb.Setting().HbSyoLimitKomoku(key) = key.Replace("商品名", "品名")
+        Next
+    End Sub
+
+    Private Shared Sub Open(ByVal form As Form)
+        form.MdiParent = mdi
+        form.Show()
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+        Return DirectCast(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs action while a timer answers each message box with result (their texts are returned)
+    ''' and hands each other dialog that opens to onDialog.
+    ''' </summary>
+    Private Shared Function Answering(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onDialog As Action(Of Form) = Nothing) As List(Of String)
+        Dim texts As New List(Of String)
+        Using t As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not f.Modal OrElse Not f.Visible Then Continue For
+                                       If f.GetType().Name = "MessageBoxForm" Then
+                                           texts.Add(MessageText(f))
+                                           f.DialogResult = result
+                                       ElseIf onDialog IsNot Nothing Then
+                                           onDialog(f)
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+            t.Stop()
+        End Using
+        Return texts
+    End Function
+
+    ''' <summary>The message a message box form shows (Mono keeps it in a field).</summary>
+    Private Shared Function MessageText(ByVal box As Form) As String
+        Dim field As Reflection.FieldInfo = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(field Is Nothing, box.Text, CStr(field.GetValue(box)))
+    End Function
+
+    Private Sub AddHandyRows(ByVal table As String, ByVal columns As String, ByVal ParamArray rows() As String)
+        Exec(SettingsMain.Setting().strConnectLink, rows.Select(Function(r) "INSERT INTO " & table & "(" & columns & ") VALUES(" & r & ")").ToArray())
+    End Sub
+
+    ' Job 64: F9 deletes the lines selected in the current tab's grid, on screen and in t_Ht*.
+    <Fact>
+    Public Sub SelectedLineIsDeleted()
+        SetItemTitles()
+        AddHandyRows("t_HtUri", "日付, 担当CD, 得意先CD, 商品CD, 数量, 単価",
+                     "'2026-12-10', '1', '2', '000123', 3, 100", "'2026-12-10', '1', '2', '000456', 1, 300")
+        Using form As New frmHandyData()
+            Open(form)
+            Dim grid As DataGridView = Find(Of DataGridView)(form, "gridUri")
+            grid.ClearSelection()
+            grid.Rows(1).Selected = True
+            Answering(DialogResult.Yes, Sub() Find(Of Button)(form, "ButtonF9").PerformClick())
+            Assert.Equal(1, grid.Rows.Count)
+        End Using
+        Assert.Equal("000123", Table(SettingsMain.Setting().strConnectLink, "SELECT 商品CD FROM t_HtUri").Rows.Cast(Of DataRow).Single()(0))
+    End Sub
+
+    ' Job 64: F8 shows the rows of the date, staff and customer given; F11 clears the filters.
+    <Fact>
+    Public Sub FiltersNarrowTheList()
+        SetItemTitles()
+        Exec(SettingsMain.Setting().strConnectLink, "INSERT INTO MST_TANTO(コード, 担当者コード, 名称) VALUES('1', '1', '佐藤'), ('2', '2', '鈴木')")
+        AddHandyRows("t_HtUri", "日付, 担当CD, 得意先CD, 商品CD, 数量, 単価",
+                     "'2026-12-10', '1', '2', 'A', 1, 100", "'2026-12-11', '1', '2', 'B', 2, 100",
+                     "'2026-12-10', '2', '2', 'C', 3, 100", "'2026-12-10', '1', '3', 'D', 4, 100")
+        Using form As New frmHandyData()
+            Open(form)
+            Dim grid As DataGridView = Find(Of DataGridView)(form, "gridUri")
+            Find(Of MaskedTextBox)(form, "mtxtDate").Text = "20261210"
+            Find(Of ComboBox)(form, "cmbTanto").SelectedValue = "1"
+            Find(Of TextBox)(form, "txtTorihikiCode").Text = "2"
+            Find(Of Button)(form, "ButtonF8").PerformClick()
+            Assert.Equal({1.0}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells("clmUriSu").Value)).ToArray())
+            Find(Of Button)(form, "ButtonF11").PerformClick()
+            Assert.Equal(4, grid.Rows.Count)
+        End Using
+    End Sub
+
+    ' Job 65: F10 opens the selected line of the current tab; OK writes the dialog's values back,
+    ' the warehouses staying on their sides.
+    <Fact>
+    Public Sub LineIsEditedInTheDialog()
+        SetItemTitles()
+        Exec(SettingsMain.Setting().strConnectLink, "INSERT INTO MST_SOUKO(コード, 倉庫コード, 名称) VALUES('1', '1', '本社'), ('2', '2', '支店')",
+             "INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('000123', '000123', 'りんご')")
+        AddHandyRows("t_HtFuri", "日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量", "'2026-12-10', '', '1', '2', '000123', 4")
+        Using form As New frmHandyData()
+            Open(form)
+            Find(Of TabControl)(form, "tabControl1").SelectedIndex = 2
+            Find(Of DataGridView)(form, "gridFuri").Rows(0).Selected = True
+            Answering(DialogResult.OK, Sub() Find(Of Button)(form, "ButtonF10").PerformClick(),
+                      Sub(dialog)
+                          Find(Of TextBox)(dialog, "txtSuryo").Text = "9"
+                          Find(Of Button)(dialog, "btnOK").PerformClick()
+                      End Sub)
+        End Using
+        Dim row As DataRow = Table(SettingsMain.Setting().strConnectLink, "SELECT 出庫倉庫CD, 入庫倉庫CD, 数量 FROM t_HtFuri").Rows(0)
+        Assert.Equal({"1", "2", "9"}, {CStr(row(0)), CStr(row(1)), CDbl(row(2)).ToString()})
+    End Sub
+
+    ' Rule: the edit dialog refuses a product its master does not hold.
+    <Fact>
+    Public Sub EditWithAnUnknownProductIsRefused()
+        Using dialog As New frmHandyDataEdit With {.HtDataType = frmHandyDataEdit.DenSyu.Tana, .DenDate = #12/10/2026#, .SyoCode = "000999", .Suryo = 1}
+            dialog.Show()
+            Find(Of Button)(dialog, "btnOK").PerformClick()
+            Assert.Equal(DialogResult.None, dialog.DialogResult)
+        End Using
+    End Sub
+
+    ' Job 66: F5 on the consignment tab makes one consignment slip per date, staff and warehouses,
+    ' then moves the handy data to its backup.
+    <Fact>
+    Public Sub ConsignmentSlipsAreMadeFromTheHandyData()
+        SettingsMain.Setting().AppType = SettingsMain.ApplicationType.Hannet
+        SetItemTitles()
+        AddHandyRows("t_HtItaku", "INPUTDATE, 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量, 単価",
+                     "'2026-12-10 13:00:00', '2026-12-10 00:00:00', '1', '1', '2', '000123', 6, 100",
+                     "'2026-12-10 13:01:00', '2026-12-10 00:00:00', '1', '1', '2', '000456', 2, 300",
+                     "'2026-12-10 13:02:00', '2026-12-10 00:00:00', '1', '1', '3', '000456', 1, 300")
+        Using form As New frmHandyData()
+            Open(form)
+            Find(Of TabControl)(form, "tabControl1").SelectedIndex = 4
+            Dim texts As List(Of String) = Answering(DialogResult.Yes, Sub() Find(Of Button)(form, "ButtonF5").PerformClick())
+            Assert.Contains("[2]件の伝票を作成しました。", texts.Single())
+            Assert.Equal(0, Find(Of DataGridView)(form, "gridItaku").Rows.Count)
+        End Using
+        Dim link As String = SettingsMain.Setting().strConnectLink
+        Dim slips As DataTable = Table(link, "SELECT 登録番号, 委託元コード, 委託先コード FROM t_ItakuDen ORDER BY 委託先コード")
+        Assert.Equal({"2", "3"}, slips.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("委託先コード"))).ToArray())
+        Assert.Equal({"1:000123", "1:000456", "2:000456"}, Table(link, "SELECT 伝票登録番号 & ':' & 商品コード FROM t_ItakuDenMei ORDER BY 伝票明細番号").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal(3, CInt(Table(link, "SELECT COUNT(*) FROM t_HtItaku_Bk").Rows(0)(0)))
+    End Sub
+
+    ' Error path: with no consignment data no slip is made.
+    <Fact>
+    Public Sub NoConsignmentDataMakesNoSlip()
+        SettingsMain.Setting().AppType = SettingsMain.ApplicationType.Hannet
+        SetItemTitles()
+        Using form As New frmHandyData()
+            Open(form)
+            Find(Of TabControl)(form, "tabControl1").SelectedIndex = 4
+            Dim texts As List(Of String) = Answering(DialogResult.OK, Sub() Find(Of Button)(form, "ButtonF5").PerformClick())
+            Assert.Contains("ハンディデータがありません。", texts.Single())
+        End Using
+        Assert.Equal(0, CInt(Table(SettingsMain.Setting().strConnectLink, "SELECT COUNT(*) FROM t_ItakuDen").Rows(0)(0)))
+    End Sub
+
+    ''' <summary>The host's stand-in installed in a new folder, logged in as the program does.</summary>
+    Private Shared Sub InstallHost()
+        SettingsHb.Setting().DataPath = HbHost.HostSetup.Install(Path.Combine(Path.GetTempPath(), "LorroViaTests", Guid.NewGuid().ToString()), "admin", "secret")
+        CommonValue.HbLoginUserNameTmp = "admin"
+        CommonValue.HbLoginUserPasswordTmp = "secret"
+    End Sub
+
+    ''' <summary>frmHandyDataToHb's F9 over the handy sales in t_HtUri, every question answered Yes.</summary>
+    Private Shared Sub SendHandySales()
+        Using form As New frmHandyDataToHb()
+            Open(form)
+            Answering(DialogResult.Yes, Sub() Find(Of Button)(form, "ButtonF9").PerformClick())
+        End Using
+    End Sub
+
+    Private Shared Function HostSales(ByVal d As Date, Optional ByVal tokui As String = "") As Integer
+        Using hb As New HbOdds()
+            hb.Connect(False)
+            Dim list As Array = Nothing
+            Return hb.GetHbUriageDenByDate(d, d, list, tokui)
+        End Using
+    End Function
+
+    ' Job 69: F9 sends the handy sales as one host slip per date, customer, staff and warehouse and
+    ' moves them to the backup.
+    <Fact>
+    Public Sub HandySalesAreSentToTheHost()
+        InstallHost()
+        AddHandyRows("t_HtUri", "日付, 担当CD, 倉庫CD, 得意先CD, 商品CD, 数量, 単価",
+                     "'2026-12-10', '1', '1', '2', '000123', 3, 100", "'2026-12-10', '1', '1', '2', '000456', 1, 300",
+                     "'2026-12-10', '1', '1', '3', '000123', 2, 100")
+        SendHandySales()
+        Assert.Equal(1, HostSales(#12/10/2026#, "2"))
+        Assert.Equal(2, HostSales(#12/10/2026#))
+        Dim link As String = SettingsMain.Setting().strConnectLink
+        Assert.Equal(0, CInt(Table(link, "SELECT COUNT(*) FROM t_HtUri").Rows(0)(0)))
+        Assert.Equal(3, CInt(Table(link, "SELECT COUNT(*) FROM t_HtUri_Bk").Rows(0)(0)))
+    End Sub
+
+    ' Job 73: the posted sales slips of a date range and one condition are deleted in the host;
+    ' when none is left to delete, the call fails and the others stay.
+    <Fact>
+    Public Sub PostedSalesSlipsAreDeletedByDateAndCondition()
+        InstallHost()
+        AddHandyRows("t_HtUri", "日付, 担当CD, 倉庫CD, 得意先CD, 商品CD, 数量, 単価",
+                     "'2026-12-10', '1', '1', '2', '000123', 3, 100", "'2026-12-10', '1', '1', '3', '000123', 2, 100",
+                     "'2026-12-12', '1', '1', '2', '000123', 1, 100")
+        SendHandySales()
+        Using hb As New HbOdds()
+            hb.Connect(False)
+            Assert.True(hb.DeleteHbUriDen(#12/9/2026#, #12/11/2026#, CommonValue.DeleteConditionItem.Tokui, "2"))
+            Assert.ThrowsAny(Of Exception)(Function() hb.DeleteHbUriDen(#12/9/2026#, #12/11/2026#, CommonValue.DeleteConditionItem.Tokui, "2"))
+        End Using
+        Assert.Equal(0, HostSales(#12/10/2026#, "2"))
+        Assert.Equal(1, HostSales(#12/10/2026#, "3"))
+        Assert.Equal(1, HostSales(#12/12/2026#, "2"))
+    End Sub
+
+    ' Job 72: a delivery place the register reports is checked in the host and registered; a known
+    ' one is updated rather than added again.
+    <Fact>
+    Public Sub UnknownDeliveryPlacesAreRegistered()
+        InstallHost()
+        Dim dt As New DataTable()
+        For Each c As String In {"納入先コード", "納入先名1", "納入先名2", "フリガナ", "敬称", "郵便番号", "住所1", "住所2", "電話番号", "FAX番号"}
+            dt.Columns.Add(c)
+        Next
+        dt.Rows.Add("15", "駅前店", "", "ｴｷﾏｴ", "様", "", "", "", "", "")
+        Using hb As New HbOdds()
+            hb.Connect(False)
+            Assert.False(hb.ExistNounyuData(15))
+            Assert.True(hb.RegistMasterNounyu(dt))
+            Assert.True(hb.ExistNounyuData(15))
+            dt.Rows(0)("納入先名1") = "駅前本店"
+            Assert.True(hb.RegistMasterNounyu(dt))
+            Dim nou As HBNOULib.Nounyu = hb.HbObj.Nou
+            nou.ClearJoken()
+            nou.GetByCode(15)
+            Assert.Equal("駅前本店", nou.strNm1)
+        End Using
     End Sub
 
 End Class
