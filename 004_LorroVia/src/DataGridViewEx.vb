@@ -54,6 +54,25 @@ Public Class DataGridViewEx
         End Set
     End Property
 
+    ''' <summary>
+    ''' The handlers read the edited cell's Value in CellValidated; Mono raises it before it stores
+    ''' the edited value, so the edit is stored first, as .NET has done by then.
+    ''' </summary>
+    Protected Overrides Sub OnCellValidated(ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+        ' Mono's CommitEdit raises CellValidated again; the handlers run once, after the value is stored.
+        If committing Then Return
+        If IsCurrentCellInEditMode Then
+            committing = True
+            Try
+                CommitEdit(DataGridViewDataErrorContexts.Commit)
+            Finally
+                committing = False
+            End Try
+        End If
+        MyBase.OnCellValidated(e)
+    End Sub
+    Private committing As Boolean
+
     Protected Overrides Sub OnCellPainting(ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
         MyBase.OnCellPainting(e)
         '行ヘッダーかつ行インデックスが0以上か調べる

@@ -1043,7 +1043,7 @@ Partial Class frmInputHatcyuu
         Me.ClmUnitId.FillWeight = 65.0!
         Me.ClmUnitId.Frozen = True
         Me.ClmUnitId.HeaderText = "単位ID"
-        Me.ClmUnitId.Name = "ClmUnitId"
+        Me.ClmUnitId.Name = "clmUnitId"
         Me.ClmUnitId.ReadOnly = True
         Me.ClmUnitId.Width = 65
         '

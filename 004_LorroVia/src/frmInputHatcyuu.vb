@@ -508,7 +508,7 @@ Public Partial Class frmInputHatcyuu
                 ' 空でないか
                 ' 商品データが読めるか
                 If String.IsNullOrEmpty(Convert.ToString(gridMeisai(gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) _
-                OrElse PreviousValue <> Convert.ToString(g(g.Columns("clmcode").Index, e.RowIndex).Value) Then
+                OrElse PreviousValue <> Convert.ToString(g(g.Columns("clmCode").Index, e.RowIndex).Value) Then
                     strCode = gridMeisai(e.ColumnIndex, e.RowIndex).Value.ToString
 
                     If Not Me.LoadSyohin(strCode, e.RowIndex) Then

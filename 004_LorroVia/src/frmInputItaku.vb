@@ -486,7 +486,7 @@ Public Class frmInputItaku
                 ' captured in CellValidating. Re-confirming an unchanged code keeps any price the
                 ' user has edited.
                 If String.IsNullOrEmpty(Convert.ToString(gridMeisai.Item(gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) OrElse _
-                    PreviousValue <> Convert.ToString(dg.Item(dg.Columns("clmcode").Index, e.RowIndex).Value) Then
+                    PreviousValue <> Convert.ToString(dg.Item(dg.Columns("clmCode").Index, e.RowIndex).Value) Then
                     '一度検索コードとして検索する
                     Dim item As String = gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value.ToString
                     ' A failed lookup clears name, sizes and price but keeps the typed code.

@@ -433,7 +433,7 @@ Public Class frmInputShiire
             If Me.gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
                 '削除処理
                 Me.gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value = ""
-            ElseIf String.IsNullOrEmpty(Convert.ToString(Me.gridMeisai(Me.gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) OrElse Me.PreviousValue <> Convert.ToString(dgv(dgv.Columns("clmcode").Index, e.RowIndex).Value) Then
+            ElseIf String.IsNullOrEmpty(Convert.ToString(Me.gridMeisai(Me.gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) OrElse Me.PreviousValue <> Convert.ToString(dgv(dgv.Columns("clmCode").Index, e.RowIndex).Value) Then
                 Dim ShiireCode As String = Me.gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value.ToString()
                 If Me.LoadSyohin(ShiireCode, e.RowIndex) Then
 
