@@ -97,6 +97,7 @@ Partial Class frmInputHatcyuu
         Me.clmTanka = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmKingaku = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.clmMeiBikou = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.clmBcPrt = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.ClmUnitId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Panel2.SuspendLayout()
         Me.TableLayoutPanel4.SuspendLayout()
@@ -526,7 +527,7 @@ Partial Class frmInputHatcyuu
         Me.gridMeisai.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.gridMeisai.ColumnHeadersHeight = 25
         Me.gridMeisai.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.gridMeisai.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.clmLineNo, Me.clmMeiKbn, Me.clmCode, Me.clmSyoNm, Me.clmSuryo, Me.clmUnit, Me.clmTanka, Me.clmKingaku, Me.clmMeiBikou, Me.ClmUnitId})
+        Me.gridMeisai.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.clmLineNo, Me.clmMeiKbn, Me.clmCode, Me.clmSyoNm, Me.clmSuryo, Me.clmUnit, Me.clmTanka, Me.clmKingaku, Me.clmMeiBikou, Me.clmBcPrt, Me.ClmUnitId})
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle3.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -1034,6 +1035,13 @@ Partial Class frmInputHatcyuu
         Me.clmMeiBikou.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.clmMeiBikou.Width = 200
         '
+        'clmBcPrt
+        '
+        Me.clmBcPrt.Frozen = True
+        Me.clmBcPrt.HeaderText = "BC発行"
+        Me.clmBcPrt.Name = "clmBcPrt"
+        Me.clmBcPrt.Width = 65
+        '
         'ClmUnitId
         '
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
@@ -1141,5 +1149,6 @@ Partial Class frmInputHatcyuu
     Friend WithEvents clmTanka As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmKingaku As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmMeiBikou As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents clmBcPrt As System.Windows.Forms.DataGridViewCheckBoxColumn
     Friend WithEvents ClmUnitId As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

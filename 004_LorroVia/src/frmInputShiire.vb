@@ -300,6 +300,7 @@ Public Class frmInputShiire
         ' The designer sets each button's Tag to its function-key number, "1" to "12".
         Select Case CInt(btn.Tag)
             Case 1
+                Me.BcPrint()
                 Me.ButtonF2.Text = "一括転送(&T)"
             Case 2 '転送
                 ' Reads the live Shift state rather than the button caption. Shift+F2 or
