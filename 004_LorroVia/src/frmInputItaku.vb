@@ -1600,7 +1600,33 @@ Public Class frmInputItaku
 #End Region
 
 #Region "印刷処理呼出"
+    ''' <summary>
+    ''' 表示中の委託伝票を委託納品書(Rpt_ItakuNouhin)で印刷する。Shiftを押しながらならプレビュー。
+    ''' </summary>
     Private Sub Print()
+        Dim preview As Boolean = My.Computer.Keyboard.ShiftKeyDown
+        Dim table As DataTable
+        Using db As New DatabaseAccess.MsMdb(dbPath)
+            db.Parameters.Add("@登録番号", System.Data.OleDb.OleDbType.Integer).Value = _
+                CommonUtil.GetAppNoFromSlipNo(Convert.ToInt32(Nz(txtSlipNum.Text, CInt(0))), CommonUtil.DenType.Itaku)
+            table = db.GetDataTable("SELECT d.伝票番号, d.伝票日付, d.備考1, d.備考2, t.名称 AS 担当者名, " & _
+                                    "s1.名称 AS 委託元名, s2.名称 AS 委託先名, " & _
+                                    "IIf(d.転送フラグ=1,'転送済','') AS 大臣転送, m.行, m.商品コード, m.商品名, " & _
+                                    "y.名称2 AS 工房名, y.名称3 AS サイズ1, y.名称4 AS サイズ2, m.単価, m.備考 " & _
+                                    "FROM ((((t_ItakuDen AS d INNER JOIN t_ItakuDenMei AS m ON d.登録番号 = m.伝票登録番号) " & _
+                                    "LEFT JOIN MST_TANTO AS t ON d.担当者コード = t.コード) " & _
+                                    "LEFT JOIN MST_SOUKO AS s1 ON d.委託元コード = s1.コード) " & _
+                                    "LEFT JOIN MST_SOUKO AS s2 ON d.委託先コード = s2.コード) " & _
+                                    "LEFT JOIN MST_SYOHIN AS y ON m.商品コード = y.コード " & _
+                                    "WHERE d.登録番号 = ? ORDER BY m.行", "委託納品書")
+        End Using
+
+        Dim rp As New Report.RptPrint(Report.RptPrint.PrintInfo.ItakuNouhin, preview)
+        rp.DataTableSource = table
+        If Not rp.Print() Then
+            MessageBoxEx.Show(Me.ParentForm, "印刷する伝票がありません。登録した伝票を呼び出して下さい。", "情報", _
+                              MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        End If
     End Sub
 #End Region
 
