@@ -4,11 +4,11 @@ Public Class FrmDaijinShiireMei
     ''' <summary>
     ''' A single shared instance per process. GetInstance returns it until the form is disposed.
     ''' </summary>
-    Private Shared instance As FrmDaijinHatcyuuMei = Nothing
-    Public Shared Function GetInstance() As FrmDaijinHatcyuuMei
+    Private Shared instance As FrmDaijinShiireMei = Nothing
+    Public Shared Function GetInstance() As FrmDaijinShiireMei
 
         If instance Is Nothing Then
-            instance = New FrmDaijinHatcyuuMei()
+            instance = New FrmDaijinShiireMei()
         End If
         Return instance
     End Function

@@ -319,7 +319,7 @@ Public Class frmSelectDaijinShiire
             ' An empty detail result opens no dialog.
             If _dt.Rows.Count > 0 Then
 
-                Dim frmhatcyuu As New FrmDaijinHatcyuuMei
+                Dim frmhatcyuu As New FrmDaijinShiireMei
                 frmhatcyuu.Dt = _dt
                 frmhatcyuu.ShowDialog()
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
