@@ -136,6 +136,7 @@ Public Class frmSyohinInfo
         ' Empty cases are function keys with no action on this screen.
         Select Case CInt(btnClicked.Tag)
             Case 1
+                Print(My.Computer.Keyboard.ShiftKeyDown)
             Case 2
                 OutPutData()
             Case 3
@@ -336,6 +337,19 @@ Public Class frmSyohinInfo
         Else
             MenuUtils.StatusToolStrip("変更されていません。", False, Me.ParentForm, False)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' 表示中の一覧を棚番号リスト(Rpt_TanaNoList)で印刷する
+    ''' </summary>
+    Private Sub Print(ByVal preview As Boolean)
+        If GridTable Is Nothing OrElse GridTable.Rows.Count = 0 Then
+            MenuUtils.StatusToolStrip("印刷するデータがありません。", False, Me.ParentForm, False)
+            Exit Sub
+        End If
+        Dim rp As New Report.RptPrint(Report.RptPrint.PrintInfo.TanaNoList, preview)
+        rp.DataTableSource = GridTable
+        rp.Print()
     End Sub
 
     Public Sub OutPutData()
