@@ -300,6 +300,7 @@ Public Class frmInputShiire
         ' The designer sets each button's Tag to its function-key number, "1" to "12".
         Select Case CInt(btn.Tag)
             Case 1
+                Me.BcPrint()
                 Me.ButtonF2.Text = "一括転送(&T)"
             Case 2 '転送
                 ' Reads the live Shift state rather than the button caption. Shift+F2 or
@@ -433,7 +434,7 @@ Public Class frmInputShiire
             If Me.gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
                 '削除処理
                 Me.gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value = ""
-            ElseIf String.IsNullOrEmpty(Convert.ToString(Me.gridMeisai(Me.gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) OrElse Me.PreviousValue <> Convert.ToString(dgv(dgv.Columns("clmcode").Index, e.RowIndex).Value) Then
+            ElseIf String.IsNullOrEmpty(Convert.ToString(Me.gridMeisai(Me.gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) OrElse Me.PreviousValue <> Convert.ToString(dgv(dgv.Columns("clmCode").Index, e.RowIndex).Value) Then
                 Dim ShiireCode As String = Me.gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value.ToString()
                 If Me.LoadSyohin(ShiireCode, e.RowIndex) Then
 
