@@ -22,12 +22,7 @@ Public Class HandyPosTests
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
         folder = JetTests.MakeDatabases()
-        regi = folder & "regi" & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(regi)
-        Dim ddl As String = Path.Combine(Root(), "stubs", "Register", "Register.sql")
-        For Each name As String In {"PcSys", "PcUri", "PcMst"}
-            JetTests.Sqlite3(regi & name & ".dat", ".read " & ddl)
-        Next
+        regi = MakeRegister(folder)
         With SettingsMain.Setting()
             .DBFolder = folder
             .PosDbFolder = regi
@@ -47,6 +42,19 @@ Public Class HandyPosTests
         Catch
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A register database folder (PcSys, PcUri, PcMst) in the given folder, made from the register's DDL.
+    ''' </summary>
+    Friend Shared Function MakeRegister(ByVal folder As String) As String
+        Dim regi As String = folder & "regi" & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(regi)
+        Dim ddl As String = Path.Combine(Root(), "stubs", "Register", "Register.sql")
+        For Each name As String In {"PcSys", "PcUri", "PcMst"}
+            JetTests.Sqlite3(regi & name & ".dat", ".read " & ddl)
+        Next
+        Return regi
+    End Function
 
     Private Shared Function Root() As String
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
