@@ -650,12 +650,12 @@ Partial Public Class HbOdds
                     sqlCommand = "SELECT COUNT(*) FROM MST_TANTOBUN WHERE コード ='" & sCodeFixed & "'"
                     If Convert.ToInt32(Nz(DB.ExecuteScalar(sqlCommand), Nothing)) = 0 Then
                         ' Insert
-                        sSQL = "INSERT INTO MST_TANTOBUN" & CStr(iCode)
+                        sSQL = "INSERT INTO MST_TANTOBUN"
                         sSQL &= "(コード, 名称) "
                         sSQL &= "VALUES(" & CStr(iCode) & ", '" & sName1 & "');"
                     Else
                         ' Update
-                        sSQL = "UPDATE MST_TANTOBUN" & CStr(iCode) & " SET " & _
+                        sSQL = "UPDATE MST_TANTOBUN SET " & _
                             "コード=" & CStr(iCode) & ", " & _
                             "名称='" & sName1 & "' "
                         sSQL &= "WHERE コード=" & CStr(iCode) & ";"

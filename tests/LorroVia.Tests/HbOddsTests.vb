@@ -70,6 +70,17 @@ Public Class HbOddsTests
     End Sub
 
     <Fact>
+    Public Sub StaffCategoriesAreCopiedIntoTheirLocalTable()
+        JetTests.Sqlite3(_dataPath, "INSERT INTO TANBUN(ICODE, CODE, NAME) VALUES(5, 5, '営業')")
+        Using odds As HbOdds = Connected()
+            Assert.Equal(1, odds.GetHbMaster(CommonValue.MasterType.TantoBun1, True, 0))
+        End Using
+        Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
+            Assert.Equal("営業", db.ExecuteScalar("SELECT 名称 FROM MST_TANTOBUN WHERE コード=5"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProductMasterIsCopiedIntoTheLocalDatabase()
         Using odds As HbOdds = Connected()
             Dim sho As HBSHOLib.Shohin = odds.HbObj.Sho
