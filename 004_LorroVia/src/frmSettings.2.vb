@@ -58,6 +58,9 @@ Partial Friend Class frmSettings
         AddHandler NumTokuiKeta.ValueChanged, AddressOf NumericUpDown_ValueChanged
         AddHandler NumSoukoKeta.ValueChanged, AddressOf NumericUpDown_ValueChanged
         AddHandler NumTantoKeta.ValueChanged, AddressOf NumericUpDown_ValueChanged
+        ' 端末の検索結果と接続を受け取ります
+        AddHandler DirectCast(HtComm, KeyenceHandy).OnSearched, AddressOf HtComm_OnSearched
+        AddHandler DirectCast(HtComm, KeyenceHandy).OnConnected, AddressOf HtComm_OnConnected
 
         ' Any start position other than CenterScreen is replaced by Manual, so the form keeps the
         ' location it is given.

@@ -712,7 +712,7 @@ Partial Friend Class frmSettings
         CommonValue.IsHandySendingAndReceiving = Not flg
     End Sub
 
-    Private Sub btnPortSearch_Click(sender As Object, e As EventArgs)
+    Private Sub btnPortSearch_Click(sender As Object, e As EventArgs) Handles btnPortSearch.Click
         If MessageBoxEx.Show(Me, _
                 "端末・通信ユニットを検索します。", _
                 "検索", _
@@ -722,6 +722,7 @@ Partial Friend Class frmSettings
             Me.Cursor = Cursors.WaitCursor
             ' Controls are disabled and the busy flag is raised before the terminal search starts.
             ControlEnabled(False)
+            RecvKEYENCE()
             HtComm.SearchHT(CommLib.Search_type.Kanzen)
             MenuUtils.StatusToolStrip("ハンディ端末を検索中です....", True, Me.ParentForm, False)
             CommonValue.IsHandySendingAndReceiving = True
@@ -738,7 +739,15 @@ Partial Friend Class frmSettings
     End Sub
 
     Private Sub HtComm_OnSearched(eventSender As Object, e As CommLib.CommNumEventArgs)
-
+        ' The search is over: the controls are given back and the result is shown.
+        ControlEnabled(True)
+        Me.Cursor = Cursors.Default
+        MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+        If e.result = CommLib.BTCOMM_RESULT.OK Then
+            MessageBoxEx.Show(Me, "ハンディ端末が見つかりました。", "検索", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBoxEx.Show(Me, DirectCast(HtComm, KeyenceHandy).ErrResult(e), "検索", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
     End Sub
 
     Private Sub RecvKEYENCE()

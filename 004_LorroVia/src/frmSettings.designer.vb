@@ -237,6 +237,8 @@ Partial Class frmSettings
         Me.lblTitle = New LorroVia.GradationLabel()
         Me.TxtSyohinNo = New LorroVia.TextBoxEx()
         Me.Label11 = New System.Windows.Forms.Label()
+        Me.lblPortSearch = New System.Windows.Forms.Label()
+        Me.btnPortSearch = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         CType(Me.numBackUpDate, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -2587,6 +2589,8 @@ Partial Class frmSettings
         '
         'pageHosyu
         '
+        Me.pageHosyu.Controls.Add(Me.lblPortSearch)
+        Me.pageHosyu.Controls.Add(Me.btnPortSearch)
         Me.pageHosyu.Controls.Add(Me.Label11)
         Me.pageHosyu.Controls.Add(Me.TxtSyohinNo)
         Me.pageHosyu.Controls.Add(Me.btnShowData)
@@ -2887,6 +2891,22 @@ Partial Class frmSettings
         Me.TxtSyohinNo.Name = "TxtSyohinNo"
         Me.TxtSyohinNo.Size = New System.Drawing.Size(68, 20)
         Me.TxtSyohinNo.TabIndex = 5
+        '
+        'lblPortSearch
+        '
+        Me.lblPortSearch.AutoSize = True
+        Me.lblPortSearch.Location = New System.Drawing.Point(291, 139)
+        Me.lblPortSearch.Name = "lblPortSearch"
+        Me.lblPortSearch.Size = New System.Drawing.Size(77, 12)
+        Me.lblPortSearch.Text = "ハンディ端末検索"
+        '
+        'btnPortSearch
+        '
+        Me.btnPortSearch.Location = New System.Drawing.Point(374, 134)
+        Me.btnPortSearch.Name = "btnPortSearch"
+        Me.btnPortSearch.Size = New System.Drawing.Size(75, 23)
+        Me.btnPortSearch.Text = "開　始"
+        Me.btnPortSearch.UseVisualStyleBackColor = True
         '
         'Label11
         '

@@ -63,6 +63,8 @@ Partial Friend Class frmSettings
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents TxtSyohinNo As LorroVia.TextBoxEx
+    Friend WithEvents lblPortSearch As System.Windows.Forms.Label
+    Friend WithEvents btnPortSearch As System.Windows.Forms.Button
 
     Private IsMasterCodeEdit As Boolean
     ''' <summary>

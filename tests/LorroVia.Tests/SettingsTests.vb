@@ -223,4 +223,37 @@ Public Class SettingsTests
         Assert.Equal({"佐藤"}, names.ToArray())
     End Sub
 
+    ' Job 28: the handy terminal is searched for from the maintenance page; the controls come back
+    ' with the answer, found or not.
+    <Theory>
+    <InlineData(True, "ハンディ端末が見つかりました。")>
+    <InlineData(False, "指定した通信ユニット・無線端末が見つかりません(-315)")>
+    Public Sub HandyTerminalIsSearchedFor(ByVal present As Boolean, ByVal answer As String)
+        Dim terminal As String = folder & "Terminal"
+        If present Then Directory.CreateDirectory(terminal)
+        Environment.SetEnvironmentVariable("COMMLIB_TERMINAL", terminal)
+        Dim texts As New List(Of Object)
+        Dim enabledAgain As Boolean
+        Try
+            RunSettings(New Dialogs().
+                        Act("環境設定", Sub(f) Maintenance(f, "btnPortSearch")).
+                        Click("検索", "OK").
+                        Act("検索", Sub(f)
+                                      ' The message box's own text, wherever the box keeps it.
+                                      texts.AddRange(f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                                     Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(f)))
+                                      Dialogs.Press(f, "OK")
+                                  End Sub).
+                        Act("環境設定", Sub(f)
+                                           enabledAgain = Dialogs.Find(Of Button)(f, "btnOK").Enabled AndAlso Not CommonValue.IsHandySendingAndReceiving
+                                           Dialogs.Press(f, "btnCancel")
+                                       End Sub))
+        Finally
+            Environment.SetEnvironmentVariable("COMMLIB_TERMINAL", Nothing)
+        End Try
+
+        Assert.Contains(answer, texts)
+        Assert.True(enabledAgain)
+    End Sub
+
 End Class
