@@ -276,8 +276,24 @@ Partial Public Class frmHandyData
 
 #Region "印刷"
 
+    ''' <summary>
+    ''' 表示中のタブの一覧(抽出条件どおり)をそのタブの帳票(Rpt_Uriage/Shiire/Furikae/Tana/Itaku)で印刷する
+    ''' </summary>
     Private Sub Print(ByVal preview As Boolean)
         Cursor = Cursors.WaitCursor
+
+        Dim htType As HtDataType = CType(tabControl1.SelectedIndex, HtDataType)
+        If ds.Tables(htType.ToString()) IsNot Nothing Then
+            Dim dv As New DataView(ds.Tables(htType.ToString()))
+            dv.RowFilter = Extract(htType)
+            Dim reports() As Report.RptPrint.PrintInfo = {Report.RptPrint.PrintInfo.HtUriage, Report.RptPrint.PrintInfo.HtShiire, _
+                Report.RptPrint.PrintInfo.HtFurikae, Report.RptPrint.PrintInfo.HtTana, Report.RptPrint.PrintInfo.HtItaku}
+            Dim rp As New Report.RptPrint(reports(htType), preview)
+            rp.DataTableSource = dv.ToTable()
+            If Not rp.Print() Then
+                MenuUtils.StatusToolStrip("印刷するデータがありません。", False, Me.ParentForm, False)
+            End If
+        End If
 
         Cursor = Cursors.Default
         Return
