@@ -555,3 +555,10 @@ CREATE TABLE T_着信履歴 (
   区分 INT,
   開始終了 INT
 );
+
+-- A slip's lines go with it (the slip classes delete only the header, after copying both to the Del tables).
+CREATE TRIGGER t_ItakuDen_Delete AFTER DELETE ON t_ItakuDen BEGIN DELETE FROM t_ItakuDenMei WHERE 伝票登録番号 = OLD.登録番号; END;
+CREATE TRIGGER t_HatcyuuDen_Delete AFTER DELETE ON t_HatcyuuDen BEGIN DELETE FROM t_HatcyuuDenMei WHERE 伝票登録番号 = OLD.登録番号; END;
+CREATE TRIGGER t_ShiireDen_Delete AFTER DELETE ON t_ShiireDen BEGIN DELETE FROM t_ShiireDenMei WHERE 伝票登録番号 = OLD.登録番号; END;
+CREATE TRIGGER t_UriageDen_Delete AFTER DELETE ON t_UriageDen BEGIN DELETE FROM t_UriageDenMei WHERE 伝票登録番号 = OLD.登録番号; END;
+CREATE TRIGGER t_JyucyuuDen_Delete AFTER DELETE ON t_JyucyuuDen BEGIN DELETE FROM t_JyucyuuDenMei WHERE 伝票登録番号 = OLD.登録番号; END;
