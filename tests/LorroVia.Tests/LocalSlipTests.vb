@@ -1,0 +1,242 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports Common
+Imports DatabaseAccess
+Imports LorroVia
+
+''' <summary>
+''' The local purchase-order, purchase and consignment slips, their barcode labels and label sheets,
+''' and the shelf numbers, over the empty databases of 004_LorroVia/src/EmptyData.
+''' </summary>
+Public Class LocalSlipTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String
+    Private ReadOnly savedCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
+        folder = JetTests.MakeDatabases()
+        SettingsMain.Setting().DBFolder = folder
+        CommonUtil.SetConnectionString()
+        Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1, 名称2, 名称3, 標準単価, 売価1) VALUES('2001', '2001', '白い茶碗', 'KT-10', '4900000000011', 1000, 1500)")
+        Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1, 名称2, 名称3, 標準単価, 売価1) VALUES('2002', '2002', '黒い湯呑', 'KT-20', '4900000000028', 800, 1200)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Thread.CurrentThread.CurrentCulture = savedCulture
+        Try
+            Directory.Delete(folder, True)
+        Catch
+        End Try
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String)
+        Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
+            Assert.True(db.Execute(sql) >= 0, db.MyError)
+        End Using
+    End Sub
+
+    Private Shared Function Table(ByVal sql As String) As DataTable
+        Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
+            Return db.GetDataTable(sql, "")
+        End Using
+    End Function
+
+    ''' <summary>Sets the slip classes' header values (Protected Friend) by name.</summary>
+    Private Shared Sub SetValues(ByVal target As Object, ByVal ParamArray pairs() As Object)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            target.GetType().GetProperty(CStr(pairs(i)), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(target, pairs(i + 1))
+        Next
+    End Sub
+
+    ''' <summary>Adds one value to each of the slip classes' line lists, named in pairs.</summary>
+    Private Shared Sub AddLine(ByVal target As Object, ByVal ParamArray pairs() As Object)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            Dim list As IList = DirectCast(target.GetType().GetProperty(CStr(pairs(i)), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target), IList)
+            list.Add(pairs(i + 1))
+        Next
+    End Sub
+
+    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p As PropertyInfo = target.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(target)
+        Return target.GetType().GetField(name, flags).GetValue(target)
+    End Function
+
+    Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
+    End Function
+
+    <Fact>
+    Public Sub PurchaseOrderIsStoredAndDeletedIntoTheDelTables()
+        Dim appNo As Integer
+        Using slip As New ConsignHatcyuu
+            SetValues(slip, "DenNo", 7, "DenDate", CType(#12/14/2026#, DateTime?), "ManagerCode", "1", "ShiireCode", "1001",
+                      "ShiireName", "青山陶器", "SoukoCode", "1", "Nouki", CType(#12/20/2026#, DateTime?), "Note1", "至急", "Note2", "")
+            AddLine(slip, "LineNo", 1, "DetailCategory", CType(1, Integer?), "ItemCode", "2001", "ItemName", "白い茶碗", "Quantity", 3,
+                    "Tanka", 600D, "Unit", "", "UnitId", 0, "Kingaku", 1800D, "DetailNote", "")
+            Assert.True(slip.Add())
+            appNo = CInt(Member(slip, "AppNo"))
+        End Using
+        Dim mei As DataTable = Table("SELECT 商品コード, 数量, 金額 FROM t_HatcyuuDenMei WHERE 伝票登録番号=" & appNo)
+        Assert.Equal("2001", mei.Rows.Cast(Of DataRow).Single()("商品コード"))
+        Assert.Equal(1800D, Convert.ToDecimal(mei.Rows(0)("金額")))
+        Assert.Equal(#12/20/2026#, CDate(Table("SELECT 納期 FROM t_HatcyuuDen").Rows(0)(0)))
+
+        SettingsMain.Setting().InputManagerCode = 3
+        Using slip As New ConsignHatcyuu
+            Assert.True(slip.Delete(appNo))
+        End Using
+        Assert.Equal(0, Table("SELECT * FROM t_HatcyuuDen").Rows.Count)
+        Assert.Equal(0, Table("SELECT * FROM t_HatcyuuDenMei").Rows.Count)
+        Dim del As DataRow = Table("SELECT 伝票番号, 削除日, 削除担当者コード FROM t_HatcyuuDenDel").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(7, Convert.ToInt32(del("伝票番号")))
+        Assert.Equal("3", Convert.ToString(del("削除担当者コード")))
+        Assert.False(IsDBNull(del("削除日")))
+        Assert.Equal("2001", Table("SELECT 商品コード FROM t_HatcyuuDenMeiDel").Rows.Cast(Of DataRow).Single()(0))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseSlipIsStoredWithItsLines()
+        Using slip As New ConsignShiire
+            SetValues(slip, "DenNo", 4, "DenCategory", 11, "DenDate", CType(#12/14/2026#, DateTime?), "ManagerCode", "1",
+                      "ShiireCode", "1002", "ShiireName", "緑川窯", "SoukoCode", "1", "Note1", "O'Brien", "Note2", "")
+            For Each line As Object() In {New Object() {1, "2001", 4, 600D}, New Object() {2, "", 0, 0D}, New Object() {3, "2002", 1, 400D}}
+                AddLine(slip, "LineNo", line(0), "DetailCategory", CType(1, Integer?), "ItemCode", line(1), "ItemName", "", "Quantity", line(2),
+                        "Tanka", line(3), "Unit", "", "UnitId", 0, "Kingaku", CInt(line(2)) * CDec(line(3)), "DetailNote", "")
+            Next
+            Assert.True(slip.Add())
+        End Using
+        Dim den As DataRow = Table("SELECT 伝票区分, 仕入先コード, 備考1, 転送フラグ FROM t_ShiireDen").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(11, Convert.ToInt32(den("伝票区分")))
+        Assert.Equal("O'Brien", den("備考1"))
+        ' a line with no product is left out
+        Dim mei As DataTable = Table("SELECT 商品コード, 金額 FROM t_ShiireDenMei ORDER BY 行")
+        Assert.Equal({"2001", "2002"}, mei.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal(2400D, Convert.ToDecimal(mei.Rows(0)(1)))
+    End Sub
+
+    <Fact>
+    Public Sub ConsignmentSlipIsStoredAndReadBack()
+        Using slip As New ConsignSlip
+            SetValues(slip, "SlipNo", 1, "SlipDate", CType(#12/14/2026#, Date?), "ManagerCode", "1", "OrderCode", "1", "ConsignCode", "2",
+                      "Note1", "CONSIGN-7", "Note2", "A1")
+            AddLine(slip, "LineNo", 1, "DetailCategory", CType(1, Integer?), "ItemCode", "2001", "ItemName", "白い茶碗", "KoubouName", "KT-10",
+                    "Length", "", "Breadth", "", "Quantity", 1, "Tanka", 1000D, "DetailNote", "")
+            Assert.True(slip.Add())
+        End Using
+        Using slip As New ConsignSlip
+            Assert.True(slip.Read(1))
+            Assert.Equal("2", CStr(Member(slip, "ConsignCode")))
+            Assert.Equal("A1", CStr(Member(slip, "Note2")))
+            Assert.Equal("2001", DirectCast(Member(slip, "ItemCode"), List(Of String)).Single())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' frmbarcodeprt writes one TMP_BARCODE row per label wanted and runs the label program, which
+    ''' prints them (the stand-in writes them to Output\BarcodePrt.txt).
+    ''' </summary>
+    <Fact>
+    Public Sub LabelsAreWrittenOnePerCopyAndPrintedByTheLabelProgram()
+        Dim home As String = Path.Combine(folder, "home")
+        Dim savedHome As String = Environment.GetEnvironmentVariable("HOME")
+        Dim savedDir As String = Environment.CurrentDirectory
+        Dim savedSettings As String = SettingsMain.Setting().SettingsFolder
+        Try
+            ' the label program reads the program's settings from its own HOME
+            Environment.SetEnvironmentVariable("HOME", home)
+            SettingsMain.Setting().SettingsFolder = Path.Combine(home, ".config", "IMP", "LorroVia", "Settings")
+            Directory.CreateDirectory(SettingsMain.Setting().SettingsFolder)
+            SettingsMain.Setting().OutPutFolder = folder & "Output" & Path.DirectorySeparatorChar
+            SettingsMain.Save()
+            Environment.CurrentDirectory = Path.GetDirectoryName(GetType(frmbarcodeprt).Assembly.Location)
+
+            Dim labels As New DataTable()
+            For Each c As String In {"商品コード", "商品名", "標準単価", "売価", "型番", "JAN"}
+                labels.Columns.Add(c, If(c.Contains("価"), GetType(Decimal), GetType(String)))
+            Next
+            labels.Columns.Add("枚数", GetType(Integer))
+            labels.Rows.Add("2001", "白い茶碗", 1000D, 1500D, "KT-10", "4900000000011", 3)
+            labels.Rows.Add("2002", "黒い湯呑", 800D, 1200D, "KT-20", "4900000000028", 0)
+            Exec("INSERT INTO TMP_BARCODE(コード) VALUES('9999')")
+
+            Using frm As New frmbarcodeprt With {.prtdata = labels}
+                frm.Show()
+                Application.DoEvents()
+                DirectCast(Member(frm, "BtnPrt2"), Button).PerformClick()
+            End Using
+
+            Assert.Equal({"2001", "2001", "2001"}, Table("SELECT コード FROM TMP_BARCODE").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+            Dim printed() As String = File.ReadAllLines(SettingsMain.Setting().OutPutFolder & "BarcodePrt.txt")
+            Assert.Equal("SATO Lesprit408v" & vbTab & "定価・JAN", printed(0))
+            Assert.Equal(3, printed.Count(Function(l) l = "2001" & vbTab & "白い茶碗" & vbTab & "KT-10" & vbTab & "1000" & vbTab & "4900000000011"))
+        Finally
+            Environment.SetEnvironmentVariable("HOME", savedHome)
+            Environment.CurrentDirectory = savedDir
+            SettingsMain.Setting().SettingsFolder = savedSettings
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The 3x10 label sheet prints TMP_BARCODE's labels after blank labels up to the chosen start,
+    ''' and takes the blanks out again.
+    ''' </summary>
+    <Fact>
+    Public Sub LabelSheetPrintsFromTheChosenPositionAndDropsItsBlanks()
+        HbInfo.CompanyName = "見本商事"
+        Exec("INSERT INTO TMP_BARCODE(コード, 商品名, 売価) VALUES('2001', '白い茶碗', '1500')")
+        Exec("INSERT INTO TMP_BARCODE(コード, 商品名, 売価) VALUES('2002', '黒い湯呑', '1200')")
+        Dim pages As List(Of List(Of String)) = Nothing
+        Using t As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If TypeOf f Is Report.frmRptPreview Then
+                                           pages = DirectCast(Member(f, "Viewer1"), DataDynamics.ActiveReports.Viewer.Viewer).Document.Pages.Select(Function(p) p.Texts).ToList()
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Using sheet As New F_BarCodePrt3
+                sheet.Show()
+                sheet.GetType().GetField("lblindex", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(sheet, 4)
+                Invoke(sheet, "Print", True)
+            End Using
+            t.Stop()
+        End Using
+
+        Dim texts As List(Of String) = Assert.Single(pages)
+        Assert.Contains("白い茶碗", texts)
+        Assert.Contains("黒い湯呑", texts)
+        Assert.Contains(String.Format("{0:C}", 1500D), texts)
+        Assert.DoesNotContain("-99999", texts)
+        ' two labels, no blank one, carry the company name
+        Assert.Equal(2, texts.Where(Function(s) s = "見本商事").Count())
+        Assert.Equal(2, Table("SELECT * FROM TMP_BARCODE").Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' 棚番号 edited in frmSyohinInfo's grid is saved to MST_SYOINFO: added for a product without
+    ''' one, changed for a product that has one.
+    ''' </summary>
+    <Fact>
+    Public Sub ShelfNumbersAreAddedAndChanged()
+        Exec("INSERT INTO MST_SYOINFO(商品コード, 予備コード, 棚番号) VALUES('2002', 'Y9', 'OLD')")
+        Using frm As New frmSyohinInfo
+            Dim rows As DataTable = DirectCast(Member(frm, "GridTable"), DataTable)
+            rows.Select("商品コード='2001'")(0)("棚番号") = "A-01-3"
+            rows.Select("商品コード='2002'")(0)("棚番号") = "B-02-1"
+            Invoke(frm, "DataEdit", False)
+        End Using
+        Dim info As DataTable = Table("SELECT 商品コード, 予備コード, 棚番号 FROM MST_SYOINFO ORDER BY 商品コード")
+        Assert.Equal({"2001", "2002"}, info.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal("A-01-3", info.Rows(0)("棚番号"))
+        Assert.Equal("B-02-1", info.Rows(1)("棚番号"))
+        Assert.Equal("Y9", info.Rows(1)("予備コード"))
+    End Sub
+
+End Class
