@@ -550,7 +550,7 @@ Partial Class frmInputJyucyuu
         Me.ClmUnitId.FillWeight = 65.0!
         Me.ClmUnitId.Frozen = True
         Me.ClmUnitId.HeaderText = "単位ID"
-        Me.ClmUnitId.Name = "ClmUnitId"
+        Me.ClmUnitId.Name = "clmUnitId"
         Me.ClmUnitId.ReadOnly = True
         Me.ClmUnitId.Visible = False
         Me.ClmUnitId.Width = 65
@@ -579,7 +579,6 @@ Partial Class frmInputJyucyuu
         Me.BtnAdd.TabIndex = 277
         Me.BtnAdd.Text = "商品登録"
         Me.BtnAdd.UseVisualStyleBackColor = True
-        Me.BtnAdd.Visible = False
         '
         'Label1
         '

@@ -443,7 +443,7 @@ Public Class frmInputJyucyuu
                 gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value = ""
             ElseIf String.IsNullOrEmpty(Convert.ToString( _
                                         gridMeisai.Item(gridMeisai.Columns("clmCode").Index, e.RowIndex).Value)) _
-            OrElse PreviousValue <> Convert.ToString(gridview.Item(gridview.Columns("clmcode").Index, e.RowIndex).Value) Then
+            OrElse PreviousValue <> Convert.ToString(gridview.Item(gridview.Columns("clmCode").Index, e.RowIndex).Value) Then
                 Dim str As String = gridMeisai.Item(e.ColumnIndex, e.RowIndex).Value.ToString
                 If Not LoadSyohin(str, e.RowIndex) Then
                     SyohinClear(e.RowIndex)
@@ -588,7 +588,7 @@ Public Class frmInputJyucyuu
 
             Try
                 Using hb As New HbOdds
-                    hb.Connect()
+                    hb.Connect(False)
                     hb.ProgressBaseForm = Me.ParentForm
                     Dim msg As String = ""
                     Dim denDate As Date
@@ -617,7 +617,7 @@ Public Class frmInputJyucyuu
             ' Validation runs again here, so the save from Form_FormClosing is checked as well.
             If InputCheck() Then
                 Using hb As New HbOdds
-                    hb.Connect()
+                    hb.Connect(False)
                     hb.ProgressBaseForm = Me.ParentForm
 
                     '伝票データ
@@ -722,7 +722,7 @@ Public Class frmInputJyucyuu
 
             Try
                 Using HBODD As New HbOdds
-                    HBODD.Connect()
+                    HBODD.Connect(False)
                     If HBODD.GetHbJyucyuuDen(info.denNo, info.tCode, info.denDate, denObj) Then
 
                         txtDenNum.Text = Convert.ToString(denObj.DenNo).PadLeft(10, "0"c)
@@ -771,6 +771,8 @@ Public Class frmInputJyucyuu
                                 .Item("備考") = denObj.DetailNote.Item(i)
                             End With
                         Next
+                        ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                        gridMeisai.RefreshEdit()
 
                         Return True
                     Else
@@ -1030,7 +1032,8 @@ Public Class frmInputJyucyuu
         End If
     End Sub
 
-    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellValidated
+    ' Runs at CellEndEdit, once the edited value is committed (Mono raises CellValidated before it).
+    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellEndEdit
         '単価、数量から金額の自動計算
         If e.ColumnIndex = gridMeisai.Columns("clmTanka").Index OrElse e.ColumnIndex = gridMeisai.Columns("clmSuryo").Index Then
 
@@ -1524,7 +1527,7 @@ Public Class frmInputJyucyuu
 
     Private Sub GetDenRireki()
         Using HBODD As New HbOdds
-            HBODD.Connect()
+            HBODD.Connect(False)
             wd.WaitString = "受注伝票履歴を取得しています"
             wd.Start()
             gDenNoBuf.Clear()

@@ -440,7 +440,7 @@ Public Class frmInputUriage
         If dgv.Columns(e.ColumnIndex).Name = "clmCode" Then
             If gridMeisai(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
                 gridMeisai(e.ColumnIndex, e.RowIndex).Value = ""
-            ElseIf (String.IsNullOrEmpty(Convert.ToString(gridMeisai(Me.gridMeisai.Columns.Item("clmCode").Index, e.RowIndex).Value)) OrElse PreviousValue <> Convert.ToString(dgv(dgv.Columns.Item("clmcode").Index, e.RowIndex).Value)) Then
+            ElseIf (String.IsNullOrEmpty(Convert.ToString(gridMeisai(Me.gridMeisai.Columns.Item("clmCode").Index, e.RowIndex).Value)) OrElse PreviousValue <> Convert.ToString(dgv(dgv.Columns.Item("clmCode").Index, e.RowIndex).Value)) Then
                 Dim code As String = gridMeisai(e.ColumnIndex, e.RowIndex).Value.ToString
                 If Not LoadSyohin(code, e.RowIndex) Then
                     SyohinClear(e.RowIndex)
@@ -720,6 +720,8 @@ Public Class frmInputUriage
                                 .Item("備考") = cUri.DetailNote(i)
                             End With
                         Next
+                        ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                        gridMeisai.RefreshEdit()
 
                         Return True
                     Else
@@ -960,7 +962,8 @@ Public Class frmInputUriage
     ''' <summary>
     ''' Amount is price times quantity, e.g. 1,200 × 3 = 3,600. Empty cells count as 0.
     ''' </summary>
-    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellValidated
+    ' Runs at CellEndEdit, once the edited value is committed (Mono raises CellValidated before it).
+    Private Sub gridMeisai_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridMeisai.CellEndEdit
         If e.ColumnIndex = gridMeisai.Columns.Item("clmTanka").Index OrElse e.ColumnIndex = gridMeisai.Columns.Item("clmSuryo").Index Then
             Dim tanka As Decimal = Convert.ToDecimal(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmTanka").Index, e.RowIndex).Value.ToString, "0"))
             Dim suryo As Integer = Convert.ToInt32(Common.CommonUtil.Nz(gridMeisai.Item(gridMeisai.Columns.Item("clmSuryo").Index, e.RowIndex).Value.ToString, "0"))

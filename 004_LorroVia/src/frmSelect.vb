@@ -473,6 +473,8 @@ Public Class frmSelect
                 .Visible = False
                 .BeginUpdate()
 
+                ' Leaves virtual mode first: a list in virtual mode refuses Items.Clear (Mono).
+                .VirtualMode = False
                 .Items.Clear()
                 .Columns.Clear()
 
@@ -493,7 +495,7 @@ Public Class frmSelect
                 .Visible = True
 
                 listViewItemCollection = New System.Windows.Forms.ListView.ListViewItemCollection(Me.listItem)
-                listViewItemSelection = New System.Windows.Forms.ListView.SelectedIndexCollection(Me.listItem)
+                listViewItemSelection = Me.listItem.SelectedIndices
 
                 Return .Items.Count
 
