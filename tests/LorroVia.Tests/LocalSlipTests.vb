@@ -67,20 +67,75 @@ Public Class LocalSlipTests
     End Function
 
     Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Function
 
-    <Fact>
-    Public Sub PurchaseOrderIsStoredAndDeletedIntoTheDelTables()
-        Dim appNo As Integer
+    Private Shared Function AddPurchaseOrder() As Integer
         Using slip As New ConsignHatcyuu
             SetValues(slip, "DenNo", 7, "DenDate", CType(#12/14/2026#, DateTime?), "ManagerCode", "1", "ShiireCode", "1001",
                       "ShiireName", "青山陶器", "SoukoCode", "1", "Nouki", CType(#12/20/2026#, DateTime?), "Note1", "至急", "Note2", "")
             AddLine(slip, "LineNo", 1, "DetailCategory", CType(1, Integer?), "ItemCode", "2001", "ItemName", "白い茶碗", "Quantity", 3,
                     "Tanka", 600D, "Unit", "", "UnitId", 0, "Kingaku", 1800D, "DetailNote", "")
             Assert.True(slip.Add())
-            appNo = CInt(Member(slip, "AppNo"))
+            Return CInt(Member(slip, "AppNo"))
         End Using
+    End Function
+
+    Private Shared Sub AddPurchase()
+        Using slip As New ConsignShiire
+            SetValues(slip, "DenNo", 4, "DenCategory", 11, "DenDate", CType(#12/14/2026#, DateTime?), "ManagerCode", "1",
+                      "ShiireCode", "1002", "ShiireName", "緑川窯", "SoukoCode", "1", "Note1", "O'Brien", "Note2", "")
+            For Each line As Object() In {New Object() {1, "2001", 4, 600D}, New Object() {2, "", 0, 0D}, New Object() {3, "2002", 1, 400D}}
+                AddLine(slip, "LineNo", line(0), "DetailCategory", CType(1, Integer?), "ItemCode", line(1), "ItemName", "", "Quantity", line(2),
+                        "Tanka", line(3), "Unit", "", "UnitId", 0, "Kingaku", CInt(line(2)) * CDec(line(3)), "DetailNote", "")
+            Next
+            Assert.True(slip.Add())
+        End Using
+    End Sub
+
+    Private Shared Sub AddConsignment()
+        Using slip As New ConsignSlip
+            SetValues(slip, "SlipNo", 1, "SlipDate", CType(#12/14/2026#, Date?), "ManagerCode", "1", "OrderCode", "1", "ConsignCode", "2",
+                      "Note1", "CONSIGN-7", "Note2", "A1")
+            AddLine(slip, "LineNo", 1, "DetailCategory", CType(1, Integer?), "ItemCode", "2001", "ItemName", "白い茶碗", "KoubouName", "KT-10",
+                    "Length", "", "Breadth", "", "Quantity", 1, "Tanka", 1000D, "DetailNote", "")
+            Assert.True(slip.Add())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs a slip screen's F2 一括転送 against a new host install, answering its questions with
+    ''' Yes/OK, and returns the host's slip lines (code x quantity) read back through SQL.
+    ''' </summary>
+    Private Shared Function TransferAll(ByVal screen As Form) As List(Of String)
+        Dim dataPath As String = HbHost.HostSetup.Install(Path.Combine(Path.GetTempPath(), "LorroViaTests", Guid.NewGuid().ToString()), "admin", "secret")
+        SettingsHb.Setting().DataPath = dataPath
+        CommonValue.HbLoginUserNameTmp = "admin"
+        CommonValue.HbLoginUserPasswordTmp = "secret"
+        Using t As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       For Each b As Button In f.Controls.OfType(Of Button)()
+                                           If b.Text = "Yes" OrElse b.Text = "OK" Then b.PerformClick() : Exit For
+                                       Next
+                                   Next
+                               End Sub
+            t.Start()
+            screen.Show()
+            Invoke(screen, "HtDataAllTransfer")
+            t.Stop()
+        End Using
+        screen.Dispose()
+        Using db As New MsSql("Data Source=" & Path.GetDirectoryName(dataPath) & ";Initial Catalog=HB" & Path.GetFileNameWithoutExtension(dataPath) & "_" &
+                              Path.GetExtension(dataPath).Replace(".", "") & ";User Id=admin;password=secret;")
+            Return db.GetDataTable("SELECT RTRIM(SHO) AS SHO, SUU/10000 AS SUU FROM DENMEI ORDER BY DEN, GYO", "").Rows.Cast(Of DataRow)().
+                Select(Function(r) CStr(r(0)) & "x" & Convert.ToDecimal(r(1)).ToString("0.####")).ToList()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PurchaseOrderIsStoredAndDeletedIntoTheDelTables()
+        Dim appNo As Integer = AddPurchaseOrder()
         Dim mei As DataTable = Table("SELECT 商品コード, 数量, 金額 FROM t_HatcyuuDenMei WHERE 伝票登録番号=" & appNo)
         Assert.Equal("2001", mei.Rows.Cast(Of DataRow).Single()("商品コード"))
         Assert.Equal(1800D, Convert.ToDecimal(mei.Rows(0)("金額")))
@@ -101,15 +156,7 @@ Public Class LocalSlipTests
 
     <Fact>
     Public Sub PurchaseSlipIsStoredWithItsLines()
-        Using slip As New ConsignShiire
-            SetValues(slip, "DenNo", 4, "DenCategory", 11, "DenDate", CType(#12/14/2026#, DateTime?), "ManagerCode", "1",
-                      "ShiireCode", "1002", "ShiireName", "緑川窯", "SoukoCode", "1", "Note1", "O'Brien", "Note2", "")
-            For Each line As Object() In {New Object() {1, "2001", 4, 600D}, New Object() {2, "", 0, 0D}, New Object() {3, "2002", 1, 400D}}
-                AddLine(slip, "LineNo", line(0), "DetailCategory", CType(1, Integer?), "ItemCode", line(1), "ItemName", "", "Quantity", line(2),
-                        "Tanka", line(3), "Unit", "", "UnitId", 0, "Kingaku", CInt(line(2)) * CDec(line(3)), "DetailNote", "")
-            Next
-            Assert.True(slip.Add())
-        End Using
+        AddPurchase()
         Dim den As DataRow = Table("SELECT 伝票区分, 仕入先コード, 備考1, 転送フラグ FROM t_ShiireDen").Rows.Cast(Of DataRow).Single()
         Assert.Equal(11, Convert.ToInt32(den("伝票区分")))
         Assert.Equal("O'Brien", den("備考1"))
@@ -121,19 +168,34 @@ Public Class LocalSlipTests
 
     <Fact>
     Public Sub ConsignmentSlipIsStoredAndReadBack()
-        Using slip As New ConsignSlip
-            SetValues(slip, "SlipNo", 1, "SlipDate", CType(#12/14/2026#, Date?), "ManagerCode", "1", "OrderCode", "1", "ConsignCode", "2",
-                      "Note1", "CONSIGN-7", "Note2", "A1")
-            AddLine(slip, "LineNo", 1, "DetailCategory", CType(1, Integer?), "ItemCode", "2001", "ItemName", "白い茶碗", "KoubouName", "KT-10",
-                    "Length", "", "Breadth", "", "Quantity", 1, "Tanka", 1000D, "DetailNote", "")
-            Assert.True(slip.Add())
-        End Using
+        AddConsignment()
         Using slip As New ConsignSlip
             Assert.True(slip.Read(1))
             Assert.Equal("2", CStr(Member(slip, "ConsignCode")))
             Assert.Equal("A1", CStr(Member(slip, "Note2")))
             Assert.Equal("2001", DirectCast(Member(slip, "ItemCode"), List(Of String)).Single())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrdersSentFromTheScreenAreInTheHostAndMarkedSent()
+        AddPurchaseOrder()
+        Assert.Equal({"2001x3"}, TransferAll(New frmInputHatcyuu("", 0)))
+        Assert.Equal(1, Convert.ToInt32(Table("SELECT 転送フラグ FROM t_HatcyuuDen").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchasesSentFromTheScreenAreInTheHostAndMarkedSent()
+        AddPurchase()
+        Assert.Equal({"2001x4", "2002x1"}, TransferAll(New frmInputShiire("", 0)))
+        Assert.Equal(1, Convert.ToInt32(Table("SELECT 転送フラグ FROM t_ShiireDen").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ConsignmentsSentFromTheScreenAreInTheHostAndMarkedSent()
+        AddConsignment()
+        Assert.Equal({"2001x1"}, TransferAll(New frmInputItaku(0)))
+        Assert.Equal(1, Convert.ToInt32(Table("SELECT 転送フラグ FROM t_ItakuDen").Rows(0)(0)))
     End Sub
 
     ''' <summary>
