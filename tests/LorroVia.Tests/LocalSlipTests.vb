@@ -282,6 +282,44 @@ Public Class LocalSlipTests
     End Sub
 
     ''' <summary>
+    ''' frmHandyData's F4 previews the shown tab's rows, as the filters leave them, with that tab's
+    ''' report.
+    ''' </summary>
+    <Fact>
+    Public Sub HandyDataPreviewShowsTheShownTabsRows()
+        For Each key As String In {"商品名１", "商品名２", "商品名３", "商品名４", "商品名５"}
+            SettingsHb.Setting().HbSyoLimitKomoku(key) = key.Replace("１", "")
+        Next
+        Exec("INSERT INTO MST_SHIIRE(コード, 仕入先コード, 名称1) VALUES('1002', '1002', '緑川窯')")
+        Exec("INSERT INTO t_HtShi(日付, 担当CD, 仕入先CD, 商品CD, 数量, 単価) VALUES('2026-12-10', '1', '1002', '2001', 6, 600)")
+        Exec("INSERT INTO t_HtShi(日付, 担当CD, 仕入先CD, 商品CD, 数量, 単価) VALUES('2026-12-11', '1', '1002', '2002', 2, 400)")
+        Dim pages As List(Of List(Of String)) = Nothing
+        Using t As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If TypeOf f Is Report.frmRptPreview Then
+                                           pages = DirectCast(Member(f, "Viewer1"), DataDynamics.ActiveReports.Viewer.Viewer).Document.Pages.Select(Function(p) p.Texts).ToList()
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Using frm As New frmHandyData
+                frm.Show()
+                DirectCast(frm.Controls.Find("tabControl1", True).Single(), TabControl).SelectedIndex = 1
+                DirectCast(frm.Controls.Find("mtxtDate", True).Single(), Control).Text = "20261211"
+                DirectCast(frm.Controls.Find("ButtonF8", True).Single(), Button).PerformClick()
+                DirectCast(frm.Controls.Find("ButtonF4", True).Single(), Button).PerformClick()
+            End Using
+            t.Stop()
+        End Using
+        Dim texts As List(Of String) = Assert.Single(pages)
+        Assert.Contains("緑川窯", texts)
+        Assert.Contains("黒い湯呑", texts)
+        Assert.DoesNotContain("白い茶碗", texts)
+    End Sub
+
+    ''' <summary>
     ''' 棚番号 edited in frmSyohinInfo's grid is saved to MST_SYOINFO: added for a product without
     ''' one, changed for a product that has one.
     ''' </summary>
