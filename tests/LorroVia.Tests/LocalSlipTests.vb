@@ -199,6 +199,40 @@ Public Class LocalSlipTests
     End Sub
 
     ''' <summary>
+    ''' The host purchase browser lists a purchase slip sent to the host and opens its lines in
+    ''' the purchase detail view.
+    ''' </summary>
+    <Fact>
+    Public Sub HostPurchaseOpensInThePurchaseDetailView()
+        AddPurchase()
+        TransferAll(New frmInputShiire("", 0))
+        Dim opened As Form = Nothing
+        Dim lines As New List(Of String)
+        Using t As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.Modal AndAlso f.Visible AndAlso opened Is Nothing Then
+                                           opened = f
+                                           For Each r As DataRow In DirectCast(Member(f, "Dt"), DataTable).Rows
+                                               lines.Add(CStr(r("商品コード")) & "x" & CStr(r("数量")))
+                                           Next
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Using browser As New frmSelectDaijinShiire
+                browser.Show()
+                Invoke(browser, "ListDenpyo")
+                Invoke(browser, "SelectList", DirectCast(Member(browser, "listItem"), ListView).Items(0))
+            End Using
+            t.Stop()
+        End Using
+        Assert.IsType(Of FrmDaijinShiireMei)(opened)
+        Assert.Equal({"2001x4", "2002x1"}, lines)
+    End Sub
+
+    ''' <summary>
     ''' frmbarcodeprt writes one TMP_BARCODE row per label wanted and runs the label program, which
     ''' prints them (the stand-in writes them to Output\BarcodePrt.txt).
     ''' </summary>
