@@ -335,8 +335,14 @@ Public Class frmMenu
                             exec_barcode()
                         Case Keys.NumPad2 '棚番登録
                             Call RunInputTanaNumber(Me.ParentForm)
-                        Case Keys.NumPad3
-                        Case Keys.NumPad4
+                        Case Keys.NumPad3 'ラベル用紙印刷(3×10)
+                            Using frm As New F_BarCodePrt3
+                                frm.ShowDialog(Me)
+                            End Using
+                        Case Keys.NumPad4 'ラベル用紙印刷(5列)
+                            Using frm As New F_BarCodePrt5
+                                frm.ShowDialog(Me)
+                            End Using
                         Case Keys.NumPad5
                         Case Keys.NumPad6
                         Case Keys.NumPad7
@@ -510,8 +516,8 @@ Public Class frmMenu
         lblTitle.Text = "印刷"
         btnMenu1.Text = "  １. バーコード出力"
         btnMenu2.Text = "  ２. 棚番登録"
-        btnMenu3.Text = ""
-        btnMenu4.Text = ""
+        btnMenu3.Text = "  ３. ラベル用紙印刷(3×10)"
+        btnMenu4.Text = "  ４. ラベル用紙印刷(5列)"
         btnMenu5.Text = ""
         btnMenu6.Text = ""
         btnMenu7.Text = ""

@@ -32,7 +32,9 @@ Public Class MenuTests
         New String() {"NumPad9", "NumPad3", "frmHandyDataToHb"},
         New String() {"NumPad9", "NumPad4", "frmRegiImport"},
         New String() {"NumPad0", "NumPad1", "F_Barcode"},
-        New String() {"NumPad0", "NumPad2", "frmSyohinInfo"}}
+        New String() {"NumPad0", "NumPad2", "frmSyohinInfo"},
+        New String() {"NumPad0", "NumPad3", "F_BarCodePrt3"},
+        New String() {"NumPad0", "NumPad4", "F_BarCodePrt5"}}
 
     <Fact>
     Public Sub EverySubmenuEntryOpensItsScreen()
@@ -58,14 +60,23 @@ Public Class MenuTests
         End Using
         Dim menu As frmMenu = frmMenu.GetInstance()
         Dim title As Control = menu.Controls.Find("lblTitle", True)(0)
+        ' The label sheets open as dialogs: a timer notes and closes whatever dialog is open.
+        Dim dialogShown As String = Nothing
+        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                        dialogShown = f.GetType().Name
+                                        f.Close()
+                                    Next
+                                End Sub
         Try
             For Each entry As String() In Entries
                 Press(menu, entry(0))
                 Assert.NotEqual("メインメニュー", title.Text)
                 Press(menu, entry(1))
                 Dim opened As Form = main.MdiChildren.FirstOrDefault(Function(f) f.GetType().Name = entry(2))
-                Assert.True(opened IsNot Nothing, entry(2) & " did not open")
-                opened.Dispose()
+                Assert.True(opened IsNot Nothing OrElse dialogShown = entry(2), entry(2) & " did not open")
+                If opened IsNot Nothing Then opened.Dispose()
                 Press(menu, "F12")
                 Assert.Equal("メインメニュー", title.Text)
             Next
@@ -78,6 +89,7 @@ Public Class MenuTests
                 Press(menu, "F12")
             Next
         Finally
+            closer.Dispose()
             For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 f.Dispose()
             Next
