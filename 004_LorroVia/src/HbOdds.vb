@@ -466,10 +466,12 @@ Partial Public Class HbOdds
             saveSettings.UridenSuuti4 = RTrim(Convert.ToString(RecordValue(dt.Select("ID=11 AND ADMIT=111"), "TITLE")))
             saveSettings.UridenSuuti5 = RTrim(Convert.ToString(RecordValue(dt.Select("ID=11 AND ADMIT=112"), "TITLE")))
             saveSettings.UridenSuuti6 = RTrim(Convert.ToString(RecordValue(dt.Select("ID=11 AND ADMIT=113"), "TITLE")))
-            ' Dictionary.Add throws ArgumentException when the key is already present. If
-            ' HbUridenCredit, HbSyoLimitKomoku or HbTokuiLimitKomoku still hold these keys, a
-            ' repeated call fails here. DirectCast also requires each of them to hold a
+            ' The titles are taken anew on every call (a start that changed the company data
+            ' calls this on loaded settings). DirectCast requires each of them to hold a
             ' Dictionary(Of String, String).
+            saveSettings.HbUridenCredit.Clear()
+            saveSettings.HbSyoLimitKomoku.Clear()
+            saveSettings.HbTokuiLimitKomoku.Clear()
             DirectCast(saveSettings.HbUridenCredit, Dictionary(Of String, String)).Add("送らない", "")
             DirectCast(saveSettings.HbUridenCredit, Dictionary(Of String, String)).Add("摘要", RTrim(Convert.ToString(RecordValue(dt.Select("ID=11 AND ADMIT=27"), "TITLE"))))
             DirectCast(saveSettings.HbUridenCredit, Dictionary(Of String, String)).Add("予備摘要", RTrim(Convert.ToString(RecordValue(dt.Select("ID=11 AND ADMIT=30"), "TITLE"))))

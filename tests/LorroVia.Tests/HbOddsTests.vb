@@ -52,6 +52,10 @@ Public Class HbOddsTests
             Assert.Equal("HB0001_001", odds.HbSqlServerIncetanceName)
             Assert.True(odds.GetHbExeInfo(odds.GetBasePath(HostSetup.VersionKey)))
             Assert.True(odds.GetHbSettings())
+            ' A start that finds other company data takes the settings again over the saved ones.
+            SettingsHb.Save()
+            SettingsHb.Load()
+            Assert.True(odds.GetHbSettings())
         End Using
         Assert.Equal(16, SettingsHbVer.Setting().HbVersion)
         Assert.Equal(6, SettingsHb.Setting().HbSyohinDigit)
