@@ -255,6 +255,18 @@ Public Class DataGridViewEx
         Return False
     End Function
 
+    ''' <summary>
+    ''' Mono's grid ends the key preview of every key its editing text box takes, so F1 to F12
+    ''' typed in a cell never reached the form's KeyDown (KeyPreview); they go on to the parent
+    ''' as on .NET.
+    ''' </summary>
+    Protected Overrides Function ProcessKeyPreview(ByRef m As System.Windows.Forms.Message) As Boolean
+        If m.Msg = &H100 AndAlso m.WParam.ToInt32() >= Keys.F1 AndAlso m.WParam.ToInt32() <= Keys.F12 AndAlso Parent IsNot Nothing Then
+            Return CBool(GetType(Control).GetMethod("ProcessKeyPreview", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Parent, New Object() {m}))
+        End If
+        Return MyBase.ProcessKeyPreview(m)
+    End Function
+
 End Class
 ''' <summary>
 ''' Row header cell that paints every part except ContentBackground; the grid uses it while

@@ -155,6 +155,22 @@ Public Class LocalSlipTests
     End Sub
 
     <Fact>
+    Public Sub FunctionKeyInAnEditedGridCellReachesTheScreen()
+        AddPurchaseOrder()
+        Using screen As New frmInputHatcyuu("", 0)
+            screen.Show()
+            Dim grid As DataGridViewEx = DirectCast(Member(screen, "gridMeisai"), DataGridViewEx)
+            grid.Enabled = True
+            grid.CurrentCell = grid(grid.Columns("clmCode").Index, 0)
+            grid.BeginEdit(True)
+            Assert.True(grid.IsCurrentCellInEditMode)
+            ' F5 (first slip) as the editing text box gets it from the message loop.
+            Invoke(grid.EditingControl, "ProcessKeyMessage", Message.Create(grid.EditingControl.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero))
+            Assert.Equal("0000000007", DirectCast(Member(screen, "txtDenNum"), Control).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PurchaseSlipIsStoredWithItsLines()
         AddPurchase()
         Dim den As DataRow = Table("SELECT 伝票区分, 仕入先コード, 備考1, 転送フラグ FROM t_ShiireDen").Rows.Cast(Of DataRow).Single()
