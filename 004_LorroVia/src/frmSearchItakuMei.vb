@@ -502,10 +502,10 @@ Public Class frmSearchItakuMei
         txtKingaku2.Text = Kingaku2
         txtBikou.Text = Bikou
 
-        mTxtEditDate1.Text = EditDate1
-        mTxtEditDate2.Text = EditDate2
-        mTxtAddDate1.Text = AddDate1
-        mTxtAddDate2.Text = AddDate2
+        mTxtEditDate1.Text = If(EditDate1, "")
+        mTxtEditDate2.Text = If(EditDate2, "")
+        mTxtAddDate1.Text = If(AddDate1, "")
+        mTxtAddDate2.Text = If(AddDate2, "")
 
     End Sub
 

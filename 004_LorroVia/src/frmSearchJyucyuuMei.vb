@@ -683,10 +683,10 @@ Public Class frmSearchJyucyuuMei
         Me.txtKingaku1.Text = Me.Kingaku1
         Me.txtKingaku2.Text = Me.Kingaku2
         Me.txtBikou.Text = Me.Bikou
-        Me.mTxtEditDate1.Text = Me.EditDate1
-        Me.mTxtEditDate2.Text = Me.EditDate2
-        Me.mTxtAddDate1.Text = Me.AddDate1
-        Me.mTxtAddDate2.Text = Me.AddDate2
+        Me.mTxtEditDate1.Text = If(Me.EditDate1, "")
+        Me.mTxtEditDate2.Text = If(Me.EditDate2, "")
+        Me.mTxtAddDate1.Text = If(Me.AddDate1, "")
+        Me.mTxtAddDate2.Text = If(Me.AddDate2, "")
     End Sub
 
     Private Sub ControlValueToProperty()

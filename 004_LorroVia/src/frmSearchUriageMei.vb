@@ -449,10 +449,10 @@ Public Class frmSearchUriageMei
         Me.txtKingaku2.Text = Kingaku2
 
         Me.txtBikou.Text = Bikou
-        Me.mTxtEditDate1.Text = EditDate1
-        Me.mTxtEditDate2.Text = EditDate2
-        Me.mTxtAddDate1.Text = AddDate1
-        Me.mTxtAddDate2.Text = AddDate2
+        Me.mTxtEditDate1.Text = If(EditDate1, "")
+        Me.mTxtEditDate2.Text = If(EditDate2, "")
+        Me.mTxtAddDate1.Text = If(AddDate1, "")
+        Me.mTxtAddDate2.Text = If(AddDate2, "")
     End Sub
 
     'Control値をプロパティの格納

@@ -155,6 +155,38 @@ Public Class LocalSlipTests
     End Sub
 
     <Fact>
+    Public Sub SalesListIsNarrowedByTheConditionOfItsSearchDialog()
+        Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('0000000002002', '0000000002002', '黒い湯呑')")
+        Exec("INSERT INTO t_UriageDen(伝票番号, 得意先コード, 得意先名, 更新日) VALUES(11, '000101', '山田商店', #2026/12/01 10:00:00#)")
+        Exec("INSERT INTO t_UriageDen(伝票番号, 得意先コード, 得意先名, 更新日) VALUES(12, '000102', '川口商会', #2026/12/10 10:00:00#)")
+        Exec("INSERT INTO t_UriageDen(伝票番号, 得意先コード, 得意先名, 更新日) VALUES(13, '000101', '山田商店', #2026/12/14 10:00:00#)")
+        Exec("INSERT INTO t_UriageDenMei(伝票登録番号, 行, 商品コード) SELECT 登録番号, 1, '0000000002002' FROM t_UriageDen WHERE 伝票番号 >= 12")
+        Exec("INSERT INTO t_UriageDenMei(伝票登録番号, 行, 商品コード) SELECT 登録番号, 2, '0000000002001' FROM t_UriageDen")
+        Using list As frmInputUriageList = frmInputUriageList.GetInstance()
+            list.Show()
+            Dim grid As DataGridView = DirectCast(list.Controls.Find("gridList", True)(0), DataGridView)
+            Assert.Equal(3, grid.Rows.Count)
+            ' F4: product 2002, updated up to 2026/12/12
+            Using t As New Windows.Forms.Timer With {.Interval = 100}
+                AddHandler t.Tick, Sub()
+                                       Dim dlg As frmSearchUriageMei = Application.OpenForms.OfType(Of frmSearchUriageMei)().FirstOrDefault(Function(f) f.Visible)
+                                       If dlg Is Nothing Then Return
+                                       t.Stop()
+                                       dlg.Controls.Find("txtSyohin1", True)(0).Text = "0000000002002"
+                                       dlg.Controls.Find("mTxtEditDate2", True)(0).Text = "20261212"
+                                       DirectCast(dlg.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                   End Sub
+                t.Start()
+                Invoke(list, "FunctionKey", 4)
+            End Using
+            Assert.Equal({12}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToInt32(r.Cells("伝票番号").Value)).ToArray())
+            ' F11 clears the condition
+            Invoke(list, "FunctionKey", 11)
+            Assert.Equal(3, grid.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PurchaseSlipIsStoredWithItsLines()
         AddPurchase()
         Dim den As DataRow = Table("SELECT 伝票区分, 仕入先コード, 備考1, 転送フラグ FROM t_ShiireDen").Rows.Cast(Of DataRow).Single()
