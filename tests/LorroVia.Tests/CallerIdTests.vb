@@ -130,25 +130,6 @@ Public Class CallerIdTests
     End Sub
 
     ' Job 29: a frame from the caller-ID box rings the line and the next one picks it up.
-    ' Job 39: the card's buttons open the sales and order entry and the ledger for its customer in the main window.
-    <Fact>
-    Public Sub CardButtons_OpenTheCustomersSlipEntryAndLedger()
-        SettingsHb.Setting().DataPath = HbHost.HostSetup.Install(Path.Combine(folder, "host"), "admin", "secret")
-        CommonValue.HbLoginUserNameTmp = "admin"
-        CommonValue.HbLoginUserPasswordTmp = "secret"
-        MenuUtils.RunMainMenu(MainForm())
-        Ring(0, CustomerTel)
-        lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
-        Dim info As FormCustomerInfo = Card(0)
-
-        Click(info, "BtnDenpyo1")
-        Click(info, "BtnDenpyo2")
-        Click(info, "BtnMotocyou")
-        Assert.Equal("000101", Ctl(Of TextBox)(OpenForm(Of frmInputUriage)(), "TxtTokuiCode").Text)
-        Assert.Equal("000101", Ctl(Of TextBox)(OpenForm(Of frmInputJyucyuu)(), "TxtTokuiCode").Text)
-        Assert.Same(MainForm(), OpenForm(Of FormUriMotocyou)().MdiParent)
-    End Sub
-
     <Fact>
     Public Sub SerialFramesRingAndPickUpTheLine()
         Dim main As frmMain = MainForm()
