@@ -1,7 +1,8 @@
 ' Stand-in for the Jet SQL dialect: turns one Jet statement, as the program sends it, into SQLite
 ' SQL. #date# literals become stored-form text, & a null-safe text join, ISNULL/LEFT/Format the
 ' JetFunctions, DELETE * a DELETE, @@IDENTITY last_insert_rowid(), "..." strings '...', named @markers
-' positional ?, full-width digits in names ASCII, [file].[table] an attached schema, SET a.x = .. a
+' positional ?, full-width digits in names ASCII (a result column keeps the name the select list
+' writes), [file].[table] an attached schema, SET a.x = .. a
 ' SET x = .., UPDATE a INNER JOIN b ON c SET .. an UPDATE .. FROM, and INSERT INTO t SELECT s.* a
 ' by-name column list.
 Option Strict On
@@ -49,11 +50,11 @@ Namespace Global.System.Data.OleDb
                         k.Text = "?"
                         markers += 1
                     Case "b"c
-                        k.Text = Narrow(k.Text)
+                        k.Text = Narrowed(t, i)
                         Dim n As Integer = NextSig(t, i)
                         If n > 0 AndAlso t(n).Text = "." AndAlso IsFileName(k.Name) Then k.Text = JetEngine.Attach(cn, k.Name, attached) : k.Kind = "i"c
                     Case "i"c
-                        k.Text = Narrow(k.Text)
+                        k.Text = Narrowed(t, i)
                         Dim n As Integer = NextSig(t, i)
                         If k.Is_("@@IDENTITY") Then
                             k.Text = "last_insert_rowid()"
@@ -139,6 +140,35 @@ Namespace Global.System.Data.OleDb
                 If sb(i) >= ChrW(&HFF10) AndAlso sb(i) <= ChrW(&HFF19) Then sb(i) = ChrW(AscW(sb(i)) - &HFF10 + 48)
             Next
             Return sb.ToString()
+        End Function
+
+        ' Name i narrowed; in the statement's own select list an alias stays as written, and a column
+        ' that is a whole item is given its written name as alias: Jet names the result so.
+        Private Shared Function Narrowed(ByVal t As List(Of Tok), ByVal i As Integer) As String
+            Dim ascii As String = Narrow(t(i).Text)
+            If ascii = t(i).Text OrElse Not InSelectList(t, i) Then Return ascii
+            Dim p As Integer = PrevSig(t, i)
+            If t(p).Is_("AS") Then Return t(i).Text
+            Dim n As Integer = NextSig(t, i)
+            If n >= 0 AndAlso t(n).Text <> "," AndAlso Not t(n).Is_("FROM") Then Return ascii
+            While t(p).Text = "."
+                p = PrevSig(t, PrevSig(t, p))
+            End While
+            If t(p).Text = "," OrElse t(p).Is_("SELECT") OrElse t(p).Is_("DISTINCT") Then Return ascii & " AS [" & t(i).Name & "]"
+            Return ascii
+        End Function
+
+        ' Whether token i is in the select list of the statement itself, not of a subquery.
+        Private Shared Function InSelectList(ByVal t As List(Of Tok), ByVal i As Integer) As Boolean
+            Dim depth As Integer = 0
+            Dim word As String = ""
+            For j As Integer = i - 1 To 0 Step -1
+                If t(j).Text = ")" Then depth += 1
+                If t(j).Text = "(" Then depth -= 1
+                If depth < 0 Then Return False
+                If depth = 0 AndAlso word = "" AndAlso (t(j).Is_("SELECT") OrElse t(j).Is_("FROM")) Then word = t(j).Text.ToUpperInvariant()
+            Next
+            Return word = "SELECT"
         End Function
 
         Private Shared Function IsFileName(ByVal name As String) As Boolean

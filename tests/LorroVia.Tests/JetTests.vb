@@ -285,6 +285,16 @@ Public Class JetTests
         Assert.Equal(5, Convert.ToInt32(Scalar("SELECT 商品分類1コード FROM MST_SYOHIN")))
     End Sub
 
+    ' frmHandyData binds its grids to 商品名１: a result column keeps the full-width digit that the SELECT writes.
+    <Fact>
+    Public Sub ResultColumn_KeepsFullWidthDigitOfTheSelect()
+        Exec("INSERT INTO MST_SYOHIN (コード, 名称1) VALUES ('1', '湯呑')")
+        Assert.Equal("商品名１", Table("SELECT 名称１ AS 商品名１ FROM MST_SYOHIN").Columns(0).ColumnName)
+        Dim dt As DataTable = Table("SELECT 商品名１ FROM (SELECT 名称１ AS 商品名１ FROM MST_SYOHIN)")
+        Assert.Equal("商品名１", dt.Columns(0).ColumnName)
+        Assert.Equal("湯呑", dt.Rows(0)(0))
+    End Sub
+
     ' FormKanrenEdit reads the two 名称1 of its nested joins as MST_TOKUI.名称1 and MST_SHIIRE.名称1.
     <Fact>
     Public Sub KanrenList_NestedJoinsNameDuplicateColumnsByTable()
