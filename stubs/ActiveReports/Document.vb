@@ -50,17 +50,19 @@ Namespace DataDynamics.ActiveReports.Document
                     End Using
                 End If
                 Dim index As Integer = 0
-                AddHandler pd.QueryPageSettings,
-                    Sub(sender As Object, e As QueryPageSettingsEventArgs)
-                        Dim p As Page = Pages(index)
-                        e.PageSettings.Landscape = p.Width > p.Height
-                        e.PageSettings.PaperSize = New PaperSize(Name, CInt(Math.Min(p.Width, p.Height) * 100), CInt(Math.Max(p.Width, p.Height) * 100))
-                    End Sub
+                ' Mono takes paper and orientation only from the document's DefaultPageSettings, not per
+                ' page (QueryPageSettings): the pages of a run share one size.
+                If Pages.Count > 0 Then
+                    Dim p As Page = Pages(0)
+                    pd.DefaultPageSettings.Landscape = p.Width > p.Height
+                    pd.DefaultPageSettings.PaperSize = New PaperSize(Name, CInt(Math.Min(p.Width, p.Height) * 100), CInt(Math.Max(p.Width, p.Height) * 100))
+                End If
                 AddHandler pd.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
-                        e.Graphics.PageUnit = GraphicsUnit.Pixel
-                        e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * e.Graphics.DpiX / 100, -e.PageSettings.HardMarginY * e.Graphics.DpiY / 100)
-                        Pages(index).Draw(e.Graphics, e.Graphics.DpiX)
+                        ' In points: Mono's printing places text drawn in pixels as if the numbers were points.
+                        e.Graphics.PageUnit = GraphicsUnit.Point
+                        e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * 72 / 100, -e.PageSettings.HardMarginY * 72 / 100)
+                        Pages(index).Draw(e.Graphics, 72)
                         index += 1
                         e.HasMorePages = index < Pages.Count
                     End Sub
@@ -99,9 +101,8 @@ Namespace DataDynamics.ActiveReports.Document
             End Using
         End Function
 
-        ''' <summary>Draws the page onto g in pixels, at dpi pixels per inch.</summary>
+        ''' <summary>Draws the page onto g in its page unit, at dpi units per inch.</summary>
         Friend Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
-            g.PageUnit = GraphicsUnit.Pixel
             For Each d As Action(Of Graphics, Single) In _draws
                 d(g, dpi)
             Next
@@ -112,6 +113,7 @@ Namespace DataDynamics.ActiveReports.Document
             Dim bmp As New Bitmap(CInt(Width * dpi), CInt(Height * dpi))
             Using g As Graphics = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
+                g.PageUnit = GraphicsUnit.Pixel
                 Draw(g, dpi)
             End Using
             Return bmp
