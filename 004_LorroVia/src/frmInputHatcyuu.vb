@@ -876,6 +876,8 @@ Public Partial Class frmInputHatcyuu
                         End With
 
                     Next
+                    ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                    gridMeisai.RefreshEdit()
                     ' <--
                     Return True
                 Else

@@ -801,6 +801,8 @@ Public Class frmInputItaku
 
                             End With
                         Next
+                        ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                        gridMeisai.RefreshEdit()
 
                         Return True
                     Else

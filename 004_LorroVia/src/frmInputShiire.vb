@@ -744,6 +744,8 @@ Public Class frmInputShiire
                         End With
 
                     Next
+                    ' The cell being edited shows what was read (Mono commits its old text when it is left).
+                    Me.gridMeisai.RefreshEdit()
                     Return True
                 Else
                     Return False

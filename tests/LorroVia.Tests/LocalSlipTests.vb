@@ -170,6 +170,46 @@ Public Class LocalSlipTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A purchase-order slip reloaded with F3 while line 1's 種 cell is being edited shows its kind, and
+    ''' its line ticked in BC発行 goes to the label dialog (F1).
+    ''' </summary>
+    <Fact>
+    Public Sub ReloadedPurchaseOrderShowsItsKindAndGivesItsTickedLineToTheLabels()
+        AddPurchaseOrder()
+        Dim labels As DataTable = Nothing
+        Using t As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As frmbarcodeprt In Application.OpenForms.OfType(Of frmbarcodeprt)().ToList()
+                                       labels = f.prtdata.Copy()
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            Using screen As New frmInputHatcyuu("", 0)
+                screen.Show()
+                Dim grid As DataGridViewEx = DirectCast(Member(screen, "gridMeisai"), DataGridViewEx)
+                Assert.True(grid.IsCurrentCellInEditMode)
+                DirectCast(Member(screen, "ButtonF3"), Button).PerformClick()
+                DirectCast(Member(screen, "txtDenNum"), Control).Text = "7"
+                grid.Focus()
+                Assert.Equal("1", grid(grid.Columns("clmMeiKbn").Index, 0).EditedFormattedValue)
+                ' a click on line 1's BC発行 box, then on the F1 button
+                Dim box As Drawing.Rectangle = grid.GetCellDisplayRectangle(grid.Columns("clmBcPrt").Index, 0, False)
+                For Each name As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                    Invoke(grid, name, New MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width \ 2, box.Y + box.Height \ 2, 0))
+                Next
+                Dim f1 As Button = DirectCast(Member(screen, "ButtonF1"), Button)
+                f1.Focus()
+                f1.PerformClick()
+            End Using
+            t.Stop()
+        End Using
+        Dim label As DataRow = labels.Rows.Cast(Of DataRow).Single()
+        Assert.Equal("2001", label("商品コード"))
+        Assert.Equal(3, label("枚数"))
+    End Sub
+
     <Fact>
     Public Sub SalesListIsNarrowedByTheConditionOfItsSearchDialog()
         Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('0000000002002', '0000000002002', '黒い湯呑')")
