@@ -80,6 +80,11 @@ Public Class frmProgress
         Me.Location = New Point(area.X + (area.Width - Me.Width) \ 2, area.Y + (area.Height - Me.Height) \ 2)
     End Sub
 
+    Private Sub frmProgress_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
+        ' Once closed it gives the focus back to the form the work belongs to, as Windows does (Mono leaves it nowhere).
+        If _BaseForm IsNot Nothing AndAlso Not _BaseForm.IsDisposed Then _BaseForm.Activate()
+    End Sub
+
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         _Canceled = True
         Me.btnCancel.Enabled = False
