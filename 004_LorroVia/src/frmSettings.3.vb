@@ -72,6 +72,8 @@ Partial Friend Class frmSettings
             'データ削除方法
             If Me.rbtnDelete.Checked = True Then
                 st.SendToRecycle = FileIO.RecycleOption.DeletePermanently
+            Else
+                st.SendToRecycle = FileIO.RecycleOption.SendToRecycleBin
             End If
 
             '一括データ削除 対象とする更新年月日

@@ -99,6 +99,19 @@ Public Class SettingsTests
         Assert.Equal(New Object() {folder & "Recv\", 3D, True, False, 1, True, 2, True}, shown.ToArray())
     End Sub
 
+    ' Job 16: ゴミ箱に移動する chosen after 削除する was saved is saved in its turn.
+    <Fact>
+    Public Sub RecycleBinChoiceIsSaved()
+        SettingsMain.Setting().SendToRecycle = FileIO.RecycleOption.DeletePermanently
+        RunSettings(New Dialogs().
+                    Act("環境設定", Sub(f)
+                                       Dialogs.Find(Of RadioButton)(f, "rbtnTrash").Checked = True
+                                       Dialogs.Press(f, "btnOK")
+                                   End Sub))
+        SettingsMain.Load()
+        Assert.Equal(FileIO.RecycleOption.SendToRecycleBin, SettingsMain.Setting().SendToRecycle)
+    End Sub
+
     ' Job 19: a user and password given for the start are checked with the host first; a wrong
     ' password is refused and nothing is saved, the right one is kept encrypted.
     <Fact>
