@@ -477,11 +477,11 @@ Public Class StartProgram
 
                     End If
 
-                    ' Removes log rows whose date equals the day three years before today; the
+                    ' Removes log rows of the day three years before today and older; the
                     ' date literal is built from Today as text.
                     Using dbLog As New JetDbAccess(SettingsMain.Setting.strConnectLink)
                         ''３年前の日付の物を消す
-                        dbLog.Execute("DELETE FROM TBL_LOG WHERE 日付=#" & Today.AddYears(-3) & "#")
+                        dbLog.Execute("DELETE FROM TBL_LOG WHERE 日付<#" & Today.AddYears(-3).AddDays(1) & "#")
                     End Using
                 Catch
 

@@ -228,8 +228,8 @@ Public Class StartupTests
         Assert.False(Exists(Of HbLastSelectData)())
     End Sub
 
-    ' Job 6: a later start makes the folders, keeps the newest backups and deletes the log of the
-    ' day three years ago.
+    ' Job 6: a later start makes the folders, keeps the newest backups and deletes the log of
+    ' three years ago and older.
     <Fact>
     Public Sub StartPrunesOldBackupsAndLogs()
         FirstStart()
@@ -241,8 +241,9 @@ Public Class StartupTests
             File.WriteAllText(root & "Bk\" & name, "")
         Next
         Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
-            db.Execute("INSERT INTO TBL_LOG(日付, 操作) VALUES(#" & Today.AddYears(-3) & "#, 'a')")
+            db.Execute("INSERT INTO TBL_LOG(日付, 操作) VALUES(#" & Today.AddYears(-3).AddHours(10) & "#, 'a')")
             db.Execute("INSERT INTO TBL_LOG(日付, 操作) VALUES(#" & Today.AddYears(-3).AddDays(-1) & "#, 'b')")
+            db.Execute("INSERT INTO TBL_LOG(日付, 操作) VALUES(#" & Today.AddYears(-3).AddDays(1) & "#, 'c')")
         End Using
 
         Dim dialogs As New Dialogs()
@@ -251,7 +252,7 @@ Public Class StartupTests
 
         Assert.Equal({"_DB20210101_000000.ZIP", "_DB20220101_000000.zip", "keep.zip"},
                      Directory.GetFiles(root & "Bk").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray())
-        Assert.Equal("b", Scalar("SELECT 操作 FROM TBL_LOG WHERE 操作 IN ('a', 'b')"))
+        Assert.Equal("c", Scalar("SELECT MIN(操作) FROM TBL_LOG WHERE 操作 IN ('a', 'b', 'c')"))
         Assert.True(Directory.Exists(SettingsMain.Setting().HtBkFolder))
     End Sub
 
