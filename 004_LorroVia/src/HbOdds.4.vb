@@ -227,6 +227,11 @@ Partial Public Class HbOdds
                    "FROM (URIRIREKI With(Nolock) LEFT JOIN TOKUI ON URIRIREKI.MAS1 = TOKUI.ICODE) LEFT JOIN SHOHIN ON URIRIREKI.MAS2 = SHOHIN.ICODE " &
                    "WHERE ((URIRIREKI.BARACASEKBN)=1) AND (ID =1) " & dateCondition & ";"
 
+            Case (Common.CommonValue.MasterType.TankHyo) '単価表マスタ
+                dateCondition = If(isAllUpdate = True, "", " WHERE DATETIME2>'" & Common.HbMstLastDate.Setting().TankHyoMstLastDate.ToString("yyyy/MM/dd HH:mm:ss") & "'")
+
+                sql = "SELECT * FROM TANKAHYO" & dateCondition & " ORDER BY DAIBUN, SHOBUN;"
+
             Case (Common.CommonValue.MasterType.Zaiko) '在庫マスタ
                 Dim pptd As HBZICHILib.Zichi
                 Dim output As Array

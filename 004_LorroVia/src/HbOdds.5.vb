@@ -913,6 +913,27 @@ Partial Public Class HbOdds
                                         "税区分=" & CStr(iTaxKbn) & ", " & _
                                         "転送フラグ=" & CStr(iUpdate) & " WHERE 商品コード ='" & sCode & "' AND 得意先コード='" & shoTokuiCode & "';"
                     End If
+                Case CommonValue.MasterType.TankHyo
+                    iBun1 = Convert.ToInt32(row("DAIBUN"))                          '大分類コード
+                    iBun2 = Convert.ToInt32(row("SHOBUN"))                          '小分類コード
+                    Dim iBaraCase As Integer = Convert.ToInt32(row("BARACASEKBN"))  'バラケース
+                    Dim sData As String = Convert.ToString(row("DATA")).Replace("'", "''")  'データ
+                    dteLast = Convert.ToDateTime(row("DATETIME2"))                  '更新日
+
+                    ' GetHbMaster runs the returned statement as text, so only this count takes parameters.
+                    DB.Parameters.Add("@大分類コード", OleDb.OleDbType.Integer).Value = iBun1
+                    DB.Parameters.Add("@小分類コード", OleDb.OleDbType.Integer).Value = iBun2
+                    DB.Parameters.Add("@バラケース", OleDb.OleDbType.Integer).Value = iBaraCase
+                    sqlCommand = "SELECT COUNT(*) FROM MST_TANKAHYO WHERE 大分類コード=? AND 小分類コード=? AND バラケース=?"
+                    If Convert.ToInt32(Nz(DB.ExecuteScalar(sqlCommand), Nothing)) = 0 Then
+                        ' Insert
+                        sSQL = "INSERT INTO MST_TANKAHYO(大分類コード, 小分類コード, バラケース, データ, 更新日, 転送フラグ) "
+                        sSQL &= "VALUES(" & CStr(iBun1) & ", " & CStr(iBun2) & ", " & CStr(iBaraCase) & ", '" & sData & "', #" & dteLast & "#, " & CStr(iUpdate) & ");"
+                    Else
+                        ' Update
+                        sSQL = "UPDATE MST_TANKAHYO SET データ='" & sData & "', 更新日=#" & dteLast & "#, 転送フラグ=" & CStr(iUpdate) & " "
+                        sSQL &= "WHERE 大分類コード=" & CStr(iBun1) & " AND 小分類コード=" & CStr(iBun2) & " AND バラケース=" & CStr(iBaraCase) & ";"
+                    End If
                 Case CommonValue.MasterType.Zaiko
                     sCode = RTrim(Convert.ToString(row("コード"))) '商品コード
                     sCodeFixed = GetSyohinUseCode(sCode, row)

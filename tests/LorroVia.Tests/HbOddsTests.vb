@@ -102,6 +102,30 @@ Public Class HbOddsTests
         End Using
     End Sub
 
+    ' Job 7 (with job 17): マスタメンテナンス's F5 fetches the host's price tables (単価表) into
+    ' MST_TANKAHYO and F9 sends them to the register's text folder.
+    <Fact>
+    Public Sub PriceTablesAreFetchedAndSentToTheRegister()
+        Dim company As New CompanyDb(_dataPath)
+        company.Exec("INSERT INTO TANKAHYO(DAIBUN, SHOBUN, BARACASEKBN, DATA, DATETIME2) VALUES(1, 2, 1, '120', @p0)", Now)
+        SettingsMain.Setting().MasterGet = SettingsMain.DataType.Text
+        SettingsMain.Setting().PosCsvMasterFolder1 = SettingsMain.Setting().DBFolder
+        Using f As New frmHbMstSend()
+            f.Show()
+            For Each name As String In {"clbGet", "clbSend"}
+                Dim list As CheckedListBox = Dialogs.Find(Of CheckedListBox)(f, name)
+                For i As Integer = 0 To list.Items.Count - 1
+                    list.SetItemChecked(i, list.Items(i).ToString() = "単価表")
+                Next
+            Next
+            Dialogs.Press(f, "ButtonF5")
+            Dialogs.Press(f, "ButtonF9")
+        End Using
+        ' What F9 writes is read from MST_TANKAHYO, where F5 put it.
+        Dim sent As String = SettingsMain.Setting().DBFolder & SettingsMain.Setting().SendRegiMaster.TankaHyo
+        Assert.Contains("1,2,1,120,", File.ReadAllText(sent, Text.Encoding.GetEncoding(932)))
+    End Sub
+
     <Fact>
     Public Sub ProductCodeChangedInTheHostIsReported()
         Using odds As HbOdds = Connected()
