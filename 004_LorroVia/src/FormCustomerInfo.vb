@@ -281,6 +281,7 @@ Public Class FormCustomerInfo
         ' Defaults cover fields that the master lookup or GetHenkanInfo do not fill.
         Tokuisaki_Clr(tDat)
         tDat.kubun = Kubun
+        m_kubun = Kubun ' Tokuisaki_Upd and the slip and ledger buttons act on the kind shown.
         If Kubun = 0 Then
             '地色
             Me.BackColor = ColorTranslator.FromWin32(Common.SettingsMain.Setting().lColor_1)
@@ -822,8 +823,8 @@ Public Class FormCustomerInfo
             Gi_Joho_Now = 0
         End If
 
-        ' Save before switching: m_DjnCode and the memo boxes still hold the record being left,
-        ' and Joho_Re_Disp overwrites both.
+        ' Save before switching: m_DjnCode, m_kubun and the memo boxes still hold the record being
+        ' left, and Joho_Re_Disp overwrites them.
         Tokuisaki_Upd()
         Joho_Re_Disp(Gi_Kubun(Gi_Joho_Now), Gs_DCode(Gi_Joho_Now))
         Me.ToolStripStatusLabel1.Text = CStr(Gi_Joho_Max + 1) & "件のデータと関連付けられた着信番号です (" & CStr(Gi_Joho_Now + 1) & "/" & Str(Gi_Joho_Max + 1) & ")"
@@ -839,8 +840,8 @@ Public Class FormCustomerInfo
             Gi_Joho_Now = Gi_Joho_Max
         End If
 
-        ' Save before switching: m_DjnCode and the memo boxes still hold the record being left,
-        ' and Joho_Re_Disp overwrites both.
+        ' Save before switching: m_DjnCode, m_kubun and the memo boxes still hold the record being
+        ' left, and Joho_Re_Disp overwrites them.
         Tokuisaki_Upd()
         Joho_Re_Disp(Gi_Kubun(Gi_Joho_Now), Gs_DCode(Gi_Joho_Now))
         Me.ToolStripStatusLabel1.Text = CStr(Gi_Joho_Max + 1) & "件のデータと関連付けられた着信番号です (" & CStr(Gi_Joho_Now + 1) & "/" & Str(Gi_Joho_Max + 1) & ")"

@@ -109,6 +109,16 @@ Public Class CallerIdTests
         Return Gt_Chakusin(index).iFrmJoho
     End Function
 
+    ' Orange and level 4, chosen in FormColor, which a click on the card's colour opens.
+    Private Shared Sub ChooseColourAndLevel(ByVal info As FormCustomerInfo)
+        WhenOpen(Of FormColor)(Sub(dlg)
+                                   Ctl(Of NumericUpDown)(dlg, "nudLevel").Value = 4
+                                   Ctl(Of FlowLayoutPanel)(dlg, "flpColors").Controls.OfType(Of Button)().First(Function(b) b.BackColor = Color.Orange).PerformClick()
+                                   Click(dlg, "btnOK")
+                               End Sub)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl(Of Panel)(info, "InfoColor"), New Object() {EventArgs.Empty})
+    End Sub
+
     ' The frame the caller-ID box sends for a number on a line (command 1), or a bare command.
     Private Shared Function Frame(ByVal command As Char, ByVal line As Integer, Optional ByVal cid As String = Nothing) As Byte()
         Dim bytes As New List(Of Byte) From {&H10, &H2, CByte(AscW(command)), &H30, CByte(&H30 + line)}
@@ -284,12 +294,7 @@ Public Class CallerIdTests
         lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
         Dim info As FormCustomerInfo = Card(0)
         Ctl(Of TextBox)(info, "TxtComment1").Text = "月末締め"
-        WhenOpen(Of FormColor)(Sub(dlg)
-                                   Ctl(Of NumericUpDown)(dlg, "nudLevel").Value = 4
-                                   Ctl(Of FlowLayoutPanel)(dlg, "flpColors").Controls.OfType(Of Button)().First(Function(b) b.BackColor = Color.Orange).PerformClick()
-                                   Click(dlg, "btnOK")
-                               End Sub)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl(Of Panel)(info, "InfoColor"), New Object() {EventArgs.Empty})
+        ChooseColourAndLevel(info)
         Assert.Equal("4", Ctl(Of Label)(info, "LblCLevel").Text)
 
         info.Close()
@@ -320,20 +325,28 @@ Public Class CallerIdTests
         Assert.True({"TxtComment1", "TxtComment2", "TxtComment3", "BtnKanrenAdd"}.All(Function(n) Ctl(Of Control)(info, n).Enabled))
     End Sub
 
-    ' A number linked to several records: 次 walks to the next one.
+    ' A number linked to several records: 次 walks to the next one, and what is written on each record
+    ' before 次 and 前 is saved to that record's own link.
     <Fact>
-    Public Sub Card_NextShowsTheNumbersOtherLink()
+    Public Sub Card_NextShowsTheNumbersOtherLink_AndEachLinkKeepsItsMemos()
         Exec("INSERT INTO T_変換(DataCode,Kubun,RecvTEL,Code) VALUES('001',0,'" & CustomerTel & "','000101')",
              "INSERT INTO T_変換(DataCode,Kubun,RecvTEL,Code) VALUES('001',1,'" & CustomerTel & "','000201')")
         Ring(0, CustomerTel)
         lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
         Dim info As FormCustomerInfo = Card(0)
         Assert.Equal("山田商店", Ctl(Of TextBox)(info, "TxtCustmerName1").Text)
+        Ctl(Of TextBox)(info, "TxtComment1").Text = "memo-yamada"
+        ChooseColourAndLevel(info)
 
         Click(info, "BtnNext")
 
         Assert.Equal("佐藤物産", Ctl(Of TextBox)(info, "TxtCustmerName1").Text)
         Assert.Equal("仕入先コード", Ctl(Of Label)(info, "LblCode").Text)
+        Ctl(Of TextBox)(info, "TxtComment1").Text = "memo-sato"
+        Click(info, "BtnBefore")
+        Dim links As DataRow() = Table("SELECT Kubun, Code, Color, Level, comment1 FROM T_変換 ORDER BY Kubun").Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal({"0", "000101", CStr(ColorTranslator.ToWin32(Color.Orange)), "4", "memo-yamada"}, links(0).ItemArray.Select(Function(v) Convert.ToString(v)))
+        Assert.Equal({"1", "000201", "65535", "1", "memo-sato"}, links(1).ItemArray.Select(Function(v) Convert.ToString(v)))
     End Sub
 
     ' Job 36: an unknown caller's number linked to a customer from the card.
