@@ -131,7 +131,9 @@ Public Class CallerIdTests
         Return bytes.ToArray()
     End Function
 
+    ' The main window hands each frame on through Invoke, which needs its window (the program's is shown).
     Private Shared Sub Receive(ByVal main As frmMain, ByVal data As Byte())
+        Assert.NotEqual(IntPtr.Zero, main.Handle)
         GetType(frmMain).GetMethod("RxDataGetCID", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, New Object() {data, data.Length})
     End Sub
 
@@ -418,6 +420,28 @@ Public Class CallerIdTests
         Finally
             Environment.SetEnvironmentVariable("PATH", savedPath)
         End Try
+    End Sub
+
+    ' Job 39: the buttons of the card, showing the customer of a number also linked to a supplier,
+    ' open the sales and order entry and the ledger for that customer in the main window.
+    <Fact>
+    Public Sub CardButtons_OpenTheCustomersSlipEntryAndLedger()
+        Exec("INSERT INTO T_変換(DataCode,Kubun,RecvTEL,Code) VALUES('001',0,'" & CustomerTel & "','000101')",
+             "INSERT INTO T_変換(DataCode,Kubun,RecvTEL,Code) VALUES('001',1,'" & CustomerTel & "','000201')")
+        SettingsHb.Setting().DataPath = HbHost.HostSetup.Install(Path.Combine(folder, "host"), "admin", "secret")
+        CommonValue.HbLoginUserNameTmp = "admin"
+        CommonValue.HbLoginUserPasswordTmp = "secret"
+        MenuUtils.RunMainMenu(MainForm())
+        Ring(0, CustomerTel)
+        lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
+        Dim info As FormCustomerInfo = Card(0)
+
+        Click(info, "BtnDenpyo1")
+        Click(info, "BtnDenpyo2")
+        Click(info, "BtnMotocyou")
+        Assert.Equal("000101", Ctl(Of TextBox)(OpenForm(Of frmInputUriage)(), "TxtTokuiCode").Text)
+        Assert.Equal("000101", Ctl(Of TextBox)(OpenForm(Of frmInputJyucyuu)(), "TxtTokuiCode").Text)
+        Assert.Same(MainForm(), OpenForm(Of FormUriMotocyou)().MdiParent)
     End Sub
 
     ' Job 40: the history of one day, the day before, and a range.
