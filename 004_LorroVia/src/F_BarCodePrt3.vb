@@ -110,19 +110,24 @@ Public Class F_BarCodePrt3
     ''' 開始位置の前は空ラベル(コード -99999)で埋め、印刷後に消す。
     ''' </summary>
     Private Sub Print(ByVal preview As Boolean)
-        Dim link As String = Common.SettingsMain.Setting().strConnectLink
         Me.Cursor = Cursors.WaitCursor
-        For count As Integer = 1 To lblindex
+        PrintSheet(Report.RptPrint.PrintInfo.BarcodeLabel3, "商品名 AS 名称1, 売価 AS 単価", lblindex, preview)
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>ラベル用紙(3×10 と 5列)共通: 空ラベル blanks 枚の後に TMP_BARCODE の columns を印刷する。</summary>
+    Friend Shared Sub PrintSheet(ByVal kind As Report.RptPrint.PrintInfo, ByVal columns As String, ByVal blanks As Integer, ByVal preview As Boolean)
+        Dim link As String = Common.SettingsMain.Setting().strConnectLink
+        For count As Integer = 1 To blanks
             Common.CommonUtil.ExecuteSQL("INSERT INTO TMP_BARCODE(コード) VALUES('-99999');", link)
         Next
         Dim table As DataTable
         Using db As New JetDbAccess(link)
-            table = db.GetDataTable("SELECT コード, 商品名 AS 名称1, 売価 AS 単価 FROM TMP_BARCODE ORDER BY IIf(コード='-99999',0,1)", "")
+            table = db.GetDataTable("SELECT コード, " & columns & " FROM TMP_BARCODE ORDER BY IIf(コード='-99999',0,1)", "")
         End Using
-        Dim rp As New Report.RptPrint(Report.RptPrint.PrintInfo.BarcodeLabel3, preview)
+        Dim rp As New Report.RptPrint(kind, preview)
         rp.DataTableSource = table
         rp.Print()
         Common.CommonUtil.ExecuteSQL("DELETE FROM TMP_BARCODE WHERE コード='-99999' AND 名称1 is Null;", link)
-        Me.Cursor = Cursors.Default
     End Sub
 End Class

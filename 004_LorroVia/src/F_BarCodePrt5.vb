@@ -91,19 +91,8 @@ Public Class F_BarCodePrt5
     ''' 開始位置の前は空ラベル(コード -99999)で埋め、印刷後に消す。
     ''' </summary>
     Private Sub Print(ByVal preview As Boolean)
-        Dim link As String = Common.SettingsMain.Setting().strConnectLink
         Me.Cursor = Cursors.WaitCursor
-        For count As Integer = 1 To lblindex
-            Common.CommonUtil.ExecuteSQL("INSERT INTO TMP_BARCODE(コード) VALUES('-99999');", link)
-        Next
-        Dim table As DataTable
-        Using db As New JetDbAccess(link)
-            table = db.GetDataTable("SELECT コード, 商品名 AS 名称 FROM TMP_BARCODE ORDER BY IIf(コード='-99999',0,1)", "")
-        End Using
-        Dim rp As New Report.RptPrint(Report.RptPrint.PrintInfo.BarcodeLabel5, preview)
-        rp.DataTableSource = table
-        rp.Print()
-        Common.CommonUtil.ExecuteSQL("DELETE FROM TMP_BARCODE WHERE コード='-99999' AND 名称1 is Null;", link)
+        F_BarCodePrt3.PrintSheet(Report.RptPrint.PrintInfo.BarcodeLabel5, "商品名 AS 名称", lblindex, preview)
         Me.Cursor = Cursors.Default
     End Sub
 End Class

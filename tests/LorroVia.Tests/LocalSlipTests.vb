@@ -365,15 +365,8 @@ Public Class LocalSlipTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' The 3x10 label sheet prints TMP_BARCODE's labels after blank labels up to the chosen start,
-    ''' and takes the blanks out again.
-    ''' </summary>
-    <Fact>
-    Public Sub LabelSheetPrintsFromTheChosenPositionAndDropsItsBlanks()
-        HbInfo.CompanyName = "見本商事"
-        Exec("INSERT INTO TMP_BARCODE(コード, 商品名, 売価) VALUES('2001', '白い茶碗', '1500')")
-        Exec("INSERT INTO TMP_BARCODE(コード, 商品名, 売価) VALUES('2002', '黒い湯呑', '1200')")
+    ''' <summary>The texts of each page of the preview that run opens; the preview is closed once it shows.</summary>
+    Friend Shared Function PreviewPages(ByVal run As Action) As List(Of List(Of String))
         Dim pages As List(Of List(Of String)) = Nothing
         Using t As New Windows.Forms.Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
@@ -385,13 +378,28 @@ Public Class LocalSlipTests
                                    Next
                                End Sub
             t.Start()
-            Using sheet As New F_BarCodePrt3
-                sheet.Show()
-                sheet.GetType().GetField("lblindex", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(sheet, 4)
-                Invoke(sheet, "Print", True)
-            End Using
+            run()
             t.Stop()
         End Using
+        Return pages
+    End Function
+
+    ''' <summary>
+    ''' The 3x10 label sheet prints TMP_BARCODE's labels after blank labels up to the chosen start,
+    ''' and takes the blanks out again.
+    ''' </summary>
+    <Fact>
+    Public Sub LabelSheetPrintsFromTheChosenPositionAndDropsItsBlanks()
+        HbInfo.CompanyName = "見本商事"
+        Exec("INSERT INTO TMP_BARCODE(コード, 商品名, 売価) VALUES('2001', '白い茶碗', '1500')")
+        Exec("INSERT INTO TMP_BARCODE(コード, 商品名, 売価) VALUES('2002', '黒い湯呑', '1200')")
+        Dim pages As List(Of List(Of String)) = PreviewPages(Sub()
+                                                                 Using sheet As New F_BarCodePrt3
+                                                                     sheet.Show()
+                                                                     sheet.GetType().GetField("lblindex", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(sheet, 4)
+                                                                     Invoke(sheet, "Print", True)
+                                                                 End Using
+                                                             End Sub)
 
         Dim texts As List(Of String) = Assert.Single(pages)
         Assert.Contains("白い茶碗", texts)
@@ -415,26 +423,15 @@ Public Class LocalSlipTests
         Exec("INSERT INTO MST_SHIIRE(コード, 仕入先コード, 名称1) VALUES('1002', '1002', '緑川窯')")
         Exec("INSERT INTO t_HtShi(日付, 担当CD, 仕入先CD, 商品CD, 数量, 単価) VALUES('2026-12-10', '1', '1002', '2001', 6, 600)")
         Exec("INSERT INTO t_HtShi(日付, 担当CD, 仕入先CD, 商品CD, 数量, 単価) VALUES('2026-12-11', '1', '1002', '2002', 2, 400)")
-        Dim pages As List(Of List(Of String)) = Nothing
-        Using t As New Windows.Forms.Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If TypeOf f Is Report.frmRptPreview Then
-                                           pages = DirectCast(Member(f, "Viewer1"), DataDynamics.ActiveReports.Viewer.Viewer).Document.Pages.Select(Function(p) p.Texts).ToList()
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            Using frm As New frmHandyData
-                frm.Show()
-                DirectCast(frm.Controls.Find("tabControl1", True).Single(), TabControl).SelectedIndex = 1
-                DirectCast(frm.Controls.Find("mtxtDate", True).Single(), Control).Text = "20261211"
-                DirectCast(frm.Controls.Find("ButtonF8", True).Single(), Button).PerformClick()
-                DirectCast(frm.Controls.Find("ButtonF4", True).Single(), Button).PerformClick()
-            End Using
-            t.Stop()
-        End Using
+        Dim pages As List(Of List(Of String)) = PreviewPages(Sub()
+                                                                 Using frm As New frmHandyData
+                                                                     frm.Show()
+                                                                     DirectCast(frm.Controls.Find("tabControl1", True).Single(), TabControl).SelectedIndex = 1
+                                                                     DirectCast(frm.Controls.Find("mtxtDate", True).Single(), Control).Text = "20261211"
+                                                                     DirectCast(frm.Controls.Find("ButtonF8", True).Single(), Button).PerformClick()
+                                                                     DirectCast(frm.Controls.Find("ButtonF4", True).Single(), Button).PerformClick()
+                                                                 End Using
+                                                             End Sub)
         Dim texts As List(Of String) = Assert.Single(pages)
         Assert.Contains("緑川窯", texts)
         Assert.Contains("黒い湯呑", texts)

@@ -11,22 +11,10 @@ Public Class ReportTests
 
     ''' <summary>Prints with preview; the preview window is closed once it is open. Returns RptPrint.Print's result.</summary>
     Private Shared Function PrintPreview(ByVal rp As RptPrint) As Boolean
-        Dim shown As Boolean = False
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If TypeOf f Is frmRptPreview Then
-                                           shown = True
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            Dim result As Boolean = rp.Print()
-            t.Stop()
-            Assert.Equal(result, shown)
-            Return result
-        End Using
+        Dim result As Boolean
+        Dim shown As Boolean = LocalSlipTests.PreviewPages(Sub() result = rp.Print()) IsNot Nothing
+        Assert.Equal(result, shown)
+        Return result
     End Function
 
     ''' <summary>The texts drawn on each page of the report's last run.</summary>
