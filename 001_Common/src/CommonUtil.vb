@@ -105,6 +105,7 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
             Dim w As Single = g.MeasureString(targetCombo.Items(i).ToString(), font).Width
             newWidth = Math.Max(newWidth, w)
         Next i
+        g.Dispose()
         targetCombo.DropDownWidth = CType(newWidth, Integer)
     End Sub
 
@@ -214,7 +215,7 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
     ''' </summary>
     Shared Function MdbOptimize() As Boolean
 
-        Dim zip1 As Compression
+        Dim zip1 As Compression = Nothing
 
         Dim catalogValue As String
 
@@ -268,6 +269,7 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
             zip1.CompZip(zipFile)
 
             zip1.Dispose()
+            zip1 = Nothing
 
             ' The log row goes to LINK.dat after that file was compacted and zipped, so this
             ' backup never contains it.
@@ -275,6 +277,7 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
 
             Return True
         Catch ex As Exception
+            If zip1 IsNot Nothing Then zip1.Dispose()
             Throw ex
         End Try
 
@@ -800,7 +803,7 @@ ByVal prm1 As String _
                     Case 0
                         '売上（出荷・売上・返品）のデータ
                         If CommonUtil.TxtConvert1(fName, i) Then
-                            CommonUtil.HtFileBackUp(fName, True)
+                            CommonUtil.HtFileBackUp(SettingsMain.Setting.HtRecvFolder & fName, True)
                         End If
 
                         ' The merge runs even when conversion failed. The converter has already
@@ -812,7 +815,7 @@ ByVal prm1 As String _
 
                     Case 1
                         If CommonUtil.TxtConvert3(fName, i) Then
-                            CommonUtil.HtFileBackUp(fName, True)
+                            CommonUtil.HtFileBackUp(SettingsMain.Setting.HtRecvFolder & fName, True)
                         End If
 
                         If CommonUtil.AddTMPData(i) Then
@@ -823,20 +826,20 @@ ByVal prm1 As String _
                     Case 2
 
                         If CommonUtil.TxtConvert2(fName) Then
-                            CommonUtil.HtFileBackUp(fName, True)
+                            CommonUtil.HtFileBackUp(SettingsMain.Setting.HtRecvFolder & fName, True)
                         End If
 
                         If CommonUtil.AddTMPData(i) Then
                             CommonUtil.ExecuteSQL(sqlStr1, SettingsMain.Setting.strConnectLink)
                         End If
 
-                    Case 5
+                    Case 3
 
                         If CommonUtil.TxtConvert4(fName) Then
-                            CommonUtil.HtFileBackUp(fName, True)
+                            CommonUtil.HtFileBackUp(SettingsMain.Setting.HtRecvFolder & fName, True)
                         End If
 
-                        If CommonUtil.AddTMPData(i) Then
+                        If CommonUtil.AddTMPData(5) Then
                             CommonUtil.ExecuteSQL(sqlStr1, SettingsMain.Setting.strConnectLink)
 
                         End If
@@ -892,7 +895,7 @@ ByVal prm1 As String _
                         sql1 = "SELECT * FROM t_HtUri;"
                         sql2 = "SELECT 日付, 担当CD, 得意先CD, 商品CD, 倉庫CD, Sum(TMP_URIAGE.数量) AS 数量, 単価, Max(TMP_URIAGE.伝票番号) AS 伝票番号 FROM TMP_URIAGE GROUP BY 日付, 担当CD, 得意先CD, 商品CD, 倉庫CD, 単価;"
                         sql3 = "INSERT INTO t_HtUri ( 日付, 担当CD, 得意先CD, 商品CD, 倉庫CD, 数量, 単価,伝票番号 ) SELECT TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.倉庫CD, Sum(TMP_URIAGE.数量) AS 数量の合計, TMP_URIAGE.単価, Max(TMP_URIAGE.伝票番号) AS 伝票番号 FROM(TMP_URIAGE) GROUP BY TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.倉庫CD, TMP_URIAGE.単価, TMP_URIAGE.伝票番号;"
-                        sqlInsert = "INSERT INTO t_HtUri ( 日付, 担当CD, 得意先CD, 商品CD, 倉庫CD, 数量, 単価, 伝票番号 ) SELECT TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.倉庫CD, TMP_URIAGE.数量, TMP_URIAGE.単価, TMP_URIAGE.伝票番号 FROM TMP_URIAGE LEFT JOIN t_HtUri ON (TMP_URIAGE.商品CD = t_HtUri.商品CD) AND (TMP_URIAGE.単価 = t_HtUri.単価) AND (TMP_URIAGE.得意先CD = t_HtUri.得意先CD) AND (TMP_URIAGE.担当CD = t_HtUri.担当CD) AND (TMP_URIAGE.日付 = t_HtUri.日付) WHERE (((t_HtUri.日付) Is Null) AND ((t_HtUri.商品CD) Is Null) AND ((t_HtUri.担当CD) Is Null) AND ((t_HtUri.得意先CD) Is Null) AND ((t_HtUri.単価) Is Null)) AND ((t_HtUri.倉庫CD) Is Null);"
+                        sqlInsert = "INSERT INTO t_HtUri ( 日付, 担当CD, 得意先CD, 商品CD, 倉庫CD, 数量, 単価, 伝票番号 ) SELECT TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.倉庫CD, Sum(TMP_URIAGE.数量), TMP_URIAGE.単価, Max(TMP_URIAGE.伝票番号) FROM TMP_URIAGE LEFT JOIN t_HtUri ON (TMP_URIAGE.商品CD = t_HtUri.商品CD) AND (TMP_URIAGE.単価 = t_HtUri.単価) AND (TMP_URIAGE.得意先CD = t_HtUri.得意先CD) AND (TMP_URIAGE.担当CD = t_HtUri.担当CD) AND (TMP_URIAGE.日付 = t_HtUri.日付) WHERE (((t_HtUri.日付) Is Null) AND ((t_HtUri.商品CD) Is Null) AND ((t_HtUri.担当CD) Is Null) AND ((t_HtUri.得意先CD) Is Null) AND ((t_HtUri.単価) Is Null)) AND ((t_HtUri.倉庫CD) Is Null) GROUP BY TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.倉庫CD, TMP_URIAGE.単価;"
 
                     Case 1                       '仕入（仕入・返品）のデータ"
 
@@ -901,7 +904,7 @@ ByVal prm1 As String _
                         sql1 = "SELECT * FROM t_HtShi;"
                         sql2 = "SELECT 日付, 担当CD, 仕入先CD, 商品CD, 倉庫CD, Sum(TMP_SHIIRE.数量) AS 数量, 単価 FROM TMP_SHIIRE GROUP BY 日付, 担当CD, 仕入先CD, 商品CD, 倉庫CD, 単価;"
                         sql3 = "INSERT INTO t_HtShi ( 日付, 担当CD, 仕入先CD, 商品CD, 倉庫CD, 数量, 単価 ) SELECT TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.倉庫CD, Sum(TMP_SHIIRE.数量) AS 数量の合計, TMP_SHIIRE.単価 FROM(TMP_SHIIRE) GROUP BY TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.倉庫CD, TMP_SHIIRE.単価;"
-                        sqlInsert = "INSERT INTO t_HtShi ( 日付, 担当CD, 仕入先CD, 商品CD, 倉庫CD, 数量, 単価 ) SELECT TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.倉庫CD, TMP_SHIIRE.数量, TMP_SHIIRE.単価 FROM TMP_SHIIRE LEFT JOIN t_HtShi ON (TMP_SHIIRE.商品CD = t_HtShi.商品CD) AND (TMP_SHIIRE.単価 = t_HtShi.単価) AND (TMP_SHIIRE.仕入先CD = t_HtShi.仕入先CD) AND (TMP_SHIIRE.担当CD = t_HtShi.担当CD) AND (TMP_SHIIRE.日付 = t_HtShi.日付) WHERE (((t_HtShi.日付) Is Null) AND ((t_HtShi.商品CD) Is Null) AND ((t_HtShi.担当CD) Is Null) AND ((t_HtShi.仕入先CD) Is Null) AND ((t_HtShi.単価) Is Null)) AND ((t_HtShi.倉庫CD) Is Null);"
+                        sqlInsert = "INSERT INTO t_HtShi ( 日付, 担当CD, 仕入先CD, 商品CD, 倉庫CD, 数量, 単価 ) SELECT TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.倉庫CD, Sum(TMP_SHIIRE.数量), TMP_SHIIRE.単価 FROM TMP_SHIIRE LEFT JOIN t_HtShi ON (TMP_SHIIRE.商品CD = t_HtShi.商品CD) AND (TMP_SHIIRE.単価 = t_HtShi.単価) AND (TMP_SHIIRE.仕入先CD = t_HtShi.仕入先CD) AND (TMP_SHIIRE.担当CD = t_HtShi.担当CD) AND (TMP_SHIIRE.日付 = t_HtShi.日付) WHERE (((t_HtShi.日付) Is Null) AND ((t_HtShi.商品CD) Is Null) AND ((t_HtShi.担当CD) Is Null) AND ((t_HtShi.仕入先CD) Is Null) AND ((t_HtShi.単価) Is Null)) AND ((t_HtShi.倉庫CD) Is Null) GROUP BY TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.倉庫CD, TMP_SHIIRE.単価;"
 
                     Case 2                       'TBL_TANA（棚卸しデータ）
                         tb = "TBL_TANA"
@@ -909,7 +912,7 @@ ByVal prm1 As String _
                         sql1 = "SELECT * FROM TBL_TANA;"
                         sql2 = "SELECT 日付, 担当CD, 商品CD, 倉庫CD, Sum(TMP_TANA.数量) AS 数量 FROM TMP_TANA GROUP BY 日付, 担当CD, 商品CD, 倉庫CD;"
                         sql3 = "INSERT INTO TBL_TANA ( 日付, 担当CD, 商品CD, 倉庫CD, 数量 ) SELECT TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.商品CD, TMP_TANA.倉庫CD, Sum(TMP_TANA.数量) AS 数量 FROM(TMP_TANA) GROUP BY TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.商品CD, TMP_TANA.倉庫CD;"
-                        sqlInsert = "INSERT INTO TBL_TANA ( 日付, 担当CD, 商品CD, 倉庫CD, 数量 ) SELECT TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.商品CD, TMP_TANA.倉庫CD, TMP_TANA.数量 FROM TMP_TANA LEFT JOIN TBL_TANA ON (TMP_TANA.商品CD = TBL_TANA.商品CD) AND (TMP_TANA.担当CD = TBL_TANA.担当CD) AND (TMP_TANA.日付 = TBL_TANA.日付) WHERE (((TBL_TANA.日付) Is Null) AND ((TBL_TANA.商品CD) Is Null) AND ((TBL_TANA.担当CD) Is Null)) AND ((TBL_TANA.倉庫CD) Is Null);"
+                        sqlInsert = "INSERT INTO TBL_TANA ( 日付, 担当CD, 商品CD, 倉庫CD, 数量 ) SELECT TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.商品CD, TMP_TANA.倉庫CD, Sum(TMP_TANA.数量) FROM TMP_TANA LEFT JOIN TBL_TANA ON (TMP_TANA.商品CD = TBL_TANA.商品CD) AND (TMP_TANA.担当CD = TBL_TANA.担当CD) AND (TMP_TANA.日付 = TBL_TANA.日付) WHERE (((TBL_TANA.日付) Is Null) AND ((TBL_TANA.商品CD) Is Null) AND ((TBL_TANA.担当CD) Is Null)) AND ((TBL_TANA.倉庫CD) Is Null) GROUP BY TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.商品CD, TMP_TANA.倉庫CD;"
 
                     Case 5                       'TBL_FURIKAE（振替データ）
                         tb = "TBL_FURIKAE"
@@ -917,7 +920,7 @@ ByVal prm1 As String _
                         sql1 = "SELECT * FROM TBL_FURIKAE;"
                         sql2 = "SELECT 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, Sum(数量) AS 数量 FROM TMP_FURIKAE GROUP BY 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD;"
                         sql3 = "INSERT INTO TBL_FURIKAE ( 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, Sum(数量) AS 数量の合計 FROM TMP_FURIKAE GROUP BY 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD;"
-                        sqlInsert = "INSERT INTO TBL_FURIKAE ( 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT TMP_FURIKAE.日付, TMP_FURIKAE.担当CD, TMP_FURIKAE.出庫倉庫CD, TMP_FURIKAE.入庫倉庫CD, TMP_FURIKAE.商品CD, TMP_FURIKAE.数量 FROM TMP_FURIKAE LEFT JOIN TBL_FURIKAE ON (TMP_FURIKAE.出庫倉庫CD = TBL_FURIKAE.出庫倉庫CD) AND (TMP_FURIKAE.入庫倉庫CD = TBL_FURIKAE.入庫倉庫CD) AND (TMP_FURIKAE.商品CD = TBL_FURIKAE.商品CD) AND (TMP_FURIKAE.担当CD = TBL_FURIKAE.担当CD) AND (TMP_FURIKAE.日付 = TBL_FURIKAE.日付) WHERE (((TBL_FURIKAE.日付) Is Null) AND ((TBL_FURIKAE.商品CD) Is Null) AND ((TBL_FURIKAE.担当CD) Is Null));"
+                        sqlInsert = "INSERT INTO TBL_FURIKAE ( 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT TMP_FURIKAE.日付, TMP_FURIKAE.担当CD, TMP_FURIKAE.出庫倉庫CD, TMP_FURIKAE.入庫倉庫CD, TMP_FURIKAE.商品CD, Sum(TMP_FURIKAE.数量) FROM TMP_FURIKAE LEFT JOIN TBL_FURIKAE ON (TMP_FURIKAE.出庫倉庫CD = TBL_FURIKAE.出庫倉庫CD) AND (TMP_FURIKAE.入庫倉庫CD = TBL_FURIKAE.入庫倉庫CD) AND (TMP_FURIKAE.商品CD = TBL_FURIKAE.商品CD) AND (TMP_FURIKAE.担当CD = TBL_FURIKAE.担当CD) AND (TMP_FURIKAE.日付 = TBL_FURIKAE.日付) WHERE (((TBL_FURIKAE.日付) Is Null) AND ((TBL_FURIKAE.商品CD) Is Null) AND ((TBL_FURIKAE.担当CD) Is Null)) GROUP BY TMP_FURIKAE.日付, TMP_FURIKAE.担当CD, TMP_FURIKAE.出庫倉庫CD, TMP_FURIKAE.入庫倉庫CD, TMP_FURIKAE.商品CD;"
 
                 End Select
 
@@ -1030,7 +1033,7 @@ ByVal prm1 As String _
                 cm3.CommandText = sqlInsert
                 ' The key columns compared above must match the ON clause of sqlInsert. A group
                 ' that updated an existing row has to be excluded here, or its quantity would be
-                ' counted twice. Unmatched work rows are inserted one per TMP_ row, not grouped.
+                ' counted twice. Unmatched work rows are inserted grouped by key, quantities summed.
                 cm3.ExecuteNonQuery()
 
             Catch ex As Exception
@@ -1107,11 +1110,11 @@ ByVal prm1 As String _
                         tbName = "TMP_URIAGE"
                         colName = "@得意先CD"
 
-                        sqlText = "INSERT INTO " + tbName + " ([INPUTDATE], [端末ID], [伝票番号], [日付], [担当CD], [倉庫CD], [得意先CD], [商品CD], [数量], [単価]) VALUES (?,?,?,?,?,?,?,?,?,?,?) "
+                        sqlText = "INSERT INTO " + tbName + " ([INPUTDATE], [端末ID], [伝票番号], [日付], [担当CD], [倉庫CD], [得意先CD], [商品CD], [数量], [単価]) VALUES (?,?,?,?,?,?,?,?,?,?) "
 
                     Case 1                        '仕入（仕入・返品）のデータ"
                         tbName = "TMP_SHIIRE"
-                        sqlText = "INSERT INTO " + tbName + " ([INPUTDATE] , [端末ID], [伝票番号], [日付] , [担当CD] , [倉庫CD] , [仕入先CD] , [商品CD] , [数量] , [単価]) VALUES (?,?,?,?,?,?,?,?,?) "
+                        sqlText = "INSERT INTO " + tbName + " ([INPUTDATE] , [端末ID], [伝票番号], [日付] , [担当CD] , [倉庫CD] , [仕入先CD] , [商品CD] , [数量] , [単価]) VALUES (?,?,?,?,?,?,?,?,?,?) "
                         colName = "@仕入先CD"
 
                 End Select
@@ -1149,6 +1152,12 @@ ByVal prm1 As String _
                         param1 = New OleDbParameter("@端末ID", OleDbType.VarChar)
                         param1.Value = fields(3)
                         sqlCmm1.Parameters.Add(param1)
+
+                        ' The terminal sends no slip number, so every staged row gets 0.
+                        Dim param2 As OleDbParameter
+                        param2 = New OleDbParameter("@伝票番号", OleDbType.Integer)
+                        param2.Value = 0
+                        sqlCmm1.Parameters.Add(param2)
 
                         Dim param10 As OleDbParameter
                         param10 = New OleDbParameter("@日付", OleDbType.DBDate)
@@ -1498,25 +1507,25 @@ ByVal prm1 As String _
 
                         Dim param11 As OleDbParameter
                         param11 = New OleDbParameter("@担当CD", OleDbType.VarChar)
-                        MseCode = Convert.ToString(CommonUtil.ExecuteSQL("SELECT 担当者コード FROM MST_TANTO WHERE コード='" & CommonUtil.NumConv(fields(5)) & "';", SettingsMain.Setting().strConnectLink))
+                        MseCode = Convert.ToString(CommonUtil.ExecuteScalarSQL("SELECT 担当者コード FROM MST_TANTO WHERE コード='" & CommonUtil.NumConv(fields(5)) & "';", SettingsMain.Setting().strConnectLink))
                         param11.Value = If(String.IsNullOrEmpty(MseCode), "", MseCode)
                         sqlCmm1.Parameters.Add(param11)
 
                         Dim param12 As OleDbParameter
                         param12 = New OleDbParameter("@出庫倉庫CD", OleDbType.VarChar)
-                        MseCode = Convert.ToString(CommonUtil.ExecuteSQL("SELECT 倉庫コード FROM MST_SOUKO WHERE コード='" & CommonUtil.NumConv(fields(6)) & "';", SettingsMain.Setting().strConnectLink))
+                        MseCode = Convert.ToString(CommonUtil.ExecuteScalarSQL("SELECT 倉庫コード FROM MST_SOUKO WHERE コード='" & CommonUtil.NumConv(fields(6)) & "';", SettingsMain.Setting().strConnectLink))
                         param12.Value = IIf(String.IsNullOrEmpty(MseCode), "", MseCode)
                         sqlCmm1.Parameters.Add(param12)
 
                         Dim param13 As OleDbParameter
                         param13 = New OleDbParameter("@入庫倉庫CD", OleDbType.VarChar)
-                        MseCode = Convert.ToString(CommonUtil.ExecuteSQL("SELECT 倉庫コード FROM MST_SOUKO WHERE コード='" & CommonUtil.NumConv(fields(7)) & "';", SettingsMain.Setting().strConnectLink))
+                        MseCode = Convert.ToString(CommonUtil.ExecuteScalarSQL("SELECT 倉庫コード FROM MST_SOUKO WHERE コード='" & CommonUtil.NumConv(fields(7)) & "';", SettingsMain.Setting().strConnectLink))
                         param13.Value = If(String.IsNullOrEmpty(MseCode), "", MseCode)
                         sqlCmm1.Parameters.Add(param13)
 
                         Dim param14 As OleDbParameter
                         param14 = New OleDbParameter("@商品CD", OleDbType.VarChar)
-                        MseCode = Convert.ToString(CommonUtil.ExecuteSQL("SELECT 商品コード FROM MST_SYOHIN WHERE コード='" & CommonUtil.NumConv(fields(8)) & "';", SettingsMain.Setting().strConnectLink))
+                        MseCode = Convert.ToString(CommonUtil.ExecuteScalarSQL("SELECT 商品コード FROM MST_SYOHIN WHERE コード='" & CommonUtil.NumConv(fields(8)) & "';", SettingsMain.Setting().strConnectLink))
                         param14.Value = If(String.IsNullOrEmpty(MseCode), "", MseCode)
                         sqlCmm1.Parameters.Add(param14)
 
