@@ -68,6 +68,9 @@ Public Class Compression
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                If Zip IsNot Nothing Then
+                    Zip.Dispose()
+                End If
                 Zip = Nothing
             End If
         End If
