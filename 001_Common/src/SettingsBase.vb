@@ -142,7 +142,7 @@ Public MustInherit Class SettingsBase(Of T As {Class, New})
         nodeList = root.GetElementsByTagName(targetElement)
 
         '指定個別名のInnerTextを更新
-        nodeList.Item(0).InnerText = editdate.ToString
+        nodeList.Item(0).InnerText = System.Xml.XmlConvert.ToString(editdate, System.Xml.XmlDateTimeSerializationMode.RoundtripKind)
 
         'XMLファイル更新
         doc.Save(XMLName)
