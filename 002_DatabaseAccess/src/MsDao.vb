@@ -163,7 +163,7 @@ Public Class MsDao
   ''' <returns>成功时返回 0，发生错误时返回 -1</returns>
   Public Function Execute(ByVal strSQL As String, Optional ByVal options As RecordsetOptionEnum = RecordsetOptionEnum.dbInconsistent) As Integer
     Try
-      DaoDB.Execute(strSQL)
+      DaoDB.Execute(strSQL, options)
       Return 0
     Catch ex As Exception
       MyError = ex.Message
@@ -176,6 +176,7 @@ Public Class MsDao
   Public Function ExecuteScalar(ByVal strSQL As String, Optional ByVal options As RecordsetTypeEnum = RecordsetTypeEnum.dbOpenSnapShot) As Object
     ' Replaces the current recordset, so later BOF, AddNew, Edit and Update act on this query's
     ' result.
+    CloseRecordset()
     DaoRs = DaoDB.OpenRecordset(strSQL, options)
     ' BOF is False only when at least one row exists; the result is the first column of the
     ' first row.
@@ -211,9 +212,13 @@ Public Class MsDao
   Private Sub SetValue()
     For Each i As KeyValuePair(Of String, Object) In _Fields
       Dim field As DAOFields = DirectCast(i.Value, DAOFields)
-      ' Only the listed types are written. A value of Nothing, DBNull, Long or any other type is
+      ' Only the listed types are written. A value of Nothing or any other type is
       ' skipped without error, and the column keeps its value.
-      If TypeOf field.Value Is Boolean Then
+      If TypeOf field.Value Is DBNull Then
+        DaoRs.Fields(i.Key).Value = DBNull.Value
+      ElseIf TypeOf field.Value Is Long Then
+        DaoRs.Fields(i.Key).Value = Convert.ToInt64(field.Value)
+      ElseIf TypeOf field.Value Is Boolean Then
         DaoRs.Fields(i.Key).Value = Convert.ToBoolean(field.Value)
       ElseIf TypeOf field.Value Is Byte Then
         DaoRs.Fields(i.Key).Value = Convert.ToByte(field.Value)
@@ -240,15 +245,25 @@ Public Class MsDao
 #Region "Retrieve Data"
 
   Public Sub OpenRecordSet(ByVal strSQL As String, ByVal type As RecordsetTypeEnum, ByVal options As RecordsetOptionEnum)
+    CloseRecordset()
     DaoRs = DaoDB.OpenRecordset(strSQL, type, options)
   End Sub
 
   Public Sub OpenRecordSet(ByVal strSQL As String, ByVal type As RecordsetTypeEnum)
+    CloseRecordset()
     DaoRs = DaoDB.OpenRecordset(strSQL, type)
   End Sub
 
   Public Sub OpenRecordSet(ByVal strSQL As String)
+    CloseRecordset()
     DaoRs = DaoDB.OpenRecordset(strSQL)
+  End Sub
+
+  Private Sub CloseRecordset()
+    If Not DaoRs Is Nothing Then
+      DaoRs.Close()
+      DaoRs = Nothing
+    End If
   End Sub
 #End Region
 
