@@ -10,6 +10,7 @@ Public Class RptPrint
     Implements IDisposable
 
     Private disposedValue As Boolean = False        ' 重複する呼び出しを検出するには
+    Private ownedReport As ActiveReport = Nothing
 
     Public Sub New(ByVal printObj As ActiveReport, Optional ByVal preview As Boolean = False)
         Copies = 1
@@ -85,6 +86,7 @@ Public Class RptPrint
             Case RptPrint.PrintInfo.BarcodeLabel35x45
                 PrintObj = New Rpt_LabelBarcode35x45
         End Select
+        ownedReport = PrintObj
         Me.Preview = preview
     End Sub
 
@@ -187,6 +189,7 @@ Public Class RptPrint
                         p.Viewer1.Document = .Document  'Documentプロパティを代入する
                         ' ShowDialog blocks until the preview is closed.
                         p.ShowDialog()
+                        p.Dispose()
                         p = Nothing
                     End If
                 End With
@@ -204,9 +207,14 @@ Public Class RptPrint
     ''' </summary>
     ''' <remarks></remarks>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
-        ' Nothing is released here, so the report in PrintObj is not disposed by this class.
+        ' Only a report created by the PrintInfo constructor is released here.
         If Me.disposedValue = False Then
             If disposing Then
+                If ownedReport IsNot Nothing Then
+                    ownedReport.Document.Dispose()
+                    ownedReport.Dispose()
+                    ownedReport = Nothing
+                End If
             End If
         End If
         Me.disposedValue = True

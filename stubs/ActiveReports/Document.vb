@@ -70,6 +70,11 @@ Namespace DataDynamics.ActiveReports.Document
             End Using
             Return True
         End Function
+
+        ''' <summary>Drops the pages of the last run.</summary>
+        Public Sub Dispose()
+            Pages.Clear()
+        End Sub
     End Class
 
     ''' <summary>One page of a run: its size and the drawing done on it.</summary>
