@@ -54,14 +54,14 @@ Public Class Rpt_BarCodeA4
                 Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.Code39
             Case SettingsMain.Barcode.CODE39Mod43
                 Me.Barcode.CheckSumEnabled = True
-                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.Code_128auto
+                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.Code39
             Case SettingsMain.Barcode.CODE128
-                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.Codabar
+                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.Code_128auto
             Case SettingsMain.Barcode.UPC_A
                 Me.Barcode.CheckSumEnabled = True
-                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.EAN128FNC1
+                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.UPC_A
             Case SettingsMain.Barcode.JAN
-                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.QRCode
+                Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.EAN_13
             ' Any setting value not listed above falls through to this case.
             Case Else
                 Me.Barcode.Style = DataDynamics.ActiveReports.BarCodeStyle.EAN_13

@@ -32,6 +32,7 @@ Namespace DataDynamics.ActiveReports
         EAN13
         EAN_13
         EAN128FNC1
+        UPC_A
         ITF
         QRCode
     End Enum
