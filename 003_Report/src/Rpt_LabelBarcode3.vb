@@ -65,6 +65,7 @@ Public Class Rpt_LabelBarcode3
         ' One font per size, in ascending order; Detail_Format depends on that order.
         fonts = New Font(sizes.Length - 1) {}
         Dim baseFont As Font = Me.txtSyoName.Font
+        originalFont = baseFont
 
         ''フォント候補からFont構造体の配列を作成
         Dim i As Integer
@@ -103,9 +104,27 @@ Public Class Rpt_LabelBarcode3
 
     End Sub
 
+    ''レポート終了時処理
+    Private Sub Rpt_Barcode_ReportEnd(ByVal sender As Object, ByVal e As System.EventArgs) _
+                                      Handles Me.ReportEnd
+        If originalFont IsNot Nothing Then
+            Me.txtSyoName.Font = originalFont
+        End If
+        If fonts IsNot Nothing Then
+            For Each f As Font In fonts
+                If f IsNot Nothing Then
+                    f.Dispose()
+                End If
+            Next
+            fonts = Nothing
+        End If
+
+    End Sub
+
 #Region " ラベル制御 "
 
     Private fonts As Font()
+    Private originalFont As Font
     Private Sub Detail_Format(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Detail.Format
         ''＊大きいサイズと小さいサイズでレイアウトが異なるので要注意＊
         ''ラベル縮小設定ありの場合

@@ -137,6 +137,7 @@ Namespace DataDynamics.ActiveReports
         Public Event DataInitialize As EventHandler
         Public Event FetchData As FetchEventHandler
         Public Event NoData As EventHandler
+        Public Event ReportEnd As EventHandler
 
         Public ReadOnly Property Sections As SectionCollection
         Public ReadOnly Property PageSettings As New PageSettings
@@ -194,6 +195,7 @@ Namespace DataDynamics.ActiveReports
             If Not Layout(rows) Then Return
             Document.Pages.AddRange(_pages)
             Render()
+            RaiseEvent ReportEnd(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>The rows of the DataSource; its columns become the fields.</summary>

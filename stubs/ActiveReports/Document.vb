@@ -128,8 +128,10 @@ Namespace DataDynamics.ActiveReports.Document
                             ByVal align As StringAlignment, ByVal valign As StringAlignment, ByVal wrap As Boolean)
             If String.IsNullOrEmpty(text) Then Return
             Texts.Add(text)
+            ' The font's name, size and style are kept, not the font: a report may dispose its fonts once it has run.
+            Dim family As String = font.FontFamily.Name, points As Single = font.SizeInPoints, style As FontStyle = font.Style
             _draws.Add(Sub(g, dpi)
-                           Using f As Font = PixelFont(font, dpi), b As New SolidBrush(color), sf As New StringFormat()
+                           Using f As New Font(family, points * dpi / 72, style, GraphicsUnit.Pixel), b As New SolidBrush(color), sf As New StringFormat()
                                sf.Alignment = align
                                sf.LineAlignment = valign
                                If Not wrap Then sf.FormatFlags = StringFormatFlags.NoWrap
