@@ -10,6 +10,12 @@ Public Class Rpt_LabelBarcode5
     End Sub
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso fonts IsNot Nothing Then
+            For Each f As Font In fonts
+                If f IsNot Nothing Then f.Dispose()
+            Next
+            fonts = Nothing
+        End If
         MyBase.Dispose(disposing)
     End Sub
 
