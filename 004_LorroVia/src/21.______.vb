@@ -111,7 +111,7 @@ Public Class frmSelectUriage
                         bShiftButtonEnabled = e.Modifiers <> Keys.Shift
 
                         '[↑]も逆順に
-                        bShiftButtonEnabled = e.KeyCode <> Keys.Up
+                        bShiftButtonEnabled = bShiftButtonEnabled AndAlso e.KeyCode <> Keys.Up
                         Me.SelectNextControl(Me.ActiveControl, bShiftButtonEnabled, True, True, True)
                     End If
                 End If
@@ -210,6 +210,7 @@ Public Class frmSelectUriage
                 ' DefSQL before the list is emptied.
                 InitList()
                 listItem.BeginUpdate()
+                listItem.VirtualMode = False
                 listItem.Clear()
                 listItem.EndUpdate()
             Case 12    '終了(&E)
@@ -386,7 +387,7 @@ Public Class frmSelectUriage
             SetListview(listItem)
             Return Listdt.Rows.Count
         Catch ex As Exception
-            MsgBox("エラー")
+            Throw
         End Try
     End Function
     '一覧データの設定 データテーブルを直接渡す
@@ -412,6 +413,7 @@ Public Class frmSelectUriage
             list.Visible = False
             list.BeginUpdate()
 
+            list.VirtualMode = False
             list.Items.Clear()
             list.Columns.Clear()
 
@@ -510,7 +512,7 @@ Public Class frmSelectUriage
             strSQL = ""
 
             myIdx = DefSQL.IndexOf(strWhereCode)
-            If myIdx > -1 Then
+            If myIdx > -1 AndAlso mWhereStr.Length > 0 Then
                 ' DefSQL must contain "ORDER BY", because the date filter is inserted just before
                 ' it. When DefSQL already has a WHERE, the leading "WHERE" of mWhereStr is cut off
                 ' and "AND " is put in its place, so the filter joins the existing condition.
@@ -527,7 +529,7 @@ Public Class frmSelectUriage
             lblKensu.Text = ShowListView(listItem, mySQL).ToString()
 
         Catch ex As Exception
-
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
     End Sub
 
