@@ -284,8 +284,8 @@ Public Class ConsignHatcyuu
             sql += " AND 仕入先コード='" & SqlText(code) & "'"
         End If
         Using cn As New JetDbAccess(dbPath)
-            ' Any exception is swallowed, and the function then returns False, the Boolean
-            ' default.
+            ' Any exception is rethrown with its stack, so a failure is not reported as a
+            ' missing slip.
             Try
                 ' The LEFT JOIN keeps the slip even when 担当者コード has no MST_TANTO match.
                 If cn.QueryAndRead(sql) Then
@@ -339,6 +339,7 @@ Public Class ConsignHatcyuu
                     Return False
                 End If
             Catch ex As Exception
+                Throw
             End Try
         End Using
     End Function
