@@ -1,7 +1,8 @@
 Public Class ComboboxEx
     Inherits ComboBox
 
-    Private _FocusedBackColor As Color
+    Private _FocusedBackColor As Color = Color.White
+    Private _BackColorBeforeFocus As Color
     <System.ComponentModel.Browsable(True)>
     <System.ComponentModel.DefaultValue(GetType(Color), "White")>
     Public Property FocusedBackColor() As System.Drawing.Color
@@ -22,6 +23,7 @@ Public Class ComboboxEx
             Me.DroppedDown = True
         End If
 
+        _BackColorBeforeFocus = Me.BackColor
         MyBase.OnEnter(e)
 
     End Sub
@@ -36,8 +38,8 @@ Public Class ComboboxEx
     Protected Overrides Sub OnLeave(e As EventArgs)
 
         If Enabled Then
-            ' Always resets to White, not to the colour held before focus.
-            Me.BackColor = Color.White
+            ' Restores the colour held before focus.
+            Me.BackColor = _BackColorBeforeFocus
         End If
         MyBase.OnLeave(e)
     End Sub
