@@ -299,7 +299,7 @@ Public Class ConsignJyucyuu
         End If
 
         Using db As New JetDbAccess(dbPath)
-            ' Any exception is swallowed, and the function then returns False.
+            ' Any exception is passed on to the caller.
             Try
                 ' ヘッダー情報を読み込み
                 If db.QueryAndRead(slipSQL) Then
@@ -355,7 +355,7 @@ Public Class ConsignJyucyuu
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
         End Using
     End Function
