@@ -329,7 +329,7 @@ Public Class ConsignShiire
     Public Function Read(ByVal denNo As Integer, Optional ByVal code As String = "") As Boolean
 
         ' Loads the header by slip number, optionally narrowed by supplier code, then its lines
-        ' ordered by 行. It returns False when no header matches or an exception occurs. Line
+        ' ordered by 行. It returns False when no header matches and rethrows any exception. Line
         ' values are appended to the lists, so this should be called on a fresh instance.
         Dim sql As String
 
@@ -420,7 +420,7 @@ Public Class ConsignShiire
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
         End Using
 
