@@ -283,7 +283,7 @@ Public Class ConsignUriage
                 If access.QueryAndRead(strSql) = True Then
                     AppNo = access.GetInt32("登録番号")
                     ' DenNo is taken from the argument, not from the row that was read.
-                    DenNo = denNo
+                    Me.DenNo = denNo
                     DenDate = access.GetDate("伝票日付")
                     DenCategory = access.GetInt32("伝票区分")
                     ManagerCode = access.GetValue("担当者コード")
