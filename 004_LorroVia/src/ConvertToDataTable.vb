@@ -127,10 +127,10 @@ Public Class ConvertToDataTable
         Catch ex As Exception
             mErrorLine = iwork
             mErrorField = lastRows
-            ' Failures inside the loop become CsvConvertExceptiorn with an empty message. The
-            ' position is kept only in ErrorLine and ErrorField.
+            ' Failures inside the loop become CsvConvertExceptiorn carrying the original exception
+            ' text. The position is kept only in ErrorLine and ErrorField.
             If (iwork > 0) Then
-                Throw New CsvConvertExceptiorn("")
+                Throw New CsvConvertExceptiorn(ex.ToString())
             Else
                 ' Failures before the loop keep their own exception. Examples are an empty file,
                 ' where ReadFields returns Nothing, or duplicate header names.
