@@ -87,6 +87,7 @@ Public Class DataGridViewEx
             rect.Inflate(-2, -2)
             '行番号を描画する
             TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), newFont, rect, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+            newFont.Dispose()
             ' Handled keeps the default painting from drawing over the number.
             e.Handled = True
         End If
@@ -123,7 +124,7 @@ Public Class DataGridViewEx
             If ColumnCount - 1 <= FirstCol Then Exit Do
         Loop
         If LastCol > 0 Then
-            If ColumnCount - 1 <= FirstCol Then
+            If ColumnCount - 1 <= FirstCol AndAlso Columns(FirstCol).ReadOnly Then
                 AllReadOnlyColumns = True
             End If
         End If
@@ -168,10 +169,10 @@ Public Class DataGridViewEx
                         If TypeOf Columns(CurrentCell.ColumnIndex + 1) Is DataGridViewButtonColumn Then
                             ProcessTabKey(e.KeyCode)
                         End If
-                        If TypeOf Columns(CurrentCell.ColumnIndex + 1) Is DataGridViewCheckBoxColumn Then
+                        If CurrentCell.ColumnIndex + 1 < ColumnCount AndAlso TypeOf Columns(CurrentCell.ColumnIndex + 1) Is DataGridViewCheckBoxColumn Then
                             ProcessTabKey(e.KeyCode)
                         End If
-                        If Columns(CurrentCell.ColumnIndex + 1).ReadOnly Then
+                        If CurrentCell.ColumnIndex + 1 < ColumnCount AndAlso Columns(CurrentCell.ColumnIndex + 1).ReadOnly Then
                             ProcessTabKey(e.KeyCode)
                         End If
                         Return ProcessTabKey(e.KeyCode)
@@ -189,10 +190,10 @@ Public Class DataGridViewEx
                             ' Shift+Tab does.
                             ProcessTabKey(Keys.Shift)
                         End If
-                        If TypeOf Columns(CurrentCell.ColumnIndex - 1) Is DataGridViewCheckBoxColumn Then
+                        If CurrentCell.ColumnIndex > 0 AndAlso TypeOf Columns(CurrentCell.ColumnIndex - 1) Is DataGridViewCheckBoxColumn Then
                             ProcessTabKey(Keys.Shift)
                         End If
-                        If Columns(CurrentCell.ColumnIndex - 1).ReadOnly Then
+                        If CurrentCell.ColumnIndex > 0 AndAlso Columns(CurrentCell.ColumnIndex - 1).ReadOnly Then
                             ProcessTabKey(Keys.Shift)
                         End If
 
@@ -217,7 +218,7 @@ Public Class DataGridViewEx
     Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If AllReadOnlyColumns = False Then
             If Rows.Count <= 0 Then
-                Return False
+                Return MyBase.ProcessDialogKey(keyData)
             End If
             If Loopflg = False Then
                 GetFirstLastColumIndex()
@@ -241,10 +242,10 @@ Public Class DataGridViewEx
                         ' moves left instead.
                         ProcessTabKey(keyData)
                     End If
-                    If TypeOf Columns(CurrentCell.ColumnIndex + 1) Is DataGridViewCheckBoxColumn Then
+                    If CurrentCell.ColumnIndex + 1 < ColumnCount AndAlso TypeOf Columns(CurrentCell.ColumnIndex + 1) Is DataGridViewCheckBoxColumn Then
                         ProcessTabKey(keyData)
                     End If
-                    If Columns(CurrentCell.ColumnIndex + 1).ReadOnly Then
+                    If CurrentCell.ColumnIndex + 1 < ColumnCount AndAlso Columns(CurrentCell.ColumnIndex + 1).ReadOnly Then
                         ProcessTabKey(keyData)
                     End If
                     Return ProcessTabKey(keyData)
