@@ -19,6 +19,7 @@ Public Class F_InputText
 
         Me.Text = frmTitle
         Me.StrText = defaultText
+        txtItem.Text = defaultText
         Me.ContinuousInput = isContinuous
         Me.ButtonName = buttonNm
         btnOK.Text = buttonNm
