@@ -236,8 +236,8 @@ Public Class FormCustomerInfo
             ' 0 to 2.
             Gi_Joho_Max = ri - 1
             ' Str puts a leading space before positive numbers, so 3 becomes " 3".
-            Me.ToolStripStatusLabel1.Text = Str(Gi_Joho_Max + 1) & "件のデータと関連付けられた着信番号です (" & Str(Gi_Joho_Now + 1) & "/" & Str(Gi_Joho_Max + 1) & ")"
             Gi_Joho_Now = 0
+            Me.ToolStripStatusLabel1.Text = Str(Gi_Joho_Max + 1) & "件のデータと関連付けられた着信番号です (" & Str(Gi_Joho_Now + 1) & "/" & Str(Gi_Joho_Max + 1) & ")"
             Me.BtnBefore.Enabled = True
             Me.BtnNext.Enabled = True
             Joho_Re_Disp(Gi_Kubun(Gi_Joho_Now), Gs_DCode(Gi_Joho_Now))
@@ -412,7 +412,9 @@ Public Class FormCustomerInfo
             Me.TxtCode.Visible = True
             Log_Write("Joho_Re_Disp", "着信　仕入先表示 ", Me.gChakusinNumber)
         ElseIf Kubun = 2 Then
-            ' Kind 2 only logs; the text boxes stay cleared and the colours are left as they were.
+            ' Kind 2 only logs and clears the record code so nothing is saved; the text boxes stay
+            ' cleared and the colours are left as they were.
+            m_DjnCode = ""
             Log_Write("Joho_Re_Disp", "着信　担当者表示 ", Me.gChakusinNumber)
         Else
             '地色
@@ -493,8 +495,8 @@ Public Class FormCustomerInfo
                         " ORDER BY T_着信履歴.着信日 & Format(T_着信履歴.着信時刻,"" HH:mm:ss"") DESC;"
                 myDB.QueryAndRead(strSQL)
 
-                ' The list is cleared only after the query has run, so if the query throws, the
-                ' old entries stay.
+                ' The list is cleared after the query has run; if the query throws, the handler
+                ' below clears it.
                 CmbLastCall.Items.Clear()
                 i = 0
                 While myDB.Read()
@@ -511,6 +513,9 @@ Public Class FormCustomerInfo
                 End While
             End Using
         Catch ex As Exception
+            Err_Write("Joho_Zenkai()例外", pCode, "", "")
+            CmbLastCall.Items.Clear()
+            CmbLastCall.Text = ""
         End Try
     End Sub
 
@@ -648,7 +653,7 @@ Public Class FormCustomerInfo
 
                 ' Reads the per-link colour, level and memos keyed by number, record code and
                 ' kind. The level and memos belong to the link, not to the master record.
-                strSQL = "SELECT * FROM T_変換 WHERE RecvTEL='" & Replace(cid, "'", "''") & "' AND code='" & Replace(dcode, "'", "''") & "' AND kubun='" & kubun & "'"
+                strSQL = "SELECT * FROM T_変換 WHERE RecvTEL='" & Replace(cid, "'", "''") & "' AND code='" & Replace(dcode, "'", "''") & "' AND kubun=" & kubun
                 If myDB.QueryAndRead(strSQL) Then
 
                     ' A stored 0 or negative value is replaced by the default, so a stored colour
@@ -783,7 +788,7 @@ Public Class FormCustomerInfo
                                       "T_変換.comment3= '" & Replace(cm3, "'", "''") & "'" & _
                                        " WHERE T_変換.RecvTEL='" & Replace(Me.gChakusinNumber, "'", "''") & "'" & _
                                           " AND T_変換.Code='" & Replace(m_DjnCode, "'", "''") & "'" & _
-                                             " AND T_変換.Kubun='" & m_kubun & "';"
+                                             " AND T_変換.Kubun=" & m_kubun & ";"
                 myDB.Execute(strSQL)
 
             End Using
@@ -794,6 +799,7 @@ Public Class FormCustomerInfo
     End Sub
 
     Private Sub BtnKanrenEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKanrenEdit.Click
+        Tokuisaki_Upd()
         Dim frmKanrenEdit As FormKanrenEdit = FormKanrenEdit.Instance(Me.gChakusinNumber, Me.m_DjnCode)
         ' Reloads the links after the edit dialog closes, since the edit may have added or removed
         ' some.
@@ -807,6 +813,7 @@ Public Class FormCustomerInfo
     End Sub
 
     Private Sub BtnKanrenAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKanrenAdd.Click
+        Tokuisaki_Upd()
         Dim frmSelect As New FormKanrenSelect(Me.gChakusinNumber)
         frmSelect.ShowDialog()
         frmSelect.Dispose()
@@ -871,10 +878,10 @@ Public Class FormCustomerInfo
 
     Private Sub FormCustomerInfo_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         If Me.moving Then
-            ' The saved base includes this form's chid * 20 offset. For example, a line-1 form
-            ' dragged to Top 300 stores 300, and the next line-1 pop-up opens at 320.
-            Common.SettingsMain.Setting().iTop = Me.Top
-            Common.SettingsMain.Setting().iLeft = Me.Left
+            ' The saved base excludes this form's chid * 20 offset. For example, a line-1 form
+            ' dragged to Top 300 stores 280, and the next line-1 pop-up opens at 300.
+            Common.SettingsMain.Setting().iTop = Me.Top - IIf(Me.m_CallByRireki, 0, gChID * 20)
+            Common.SettingsMain.Setting().iLeft = Me.Left - IIf(Me.m_CallByRireki, 0, gChID * 20)
             Me.moving = False
         End If
     End Sub
