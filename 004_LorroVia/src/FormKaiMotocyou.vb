@@ -30,6 +30,8 @@ Public Class FormKaiMotocyou
 
     Private gShiireCode As String = ""
 
+    Private isSyuukei As Boolean = False
+
     Private FuncButtons As Button()
 
     Private Sub FormKaiMotocyou_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -107,7 +109,7 @@ Public Class FormKaiMotocyou
 
             ' 2. Escapeキーの動作
         ElseIf e.KeyCode = Keys.Escape Then
-            Me.Close()
+            If Not isSyuukei Then Me.Close()
 
         ElseIf e.KeyCode = Keys.F1 Then
             FuncButton_Click(ButtonF1, Nothing)
@@ -171,7 +173,7 @@ Public Class FormKaiMotocyou
             Case 11
 
             Case 12
-                Me.Close()
+                If Not isSyuukei Then Me.Close()
 
         End Select
     End Sub
@@ -194,6 +196,8 @@ Public Class FormKaiMotocyou
 
         Dim strSQL As String
 
+        If isSyuukei Then Return
+
         '変数を初期化する
         For ii As Integer = 0 To 1
             arrWhere(ii) = ""
@@ -202,6 +206,8 @@ Public Class FormKaiMotocyou
         GridMoto.Rows.Clear()
         Me.StatusLabel.Text = ""
 
+        isSyuukei = True
+        Try
         Using HB As New HbOdds()
             '日本橋インターフェース開放
             HB.Connect(False)
@@ -271,6 +277,9 @@ Public Class FormKaiMotocyou
             StatusLabel.Text = Ks.ToString + "件:集計が完了しました"
 
         End Using
+        Finally
+            isSyuukei = False
+        End Try
 
     End Sub
 
