@@ -165,7 +165,7 @@ Public Class FormKanrenEdit
                     nKubun = 1
                 End If
 
-                SQL = "DELETE * FROM T_変換 WHERE Code='" & Replace(stCode, "'", "''") & "' AND RecvTEL='" & Replace(m_cid, "'", "''") & "' AND Kubun='" & nKubun & "'"
+                SQL = "DELETE * FROM T_変換 WHERE Code='" & Replace(stCode, "'", "''") & "' AND RecvTEL='" & Replace(m_cid, "'", "''") & "' AND Kubun=" & nKubun.ToString()
 
                 Using jet As New JetDbAccess(DBPath)
                     jet.Execute(SQL)
