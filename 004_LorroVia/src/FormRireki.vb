@@ -172,6 +172,7 @@ Public Class FormRireki
             ' the label keeps its previous count.
             ToolStripStatusLabel1.Text = "件数:" & iCount.ToString
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -202,13 +203,16 @@ Public Class FormRireki
             CultureInfo = System.Globalization.CultureInfo.CurrentCulture
         Dim resultDate1 As DateTime
         Dim resultDate2 As DateTime
-        ' The results of both parses are ignored, so an unparsed field searches from
-        ' DateTime.MinValue. The mask's ExcludePromptAndLiterals setting makes Text the bare
-        ' digits, which is what the yyyyMMdd format needs.
-        DateTime.TryParseExact(MtxtDate1.Text, format, provider, _
-            Globalization.DateTimeStyles.None, resultDate1)
-        DateTime.TryParseExact(MtxtDate2.Text, format, provider, _
-            Globalization.DateTimeStyles.None, resultDate2)
+        ' A field that does not parse stops the search with a message. The mask's
+        ' ExcludePromptAndLiterals setting makes Text the bare digits, which is what the
+        ' yyyyMMdd format needs.
+        If Not DateTime.TryParseExact(MtxtDate1.Text, format, provider, _
+            Globalization.DateTimeStyles.None, resultDate1) OrElse _
+           Not DateTime.TryParseExact(MtxtDate2.Text, format, provider, _
+            Globalization.DateTimeStyles.None, resultDate2) Then
+            MessageBox.Show("日付を正しく入力してください。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return
+        End If
         ' A range search does not move gDate, so the previous and next day buttons keep stepping
         ' from the last single day shown.
         SetDataGrid(resultDate1, resultDate2)
@@ -272,25 +276,33 @@ Public Class FormRireki
         If SaveDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
             Dim strWrite As String
-            Dim writer As New StreamWriter(SaveDlg.FileName, False, Encoding.GetEncoding("shift_jis"))
+            Using writer As New StreamWriter(SaveDlg.FileName, False, Encoding.GetEncoding("shift_jis"))
 
             ' No heading row is written, and the raw type code column is left out. Each cell is
-            ' written as displayed, in Shift_JIS.
+            ' written as displayed, in Shift_JIS; one holding a comma is put in double quotes.
             For r As Integer = 0 To RecCnt - 1
                 ''見出し行はいらない
                 ''データを作成
-                strWrite = DataGridView1(0, DataGridView1.Rows(r).Index).FormattedValue.ToString + ","
-                strWrite += DataGridView1(1, DataGridView1.Rows(r).Index).FormattedValue.ToString + ","
-                strWrite += DataGridView1(2, DataGridView1.Rows(r).Index).FormattedValue.ToString + ","
-                strWrite += DataGridView1(3, DataGridView1.Rows(r).Index).FormattedValue.ToString + ","
-                strWrite += DataGridView1(4, DataGridView1.Rows(r).Index).FormattedValue.ToString + ","
-                strWrite += DataGridView1(5, DataGridView1.Rows(r).Index).FormattedValue.ToString
+                strWrite = CsvField(DataGridView1(0, DataGridView1.Rows(r).Index).FormattedValue.ToString) + ","
+                strWrite += CsvField(DataGridView1(1, DataGridView1.Rows(r).Index).FormattedValue.ToString) + ","
+                strWrite += CsvField(DataGridView1(2, DataGridView1.Rows(r).Index).FormattedValue.ToString) + ","
+                strWrite += CsvField(DataGridView1(3, DataGridView1.Rows(r).Index).FormattedValue.ToString) + ","
+                strWrite += CsvField(DataGridView1(4, DataGridView1.Rows(r).Index).FormattedValue.ToString) + ","
+                strWrite += CsvField(DataGridView1(5, DataGridView1.Rows(r).Index).FormattedValue.ToString)
                 writer.WriteLine(strWrite)  '書き込み
             Next
             writer.Close()
+            End Using
         End If
 
     End Sub
+
+    Private Function CsvField(ByVal value As String) As String
+        If value.IndexOf(","c) >= 0 Then
+            Return """" & value.Replace("""", """""") & """"
+        End If
+        Return value
+    End Function
 #End Region
 
 End Class
