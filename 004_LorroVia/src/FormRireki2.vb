@@ -306,9 +306,11 @@ Public Class FormRireki2
                 tel = Gt_Chakusin(Index).sNumber
                 sql = "SELECT * FROM MST_TOKUI WHERE 電話番号='" & Replace(tel, "'", "''") & "' "
                 cn.Query(sql)
-                ' Every matching row is visited. The last row's code wins, and each row writes its
-                ' own T_変換 entry through Henkan_Put. This search does not set iLvlCol or iLvlNum,
+                ' Every matching row writes its own T_変換 entry through Henkan_Put, and the first
+                ' row's code is kept, the one Chakusin_Kensaku reads back on later calls. This
+                ' search does not set iLvlCol or iLvlNum,
                 ' so those stay at the reset values from Chakusin_Kensaku.
+                Dim first As String = Nothing
                 While cn.Read
                     Gt_Chakusin(Index).iKubun = 0
                     Gt_Chakusin(Index).sCode = cn.GetValue("得意先コード")
@@ -318,7 +320,9 @@ Public Class FormRireki2
 
                     Gt_Chakusin(Index).tel1 = cn.GetValue("電話番号")
                     Henkan_Put(Gt_Chakusin(Index))
+                    If first Is Nothing Then first = Gt_Chakusin(Index).sCode
                 End While
+                If first IsNot Nothing Then Gt_Chakusin(Index).sCode = first
 
             End Using
             Log_Write("IdToTel_tokuisaki", "情報検索終了 ", Gt_Chakusin(Index).sNumber)
@@ -357,8 +361,9 @@ Public Class FormRireki2
                 tel = Gt_Chakusin(Index).sNumber
                 sql = "SELECT * FROM MST_SHIIRE WHERE 電話番号='" & Replace(tel, "'", "''") & "' "
                 cn.Query(sql)
-                ' Same rule as the customer search: the last matching supplier wins, and every
-                ' match is stored in T_変換.
+                ' Same rule as the customer search: every match is stored in T_変換, and the first
+                ' matching supplier is kept.
+                Dim first As String = Nothing
                 While cn.Read
                     Gt_Chakusin(Index).iKubun = 1
                     Gt_Chakusin(Index).sCode = cn.GetValue("仕入先コード")
@@ -366,7 +371,9 @@ Public Class FormRireki2
                     Gt_Chakusin(Index).iCol2 = System.Drawing.ColorTranslator.FromWin32(SettingsMain.Setting.lColor_3S)
                     Gt_Chakusin(Index).tel1 = cn.GetValue("電話番号")
                     Henkan_Put(Gt_Chakusin(Index))
+                    If first Is Nothing Then first = Gt_Chakusin(Index).sCode
                 End While
+                If first IsNot Nothing Then Gt_Chakusin(Index).sCode = first
 
             End Using
             Log_Write("IdToTel_Shiiresaki", "情報検索終了 ", Gt_Chakusin(Index).sNumber)
