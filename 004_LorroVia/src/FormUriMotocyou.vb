@@ -44,6 +44,8 @@ Public Class FormUriMotocyou
     Private _ShowProgressBar As Boolean
     Private FuncButtons As Button()
 
+    Private isSyuukei As Boolean = False
+
     Public WriteOnly Property ProgressBaseForm() As Form
         Set(ByVal value As Form)
             ' A non-null form turns the progress display on. Nothing leaves the flag as it was.
@@ -112,7 +114,7 @@ Public Class FormUriMotocyou
                 ' cannot be the key code inside this case.
                 Me.SelectNextControl(Me.ActiveControl, Not (e.Modifiers = Keys.Shift Or e.KeyCode = Keys.Up), True, True, True)
             Case Keys.Escape   'ESC:閉じる
-                Me.Close()
+                If Not isSyuukei Then Me.Close()
             Case Keys.F1
                 ' FuncButton_Click never reads its EventArgs, so Nothing is passed.
                 FuncButton_Click(ButtonF1, Nothing)
@@ -176,6 +178,7 @@ Public Class FormUriMotocyou
                 GridMoto.Rows.Clear()
 
             Case 12 'F12: 閉じる
+                If isSyuukei Then Exit Select
                 ' When opened with the call flag set, the main form is hidden before this form
                 ' closes.
                 If p_Call = True Then
@@ -197,6 +200,8 @@ Public Class FormUriMotocyou
         Dim dt As DataTable
         Dim TKCode As String
         Dim TKName As String
+
+        If isSyuukei Then Return
 
         mWhere = ""
         mSyuukei = 0
@@ -229,7 +234,7 @@ Public Class FormUriMotocyou
             '③条件設定
             For i1 As Integer = 0 To 1
                 If mWheres(i1) <> "" Then
-                    If i1 = 0 Then
+                    If mWhere = "" Then
                         mWhere = "WHERE " & mWheres(i1)
                     Else
                         mWhere = mWhere & " AND " & mWheres(i1)
@@ -240,6 +245,7 @@ Public Class FormUriMotocyou
             ' This is forced on, so the progress form always shows.
             Me._ShowProgressBar = True
             Dim sSQL As String
+            isSyuukei = True
             Try
                 Using frmProg As New frmProgress(frmMain)
                     If _ShowProgressBar Then
@@ -301,6 +307,8 @@ Public Class FormUriMotocyou
                 ' its last progress text.
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "通信事務次官-集計")
                 Exit Sub
+            Finally
+                isSyuukei = False
             End Try
 
         End Using
@@ -422,7 +430,8 @@ Public Class FormUriMotocyou
     Private Sub TxtYear_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtYear.Validating
 
         ' The year must lie from 1901 to 2099.
-        If CInt(TxtYear.Text) <= 1900 Or CInt(TxtYear.Text) >= 2100 Then
+        Dim y As Integer
+        If Not Integer.TryParse(TxtYear.Text, y) OrElse (y <= 1900 Or y >= 2100) Then
             StatusLabel.Text = "年は西暦で入力して下さい"
             e.Cancel = True
             Exit Sub
