@@ -189,11 +189,12 @@ Public Class FrmAddShohin
                 ' The upper bound comes from Digit.Syohin, not from slen. With 5 digits, the
                 ' search wraps at 100000. After a reset to 0, the next pass tests 1 first.
                 If icode >= Math.Pow(10, CDbl(Common.SettingsMain.Setting.Digit.Syohin)) Then
-                    If MsgBoxResult.Ok = MsgBox("コード最大値まで検索しました。初めから空きコードを検索しますか?", MsgBoxStyle.Information) Then
+                    If MsgBoxResult.Ok = MsgBox("コード最大値まで検索しました。初めから空きコードを検索しますか?", MsgBoxStyle.OkCancel Or MsgBoxStyle.Information) Then
                         icode = 0
                     Else
                         MsgBox("空きコードが見つからなかったため、終了します", MsgBoxStyle.Information)
                         Me.Close()
+                        Exit Sub
                     End If
                 Else
                     ' Example with slen 5 and icode 42: the zero-padded string ends in "00042",
