@@ -23,7 +23,9 @@ Public Class GradationLabel
 
         Dim p As New GraphicsPath  '文字列のパス
         ' Font.Height, the line spacing in pixels, is passed as the em size of the path text.
-        p.AddString(drawstring, Me.Font.FontFamily, CType(Me.Font.Style, Integer), Me.Font.Height, Me.ClientRectangle, GetButtonStringFormat)
+        Dim sf As StringFormat = GetButtonStringFormat()
+        p.AddString(drawstring, Me.Font.FontFamily, CType(Me.Font.Style, Integer), Me.Font.Height, Me.ClientRectangle, sf)
+        sf.Dispose()
 
         Dim myedgepen As New Pen(_EdgeColor, _EdgeLineWidth)  '縁取りのためのペン
         ' The outline is drawn before the fill, so the fill covers the inner half of the pen. With
@@ -35,6 +37,7 @@ Public Class GradationLabel
 
         myedgepen.Dispose()
         myBrush.Dispose()
+        p.Dispose()
 
     End Sub
     ''' <summary>
