@@ -69,6 +69,9 @@ Public Class HTData
 
             'Fieldsを読込み
             Dim Fields As String() = parser.ReadFields()
+            If Fields Is Nothing Then
+                Return dt
+            End If
 
             '１行目はタイトル行として扱う場合
             If Me.IsHeaderTitle = True Then
@@ -433,7 +436,10 @@ Public Class HTData
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(1)")
                 End If
                 'INSERTする
-                sinsert = "INSERT INTO t_HtUri ( INPUTDATE, 端末ID, 伝票番号, 日付, 担当CD, 倉庫CD, 得意先CD, 商品CD, 数量, 単価 ) SELECT TMP_URIAGE.INPUTDATE, TMP_URIAGE.端末ID, TMP_URIAGE.伝票番号, TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.倉庫CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.数量, TMP_URIAGE.単価 FROM TMP_URIAGE LEFT JOIN t_HtUri ON (TMP_URIAGE.単価 = t_HtUri.単価) AND (TMP_URIAGE.日付 = t_HtUri.日付) AND (TMP_URIAGE.担当CD = t_HtUri.担当CD) AND (TMP_URIAGE.倉庫CD = t_HtUri.倉庫CD) AND (TMP_URIAGE.得意先CD = t_HtUri.得意先CD) AND (TMP_URIAGE.商品CD = t_HtUri.商品CD) WHERE (((t_HtUri.日付) Is Null) AND ((t_HtUri.担当CD) Is Null) AND ((t_HtUri.倉庫CD) Is Null) AND ((t_HtUri.得意先CD) Is Null) AND ((t_HtUri.商品CD) Is Null) AND ((t_HtUri.単価) Is Null));"
+                sinsert = "INSERT INTO t_HtUri ( INPUTDATE, 端末ID, 伝票番号, 日付, 担当CD, 倉庫CD, 得意先CD, 商品CD, 数量, 単価 ) SELECT Last(TMP_URIAGE.INPUTDATE) AS INPUTDATEの最後, TMP_URIAGE.端末ID, TMP_URIAGE.伝票番号, TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.倉庫CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, " & _
+                          If(SettingsMain.Setting.AppType = SettingsMain.ApplicationType.tanaorosi, "1", "Sum(TMP_URIAGE.数量)") & _
+                          ", TMP_URIAGE.単価 FROM TMP_URIAGE LEFT JOIN t_HtUri ON (TMP_URIAGE.単価 = t_HtUri.単価) AND (TMP_URIAGE.日付 = t_HtUri.日付) AND (TMP_URIAGE.担当CD = t_HtUri.担当CD) AND (TMP_URIAGE.倉庫CD = t_HtUri.倉庫CD) AND (TMP_URIAGE.得意先CD = t_HtUri.得意先CD) AND (TMP_URIAGE.商品CD = t_HtUri.商品CD) WHERE (((t_HtUri.日付) Is Null) AND ((t_HtUri.担当CD) Is Null) AND ((t_HtUri.倉庫CD) Is Null) AND ((t_HtUri.得意先CD) Is Null) AND ((t_HtUri.商品CD) Is Null) AND ((t_HtUri.単価) Is Null)) " & _
+                          "GROUP BY TMP_URIAGE.端末ID, TMP_URIAGE.伝票番号, TMP_URIAGE.日付, TMP_URIAGE.担当CD, TMP_URIAGE.倉庫CD, TMP_URIAGE.得意先CD, TMP_URIAGE.商品CD, TMP_URIAGE.単価;"
                 ' Only temp rows with no match on the listed key columns are inserted. A Null in
                 ' any key column never compares equal, so such a row is always inserted as new.
                 If jd.Execute(sinsert) < 0 Then
@@ -470,7 +476,10 @@ Public Class HTData
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(1)")
                 End If
                 'INSERTする
-                sinsert = "INSERT INTO t_HtShi ( INPUTDATE, 端末ID, 伝票番号, 日付, 担当CD, 倉庫CD, 仕入先CD, 商品CD, 数量, 単価 ) SELECT TMP_SHIIRE.INPUTDATE, TMP_SHIIRE.端末ID, TMP_SHIIRE.伝票番号, TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.倉庫CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.数量, TMP_SHIIRE.単価 FROM TMP_SHIIRE LEFT JOIN t_HtShi ON (TMP_SHIIRE.単価 = t_HtShi.単価) AND (TMP_SHIIRE.日付 = t_HtShi.日付) AND (TMP_SHIIRE.担当CD = t_HtShi.担当CD) AND (TMP_SHIIRE.倉庫CD = t_HtShi.倉庫CD) AND (TMP_SHIIRE.仕入先CD = t_HtShi.仕入先CD) AND (TMP_SHIIRE.商品CD = t_HtShi.商品CD) WHERE (((t_HtShi.日付) Is Null) AND ((t_HtShi.担当CD) Is Null) AND ((t_HtShi.倉庫CD) Is Null) AND ((t_HtShi.仕入先CD) Is Null) AND ((t_HtShi.商品CD) Is Null) AND ((t_HtShi.単価) Is Null));"
+                sinsert = "INSERT INTO t_HtShi ( INPUTDATE, 端末ID, 伝票番号, 日付, 担当CD, 倉庫CD, 仕入先CD, 商品CD, 数量, 単価 ) SELECT Last(TMP_SHIIRE.INPUTDATE) AS INPUTDATEの最後, TMP_SHIIRE.端末ID, TMP_SHIIRE.伝票番号, TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.倉庫CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, " & _
+                          If(SettingsMain.Setting.AppType = SettingsMain.ApplicationType.tanaorosi, "1", "Sum(TMP_SHIIRE.数量)") & _
+                          ", TMP_SHIIRE.単価 FROM TMP_SHIIRE LEFT JOIN t_HtShi ON (TMP_SHIIRE.単価 = t_HtShi.単価) AND (TMP_SHIIRE.日付 = t_HtShi.日付) AND (TMP_SHIIRE.担当CD = t_HtShi.担当CD) AND (TMP_SHIIRE.倉庫CD = t_HtShi.倉庫CD) AND (TMP_SHIIRE.仕入先CD = t_HtShi.仕入先CD) AND (TMP_SHIIRE.商品CD = t_HtShi.商品CD) WHERE (((t_HtShi.日付) Is Null) AND ((t_HtShi.担当CD) Is Null) AND ((t_HtShi.倉庫CD) Is Null) AND ((t_HtShi.仕入先CD) Is Null) AND ((t_HtShi.商品CD) Is Null) AND ((t_HtShi.単価) Is Null)) " & _
+                          "GROUP BY TMP_SHIIRE.端末ID, TMP_SHIIRE.伝票番号, TMP_SHIIRE.日付, TMP_SHIIRE.担当CD, TMP_SHIIRE.倉庫CD, TMP_SHIIRE.仕入先CD, TMP_SHIIRE.商品CD, TMP_SHIIRE.単価;"
                 If jd.Execute(sinsert) < 0 Then
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(4)")
                 End If
@@ -506,7 +515,10 @@ Public Class HTData
                 End If
 
                 'INSERTする
-                sinsert = "INSERT INTO t_HtFuri ( INPUTDATE, 端末ID, 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT TMP_FURIKAE.INPUTDATE, TMP_FURIKAE.端末ID, TMP_FURIKAE.日付, TMP_FURIKAE.担当CD, TMP_FURIKAE.出庫倉庫CD, TMP_FURIKAE.入庫倉庫CD, TMP_FURIKAE.商品CD, TMP_FURIKAE.数量 FROM TMP_FURIKAE LEFT JOIN t_HtFuri ON (TMP_FURIKAE.日付 = t_HtFuri.日付) AND (TMP_FURIKAE.担当CD = t_HtFuri.担当CD) AND (TMP_FURIKAE.出庫倉庫CD = t_HtFuri.出庫倉庫CD) AND (TMP_FURIKAE.入庫倉庫CD = t_HtFuri.入庫倉庫CD) AND (TMP_FURIKAE.商品CD = t_HtFuri.商品CD) WHERE (((t_HtFuri.日付) Is Null) AND ((t_HtFuri.担当CD) Is Null) AND ((t_HtFuri.出庫倉庫CD) Is Null) AND ((t_HtFuri.入庫倉庫CD) Is Null) AND ((t_HtFuri.商品CD) Is Null));"
+                sinsert = "INSERT INTO t_HtFuri ( INPUTDATE, 端末ID, 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT Last(TMP_FURIKAE.INPUTDATE) AS INPUTDATEの最後, TMP_FURIKAE.端末ID, TMP_FURIKAE.日付, TMP_FURIKAE.担当CD, TMP_FURIKAE.出庫倉庫CD, TMP_FURIKAE.入庫倉庫CD, TMP_FURIKAE.商品CD, " & _
+                          If(SettingsMain.Setting.AppType = SettingsMain.ApplicationType.tanaorosi, "1", "Sum(TMP_FURIKAE.数量)") & _
+                          " FROM TMP_FURIKAE LEFT JOIN t_HtFuri ON (TMP_FURIKAE.日付 = t_HtFuri.日付) AND (TMP_FURIKAE.担当CD = t_HtFuri.担当CD) AND (TMP_FURIKAE.出庫倉庫CD = t_HtFuri.出庫倉庫CD) AND (TMP_FURIKAE.入庫倉庫CD = t_HtFuri.入庫倉庫CD) AND (TMP_FURIKAE.商品CD = t_HtFuri.商品CD) WHERE (((t_HtFuri.日付) Is Null) AND ((t_HtFuri.担当CD) Is Null) AND ((t_HtFuri.出庫倉庫CD) Is Null) AND ((t_HtFuri.入庫倉庫CD) Is Null) AND ((t_HtFuri.商品CD) Is Null)) " & _
+                          "GROUP BY TMP_FURIKAE.端末ID, TMP_FURIKAE.日付, TMP_FURIKAE.担当CD, TMP_FURIKAE.出庫倉庫CD, TMP_FURIKAE.入庫倉庫CD, TMP_FURIKAE.商品CD;"
                 If jd.Execute(sinsert) < 0 Then
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(4)")
                 End If
@@ -541,7 +553,10 @@ Public Class HTData
                 End If
 
                 'INSERTする
-                sinsert = "INSERT INTO t_HtTana ( INPUTDATE, 端末ID, 日付, 担当CD, 倉庫CD, 商品CD, 数量 ) SELECT TMP_TANA.INPUTDATE, TMP_TANA.端末ID, TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.倉庫CD, TMP_TANA.商品CD, TMP_TANA.数量 FROM TMP_TANA LEFT JOIN t_HtTana ON (TMP_TANA.日付 = t_HtTana.日付) AND (TMP_TANA.担当CD = t_HtTana.担当CD) AND (TMP_TANA.倉庫CD = t_HtTana.倉庫CD) AND (TMP_TANA.商品CD = t_HtTana.商品CD) WHERE (((t_HtTana.日付) Is Null) AND ((t_HtTana.担当CD) Is Null) AND ((t_HtTana.倉庫CD) Is Null) AND ((t_HtTana.商品CD) Is Null));"
+                sinsert = "INSERT INTO t_HtTana ( INPUTDATE, 端末ID, 日付, 担当CD, 倉庫CD, 商品CD, 数量 ) SELECT Last(TMP_TANA.INPUTDATE) AS INPUTDATEの最後, TMP_TANA.端末ID, TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.倉庫CD, TMP_TANA.商品CD, " & _
+                          If(SettingsMain.Setting.AppType = SettingsMain.ApplicationType.tanaorosi, "1", "Sum(TMP_TANA.数量)") & _
+                          " FROM TMP_TANA LEFT JOIN t_HtTana ON (TMP_TANA.日付 = t_HtTana.日付) AND (TMP_TANA.担当CD = t_HtTana.担当CD) AND (TMP_TANA.倉庫CD = t_HtTana.倉庫CD) AND (TMP_TANA.商品CD = t_HtTana.商品CD) WHERE (((t_HtTana.日付) Is Null) AND ((t_HtTana.担当CD) Is Null) AND ((t_HtTana.倉庫CD) Is Null) AND ((t_HtTana.商品CD) Is Null)) " & _
+                          "GROUP BY TMP_TANA.端末ID, TMP_TANA.日付, TMP_TANA.担当CD, TMP_TANA.倉庫CD, TMP_TANA.商品CD;"
                 If jd.Execute(sinsert) < 0 Then
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(4)")
                 End If
@@ -575,7 +590,10 @@ Public Class HTData
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(1)")
                 End If
                 'INSERTする
-                sinsert = "INSERT INTO t_HtItaku ( INPUTDATE, 端末ID, 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT TMP_ITAKU.INPUTDATE, TMP_ITAKU.端末ID, TMP_ITAKU.日付, TMP_ITAKU.担当CD, TMP_ITAKU.出庫倉庫CD, TMP_ITAKU.入庫倉庫CD, TMP_ITAKU.商品CD, TMP_ITAKU.数量 FROM TMP_ITAKU LEFT JOIN t_HtItaku ON (TMP_ITAKU.日付 = t_HtItaku.日付) AND (TMP_ITAKU.担当CD = t_HtItaku.担当CD) AND (TMP_ITAKU.出庫倉庫CD = t_HtItaku.出庫倉庫CD) AND (TMP_ITAKU.入庫倉庫CD = t_HtItaku.入庫倉庫CD) AND (TMP_ITAKU.商品CD = t_HtItaku.商品CD) WHERE (((t_HtItaku.日付) Is Null) AND ((t_HtItaku.担当CD) Is Null) AND ((t_HtItaku.出庫倉庫CD) Is Null) AND ((t_HtItaku.入庫倉庫CD) Is Null) AND ((t_HtItaku.商品CD) Is Null));"
+                sinsert = "INSERT INTO t_HtItaku ( INPUTDATE, 端末ID, 日付, 担当CD, 出庫倉庫CD, 入庫倉庫CD, 商品CD, 数量 ) SELECT Last(TMP_ITAKU.INPUTDATE) AS INPUTDATEの最後, TMP_ITAKU.端末ID, TMP_ITAKU.日付, TMP_ITAKU.担当CD, TMP_ITAKU.出庫倉庫CD, TMP_ITAKU.入庫倉庫CD, TMP_ITAKU.商品CD, " & _
+                          If(SettingsMain.Setting.AppType = SettingsMain.ApplicationType.tanaorosi, "1", "Sum(TMP_ITAKU.数量)") & _
+                          " FROM TMP_ITAKU LEFT JOIN t_HtItaku ON (TMP_ITAKU.日付 = t_HtItaku.日付) AND (TMP_ITAKU.担当CD = t_HtItaku.担当CD) AND (TMP_ITAKU.出庫倉庫CD = t_HtItaku.出庫倉庫CD) AND (TMP_ITAKU.入庫倉庫CD = t_HtItaku.入庫倉庫CD) AND (TMP_ITAKU.商品CD = t_HtItaku.商品CD) WHERE (((t_HtItaku.日付) Is Null) AND ((t_HtItaku.担当CD) Is Null) AND ((t_HtItaku.出庫倉庫CD) Is Null) AND ((t_HtItaku.入庫倉庫CD) Is Null) AND ((t_HtItaku.商品CD) Is Null)) " & _
+                          "GROUP BY TMP_ITAKU.端末ID, TMP_ITAKU.日付, TMP_ITAKU.担当CD, TMP_ITAKU.出庫倉庫CD, TMP_ITAKU.入庫倉庫CD, TMP_ITAKU.商品CD;"
                 If jd.Execute(sinsert) < 0 Then
                     Throw New ApplicationException("Tempデータ追加に失敗しました。(4)")
                 End If
