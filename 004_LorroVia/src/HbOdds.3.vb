@@ -359,19 +359,15 @@ Partial  Public Class HbOdds
                         Case 18
                             If objSetInfo.GetSyoLimitType2 = 0 Then
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
-                                    ' Cases 18 to 22 pad the value to 20 characters before adding
-                                    ' the % wildcards, so the pattern includes those trailing
-                                    ' spaces. Example: 'AB' gives '%AB' plus 18 spaces plus '%'.
-                                    ' That matches only where 'AB' is followed by at least 18
-                                    ' spaces.
-                                    strWhere = strWhere & "SHOHIN.DUMBUF LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    ' Cases 18 to 22 put the % wildcards around the unpadded
+                                    ' value.
+                                    strWhere = strWhere & "SHOHIN.DUMBUF LIKE '%" & strSyoValue & "%'"
                                 Else
-                                    strWhere = strWhere & "SHOHIN.DUMBUF NOT LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF NOT LIKE '%" & strSyoValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
-                                    ' Exact match uses the same 20-character padding as the LIKE
-                                    ' form above.
+                                    ' Exact match pads the value to 20 characters.
                                     strWhere = strWhere & "SHOHIN.DUMBUF ='" & strSyoValue.PadRight(20, " "c) & "'"
                                 Else
                                     strWhere = strWhere & "SHOHIN.DUMBUF <>'" & strSyoValue.PadRight(20, " "c) & "'"
@@ -382,9 +378,9 @@ Partial  Public Class HbOdds
                         Case 19
                             If objSetInfo.GetSyoLimitType2 = 0 Then
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
-                                    strWhere = strWhere & "SHOHIN.DUMBUF2 LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF2 LIKE '%" & strSyoValue & "%'"
                                 Else
-                                    strWhere = strWhere & "SHOHIN.DUMBUF2 NOT LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF2 NOT LIKE '%" & strSyoValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
@@ -398,9 +394,9 @@ Partial  Public Class HbOdds
                         Case 20
                             If objSetInfo.GetSyoLimitType2 = 0 Then
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
-                                    strWhere = strWhere & "SHOHIN.DUMBUF3 LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF3 LIKE '%" & strSyoValue & "%'"
                                 Else
-                                    strWhere = strWhere & "SHOHIN.DUMBUF3 NOT LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF3 NOT LIKE '%" & strSyoValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
@@ -414,9 +410,9 @@ Partial  Public Class HbOdds
                         Case 21
                             If objSetInfo.GetSyoLimitType2 = 0 Then
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
-                                    strWhere = strWhere & "SHOHIN.DUMBUF4 LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF4 LIKE '%" & strSyoValue & "%'"
                                 Else
-                                    strWhere = strWhere & "SHOHIN.DUMBUF4 NOT LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF4 NOT LIKE '%" & strSyoValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
@@ -430,9 +426,9 @@ Partial  Public Class HbOdds
                         Case 22
                             If objSetInfo.GetSyoLimitType2 = 0 Then
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
-                                    strWhere = strWhere & "SHOHIN.DUMBUF5 LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF5 LIKE '%" & strSyoValue & "%'"
                                 Else
-                                    strWhere = strWhere & "SHOHIN.DUMBUF5 NOT LIKE '%" & strSyoValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "SHOHIN.DUMBUF5 NOT LIKE '%" & strSyoValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetSyoLimitType3 = 0 Then
@@ -619,7 +615,7 @@ Partial  Public Class HbOdds
                                     Else
                                         ' A single code gets the same zero-fill and 15-character
                                         ' padding as an exclusion and ends in OR.
-                                        strWhere = strWhere & "SHOHIN.CODE ='" & strCode.PadLeft(HbInfo.HbSyohinDigit, "0"c).PadRight(15, " "c) & "' OR"
+                                        strWhere = strWhere & "SHOHIN.CODE ='" & strCode.PadLeft(HbInfo.HbSyohinDigit, "0"c).PadRight(15, " "c) & "' OR "
                                     End If
                                 End If
 
@@ -935,12 +931,11 @@ Partial  Public Class HbOdds
                         Case 18
                             If objSetInfo.GetTokuiLimitType2 = 0 Then
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
-                                    ' Cases 18 to 22 pad to 20 before adding the % wildcards, so
-                                    ' the partial pattern includes the trailing spaces, as in the
-                                    ' product branch.
-                                    strWhere = strWhere & "TOKUI.DUMBUF LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    ' Cases 18 to 22 put the % wildcards around the unpadded
+                                    ' value, as in the product branch.
+                                    strWhere = strWhere & "TOKUI.DUMBUF LIKE '%" & strTokuiValue & "%'"
                                 Else
-                                    strWhere = strWhere & "TOKUI.DUMBUF NOT LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF NOT LIKE '%" & strTokuiValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
@@ -953,9 +948,9 @@ Partial  Public Class HbOdds
                         Case 19
                             If objSetInfo.GetTokuiLimitType2 = 0 Then
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
-                                    strWhere = strWhere & "TOKUI.DUMBUF2 LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF2 LIKE '%" & strTokuiValue & "%'"
                                 Else
-                                    strWhere = strWhere & "TOKUI.DUMBUF2 NOT LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF2 NOT LIKE '%" & strTokuiValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
@@ -968,9 +963,9 @@ Partial  Public Class HbOdds
                         Case 20
                             If objSetInfo.GetTokuiLimitType2 = 0 Then
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
-                                    strWhere = strWhere & "TOKUI.DUMBUF3 LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF3 LIKE '%" & strTokuiValue & "%'"
                                 Else
-                                    strWhere = strWhere & "TOKUI.DUMBUF3 NOT LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF3 NOT LIKE '%" & strTokuiValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
@@ -983,9 +978,9 @@ Partial  Public Class HbOdds
                         Case 21
                             If objSetInfo.GetTokuiLimitType2 = 0 Then
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
-                                    strWhere = strWhere & "TOKUI.DUMBUF4 LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF4 LIKE '%" & strTokuiValue & "%'"
                                 Else
-                                    strWhere = strWhere & "TOKUI.DUMBUF4 NOT LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF4 NOT LIKE '%" & strTokuiValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
@@ -998,9 +993,9 @@ Partial  Public Class HbOdds
                         Case 22
                             If objSetInfo.GetTokuiLimitType2 = 0 Then
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
-                                    strWhere = strWhere & "TOKUI.DUMBUF5 LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF5 LIKE '%" & strTokuiValue & "%'"
                                 Else
-                                    strWhere = strWhere & "TOKUI.DUMBUF5 NOT LIKE '%" & strTokuiValue.PadRight(20, " "c) & "%'"
+                                    strWhere = strWhere & "TOKUI.DUMBUF5 NOT LIKE '%" & strTokuiValue & "%'"
                                 End If
                             Else
                                 If objSetInfo.GetTokuiLimitType3 = 0 Then
@@ -1043,7 +1038,7 @@ Partial  Public Class HbOdds
                                     Else
                                         ' A single customer code ends in OR, so it is joined with
                                         ' the other inclusions.
-                                        strWhere = strWhere & "TOKUI.CODE ='" & tmpCode.PadLeft(HbInfo.HbTokuiDigit, "0"c).PadRight(15, " "c) & "' OR"
+                                        strWhere = strWhere & "TOKUI.CODE ='" & tmpCode.PadLeft(HbInfo.HbTokuiDigit, "0"c).PadRight(15, " "c) & "' OR "
                                     End If
                                 End If
                             End If
@@ -1068,15 +1063,16 @@ Partial  Public Class HbOdds
         End If
 
         ' This check runs after the AND removal, so at most one AND and then one OR can be
-        ' dropped. An OR tail comes from a range entry (' OR ') or a single-code entry ('OR') in
-        ' last position.
+        ' dropped. An OR tail comes from a range entry or a single-code entry (' OR ') in last
+        ' position.
         If strWhere.EndsWith("OR") Then
             strWhere = strWhere.Remove(strWhere.Length - 2, 2)
         End If
         ' An empty clause stays empty, so the caller receives no extra condition. Otherwise the
-        ' leading ' AND ' lets the text be appended after a WHERE that already holds a condition.
+        ' leading ' AND ' and the enclosing parentheses let the text be appended after a WHERE
+        ' that already holds a condition.
         If Not String.IsNullOrEmpty(strWhere) Then
-            strWhere = " AND " & strWhere
+            strWhere = " AND (" & strWhere & ")"
         End If
         ' This only clears the local reference to the settings object.
         objSetInfo = Nothing
