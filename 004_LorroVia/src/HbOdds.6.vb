@@ -53,8 +53,8 @@ Partial Public Class HbOdds
                     Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Syohin, "0")
                 Case CommonValue.DigitMethod.LeftDelete
                     ' Drops the first Digit.Syohin characters, e.g. "000123" with 3 gives "123". A
-                    ' code shorter than that count throws ArgumentOutOfRangeException.
-                    Return Convert.ToString(strSCode).Remove(0, SettingsMain.Setting().Digit.Syohin)
+                    ' code shorter than that count gives an empty string.
+                    Return Convert.ToString(strSCode).Remove(0, Math.Min(Convert.ToString(strSCode).Length, SettingsMain.Setting().Digit.Syohin))
                 Case Else
                     Return Convert.ToString(strSCode)
             End Select
@@ -100,7 +100,7 @@ Partial Public Class HbOdds
                 Case CommonValue.DigitMethod.LeftZero
                     Return Convert.ToString(strTCode).PadLeft(SettingsMain.Setting().Digit.Tokui, "0")
                 Case CommonValue.DigitMethod.LeftDelete
-                    Return Convert.ToString(strTCode).Remove(0, SettingsMain.Setting().Digit.Tokui)
+                    Return Convert.ToString(strTCode).Remove(0, Math.Min(Convert.ToString(strTCode).Length, SettingsMain.Setting().Digit.Tokui))
                 Case Else
                     Return Convert.ToString(strTCode)
             End Select
@@ -146,7 +146,7 @@ Partial Public Class HbOdds
                 Case CommonValue.DigitMethod.LeftZero
                     Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Shiire, "0")
                 Case CommonValue.DigitMethod.LeftDelete
-                    Return Convert.ToString(strSCode).Remove(0, SettingsMain.Setting().Digit.Shiire)
+                    Return Convert.ToString(strSCode).Remove(0, Math.Min(Convert.ToString(strSCode).Length, SettingsMain.Setting().Digit.Shiire))
                 Case Else
                     Return Convert.ToString(strSCode)
             End Select
