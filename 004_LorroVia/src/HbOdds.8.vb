@@ -354,6 +354,7 @@ Partial Public Class HbOdds
             With objApl
 
                 .ClearBuffer()
+                .ClearJoken()
 
                 .SetJokenDenDate(stDate, edDate)
 
@@ -430,6 +431,7 @@ Partial Public Class HbOdds
             With objApl
 
                 .ClearBuffer()
+                .ClearJoken()
 
                 .SetJokenDenDate(stDate, edDate)
 
@@ -536,6 +538,7 @@ Partial Public Class HbOdds
             With objApl
 
                 .ClearBuffer()
+                .ClearJoken()
 
                 .SetJokenDenDate(stDate, edDate)
 
