@@ -60,7 +60,7 @@ Partial Public Class HbOdds
             ' The connection string always takes the saved user and password from
             ' SettingsHbUser, not the values typed into frmHbLogin during Connect.
             hbLoginUser = SettingsHbUser.Setting.HbLoginUser
-            hbLoginPassword = SettingsHbUser.Setting.HbLoginPassword
+            hbLoginPassword = SettingsHbUser.Setting.HbLoginDecryptPassword
             strBuf = ""
             strBuf = "Data Source           =" & Me.HbSqlServerName & ";"
             ' The catalog is the instance name that Connect stored, so Connect must succeed
@@ -85,7 +85,12 @@ Partial Public Class HbOdds
     '''' <value></value>
     '''' <returns></returns>
     '''' <remarks></remarks>
+    Private _HbSqlServerIncetanceName As String
     Public ReadOnly Property HbSqlServerIncetanceName() As String
+        Get
+            Return _HbSqlServerIncetanceName
+        End Get
+    End Property
 
     ''' <summary>
     ''' This initializer runs at construction and reads the first open form, so at least one
@@ -454,6 +459,9 @@ Partial Public Class HbOdds
             '項目制限のタイトルを取得する
             Using da As New SqlDbAccess(HbSqlServerConnectionString)
                 dt = da.GetDataTable("SELECT * FROM ADMIT ORDER BY ID, ADMIT;", "")
+                If da.myError <> "" Then
+                    Throw New Exception(da.myError)
+                End If
             End Using
 
             '売上伝票の上書き
