@@ -270,7 +270,8 @@ Public Class HtFurikae
         Me.SyuSoukoCode = db.GetValue("出庫倉庫CD")
         Me.NyuSoukoCode = db.GetValue("入庫倉庫CD")
         Me.SyohinCode = db.GetValue("商品CD")
-        Me.Suryo = db.GetInt32("数量")
+        Dim suryoText As String = db.GetValue("数量")
+        Me.Suryo = If(String.IsNullOrEmpty(suryoText), CType(Nothing, Nullable(Of Double)), CDbl(suryoText))
       End If
       If String.IsNullOrEmpty(db.myError) Then
         Return True
