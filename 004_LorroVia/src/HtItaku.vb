@@ -162,11 +162,11 @@ Public Class HtItaku
 
   ''' <summary>
   ''' Nothing becomes SQL Null. Dates go inside # and text inside quotes. The value order must
-  ''' follow the column list, which has no 単価 column, so Tanka is not written here.
+  ''' follow the column list, which ends with the 単価 column.
   ''' </summary>
   Public Function Add() As Boolean
     Try
-      Dim s As String = "INSERT INTO " & TableName & " ([INPUTDATE],[端末ID],[日付],[担当CD],[出庫倉庫CD],[入庫倉庫CD],[商品CD],[数量]) VALUES("
+      Dim s As String = "INSERT INTO " & TableName & " ([INPUTDATE],[端末ID],[日付],[担当CD],[出庫倉庫CD],[入庫倉庫CD],[商品CD],[数量],[単価]) VALUES("
       s &= If(Me.InputDate Is Nothing, "Null,", "#" & Me.InputDate & "#,")
       s &= If(Me.TerminalNo Is Nothing, "Null,", "'" & SqlText(Me.TerminalNo) & "',")
       s &= If(Me.DenDate Is Nothing, "Null,", "#" & Me.DenDate & "#,")
@@ -174,8 +174,9 @@ Public Class HtItaku
       s &= If(Me.SyuSoukoCode Is Nothing, "Null,", "'" & SqlText(Me.SyuSoukoCode) & "',")
       s &= If(Me.NyuSoukoCode Is Nothing, "Null,", "'" & SqlText(Me.NyuSoukoCode) & "',")
       s &= If(Me.SyohinCode Is Nothing, "Null,", "'" & SqlText(Me.SyohinCode) & "',")
-      ' This is the last value, so it has no trailing comma.
-      s &= If(Me.Suryo Is Nothing, "Null", Me.Suryo.ToString)
+      ' 単価 follows, so this value ends with a comma. 単価 is the last value and has none.
+      s &= If(Me.Suryo Is Nothing, "Null,", Me.Suryo.ToString & ",")
+      s &= If(Me.Tanka Is Nothing, "Null", Me.Tanka.ToString)
       s &= ")"
       db.Execute(s)
 
@@ -272,7 +273,7 @@ Public Class HtItaku
     Try
       Dim s As String = "SELECT * FROM " & TableName & " WHERE ID =" & id
       ' The properties change only when a row is found. A missing id leaves earlier values in
-      ' place and still returns True. Tanka is not read here.
+      ' place and still returns True. Tanka is read here as well.
       If db.Execute(s) > 0 Then
         Me.InputDate = db.GetDateNullable("INPUTDATE")
         Me.TerminalNo = db.GetValue("端末ID")
@@ -281,7 +282,10 @@ Public Class HtItaku
         Me.SyuSoukoCode = db.GetValue("出庫倉庫CD")
         Me.NyuSoukoCode = db.GetValue("入庫倉庫CD")
         Me.SyohinCode = db.GetValue("商品CD")
-        Me.Suryo = db.GetInt32("数量")
+        Dim suryoText As String = db.GetValue("数量")
+        Me.Suryo = If(String.IsNullOrEmpty(suryoText), New Nullable(Of Double)(), CDbl(suryoText))
+        Dim tankaText As String = db.GetValue("単価")
+        Me.Tanka = If(String.IsNullOrEmpty(tankaText), New Nullable(Of Decimal)(), CDec(tankaText))
       End If
       If String.IsNullOrEmpty(db.myError) Then
         Return True
