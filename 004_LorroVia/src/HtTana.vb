@@ -160,7 +160,8 @@ Public Class HtTana
                     TantoCode = db.GetValue("担当CD")
                     SoukoCode = db.GetValue("倉庫CD")
                     SyohinCode = db.GetValue("商品CD")
-                    Suryo = db.GetInt32("数量")
+                    Dim suryoValue = db.GetValue("数量")
+                    Suryo = If(suryoValue Is Nothing OrElse suryoValue.ToString = "", 0, CDbl(suryoValue))
                 End If
                 If String.IsNullOrEmpty(db.myError) Then
                     Return True
