@@ -107,6 +107,9 @@ Public Class JetDbAccess
     ''' </summary>
     ''' <returns></returns>
     Public Function Connect() As Boolean Implements DbInterface.Connect
+        If myCon IsNot Nothing Then
+            myCon.Dispose()
+        End If
         myCon = New OleDbConnection
         myCon.ConnectionString = myConnectString
 
@@ -189,7 +192,7 @@ Public Class JetDbAccess
             ' This adapter builds its own connection from the connection string instead of
             ' using myCon. The fill is therefore not part of any transaction begun on this
             ' object. If myCon is Nothing, the exception is caught and Nothing is returned
-            ' without setting myError.
+            ' with the message kept in myError.
             Using adapter As New OleDbDataAdapter(SQL, myCon.ConnectionString)
                 adapter.Fill(returnTable)
                 If String.IsNullOrEmpty(tableName) = False Then
@@ -198,6 +201,7 @@ Public Class JetDbAccess
                 Return returnTable
             End Using
         Catch ex As Exception
+            _myError = ex.Message
             Return Nothing
         End Try
 
@@ -293,7 +297,6 @@ Public Class JetDbAccess
             result = -2
             _myError = ex.Message
         End Try
-        cmd.Dispose()
         _Count = result
         Return result
     End Function
@@ -317,7 +320,6 @@ Public Class JetDbAccess
             r = Nothing
             _myError = ex.Message
         End Try
-        cmd.Dispose()
         Return r
     End Function
 
@@ -708,9 +710,12 @@ Public Class JetDbAccess
         Try
             cat.ActiveConnection = _myConnectString
             ' Every user table and every link in the source is linked under the same name, and
-            ' links in the source are linked again. If the source cannot be read, this returns
-            ' Nothing and the loop throws.
+            ' links in the source are linked again. If the source cannot be read, its message
+            ' is thrown and kept in myError.
             tableList = GetTableName(sourceMdbPath)
+            If tableList Is Nothing Then
+                Throw New Exception(_myError)
+            End If
             For Each tName As String In tableList
                 Dim table As New ADOX.Table()
                 table.Name = tName
@@ -817,6 +822,7 @@ Public Class JetDbAccess
             For Each item As String In tableName
                 cat.Tables.Delete(item)
             Next
+            Return True
         Finally
             FinalReleaseComObject(cat.Tables)
             FinalReleaseComObject(cat.ActiveConnection)
