@@ -93,7 +93,7 @@ Public Class LabelEx
                     If Me.Curvature > rect.Height Then
                         arcHeight = rect.Height
                     End If
-                    Dim path As New Drawing2D.GraphicsPath
+                    Using path As New Drawing2D.GraphicsPath
                     path.StartFigure()
                     path.AddArc(rect.Right - arcWidth, rect.Top, arcWidth, arcHeight, 270, 90)
                     path.AddArc(rect.Right - arcWidth, rect.Bottom - arcHeight, arcWidth, arcHeight, 0, 90)
@@ -111,6 +111,7 @@ Public Class LabelEx
                     e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                     e.Graphics.DrawPath(p, path)
                     e.Graphics.SmoothingMode = sm
+                    End Using
                 End If
             End Using
         End If
