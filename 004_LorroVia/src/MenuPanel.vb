@@ -71,19 +71,25 @@ Public Class MenuPanel
 
         ' The fill is inset 2 pixels to leave room for the two 1-pixel borders.
         r.Inflate(-2, -2)
-        Dim br As New Drawing2D.LinearGradientBrush( _
-            r, _BackColor1, _BackColor2, _GradientMode)
-        g.FillRectangle(br, r)
-        br.Dispose()
+        If r.Width > 0 And r.Height > 0 Then
+            Dim br As New Drawing2D.LinearGradientBrush( _
+                r, _BackColor1, _BackColor2, _GradientMode)
+            g.FillRectangle(br, r)
+            br.Dispose()
+        End If
 
         ' DrawRectangle covers Width + 1 pixels; e.g. client width 100 gives a fill 96 wide, an
         ' inner border 98 wide and an outer border 100 wide.
         r.Width -= 1
         r.Height -= 1
         r.Inflate(1, 1)
-        g.DrawRectangle(New Pen(_BackColor2), r)
+        Using p2 As New Pen(_BackColor2)
+            g.DrawRectangle(p2, r)
+        End Using
         r.Inflate(1, 1)
-        g.DrawRectangle(New Pen(_BackColor1), r)
+        Using p1 As New Pen(_BackColor1)
+            g.DrawRectangle(p1, r)
+        End Using
 
         Dim sb As New SolidBrush(Me.ForeColor)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
