@@ -254,10 +254,15 @@ Public Class MenuUtils
         ' Process.Start can return Nothing when no new process is started. WaitForInputIdle throws
         ' for a process with no message loop.
         Dim hProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(filename)
+        If hProcess Is Nothing Then Return
 
         ' Waits until the new process is idle for input, so that MainWindowHandle refers to a
         ' created window.
-        hProcess.WaitForInputIdle()
+        Try
+            hProcess.WaitForInputIdle()
+        Catch ex As InvalidOperationException
+            Return
+        End Try
 
         ' SetParent moves the process's main window inside ctrl, so it then moves and clips with
         ' the control.
