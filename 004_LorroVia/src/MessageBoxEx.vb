@@ -86,10 +86,13 @@ Public Class MessageBoxEx
         Dim hWnd As IntPtr = WinAPI.GetWindowLong(m_ownerWindow.Handle, WinAPI.GWL_HWNDPARENT)
         Dim threadId As IntPtr = WinAPI.GetCurrentThreadId()
         ' The hook is thread-specific, so only windows activated on this UI thread reach HookProc.
-        m_hHook = WinAPI.SetWindowsHookEx(WinAPI.WH_CBT, New WinAPI.HOOKPROC(AddressOf HookProc), hWnd, threadId)
+        Dim proc As New WinAPI.HOOKPROC(AddressOf HookProc)
+        m_hHook = WinAPI.SetWindowsHookEx(WinAPI.WH_CBT, proc, IntPtr.Zero, threadId)
 
         ' MessageBox.Show blocks, and the hook runs while the box is being created and activated.
-        Return MessageBox.Show(m_ownerWindow, messageBoxText, caption, button, icon, DefaultButton)
+        Dim showResult As DialogResult = MessageBox.Show(m_ownerWindow, messageBoxText, caption, button, icon, DefaultButton)
+        GC.KeepAlive(proc)
+        Return showResult
     End Function
 
     ''' <summary>コールバック関数</summary>
