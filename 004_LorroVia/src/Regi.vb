@@ -302,6 +302,7 @@ Public Class Regi
                 End If
 
                 RegiDataImport(dt, dtdetail)
+                Return True
 
             Catch ex As Exception
                 Throw
@@ -654,7 +655,7 @@ Public Class Regi
                         '2. Posの対象顧客コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_商品マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ商品マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -667,6 +668,7 @@ Public Class Regi
                         fm.Maximum = dtCheckData.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
 
                         ' dtPos is read once before the loop and never refreshed. A code that
                         ' appears twice in the source therefore gets two INSERTs instead of an
@@ -793,10 +795,12 @@ Public Class Regi
                         ' Register rows are committed only after every selected row has been
                         ' written.
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
 
                         Return True
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
 
                     Finally
@@ -863,7 +867,7 @@ Public Class Regi
                         '2. Posの対象仕入先コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_仕入先マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ仕入先マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -875,6 +879,7 @@ Public Class Regi
                         fm.Maximum = dtCheckData.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
 
                         For iLineCount = 0 To dtCheckData.Rows.Count - 1
 
@@ -938,10 +943,12 @@ Public Class Regi
                         Next
 
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
 
                         Return True
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
 
                     Finally
@@ -1007,7 +1014,7 @@ Public Class Regi
                         '2. Posの対象得意先コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_得意先マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ得意先マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1019,6 +1026,7 @@ Public Class Regi
                         fm.Maximum = dtCheckData.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
 
                         For iLineCount = 0 To dtCheckData.Rows.Count - 1
 
@@ -1103,11 +1111,13 @@ Public Class Regi
 
                         Next
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
 
                         Return True
 
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
 
                     Finally
@@ -1170,7 +1180,7 @@ Public Class Regi
                         '2. Posの対象担当者コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_担当者マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ担当者マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1292,7 +1302,7 @@ Public Class Regi
                         '2. Posの対象部門コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_部門マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ部門マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1418,7 +1428,7 @@ Public Class Regi
                         '2. Posの対象得意先区分コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_得意先区分マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ得意先区分マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1544,7 +1554,7 @@ Public Class Regi
 
                         '2. Posの対象得意先・商品コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_得意先別商品別単価マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ得意先別商品別単価マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1558,6 +1568,7 @@ Public Class Regi
                         fm.Maximum = dtCheckData.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
                         For iLineCount = 0 To dtCheckData.Rows.Count - 1
 
                             sPosTankaCode = Convert.ToString(dtCheckData.Rows(iLineCount).Item("コード"))
@@ -1618,11 +1629,13 @@ Public Class Regi
 
                         Next
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
 
                         Return True
 
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
                     Finally
                         'データ届け時間測定終了
@@ -1686,7 +1699,7 @@ Public Class Regi
                         '2. Posの対象コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_現在庫マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ現在庫マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1699,6 +1712,7 @@ Public Class Regi
                         fm.Maximum = dtCheckData.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
 
                         For iLineCount = 0 To dtCheckData.Rows.Count - 1
 
@@ -1754,11 +1768,13 @@ Public Class Regi
 
                         Next
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
 
                         Return True
 
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
 
                     Finally
@@ -1825,7 +1841,7 @@ Public Class Regi
                         '2. Posの対象納入先コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_納入先マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ納入先マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -1845,6 +1861,7 @@ Public Class Regi
                         fm.Maximum = dtCheckData.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
 
                         For iLineCount = 0 To dtCheckData.Rows.Count - 1
 
@@ -1914,10 +1931,12 @@ Public Class Regi
                         Next
 
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
 
                         Return True
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
 
                     Finally
@@ -2005,7 +2024,7 @@ Public Class Regi
                         '2. Posの対象部門コードのデータ取得後、テーブルを元にループ、無ければINSERT、あればUPDATEを行う
                         '   ※レジでは、転送フラグは使用しません。
                         dtPos = posAccess.GetDataTable("SELECT * FROM T_" & sCodeName & "マスタ;", String.Empty)
-                        If posAccess Is Nothing Then
+                        If dtPos Is Nothing Then
                             Throw New Exception("レジ" & sCodeName & "マスタを展開時にエラーが発生しました。")
                         End If
 
@@ -2014,6 +2033,7 @@ Public Class Regi
                         fm.Maximum = dtDenpyo.Rows.Count
 
                         posAccess.BeginTransaction()
+                        access.BeginTransaction()
 
                         For iLineCount = 0 To dtDenpyo.Rows.Count - 1
 
@@ -2073,10 +2093,12 @@ Public Class Regi
                         Next
 
                         posAccess.CommitTransaction()
+                        access.CommitTransaction()
                         Return True
 
                     Catch ex As Exception
                         posAccess.RollbackTransaction()
+                        access.RollbackTransaction()
                         Throw ex
 
                     Finally
