@@ -17,6 +17,9 @@ Public Class ResizeFontButton
 
 #Region "OnResize"
 
+    ' OnResize で作成したフォント
+    Private resizedFont As Font
+
     'サイズ変更時にフォントサイズも変更する
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
 
@@ -29,7 +32,17 @@ Public Class ResizeFontButton
         End If
 
         ' The font is 70% of the side; e.g. 32 pixels high at 96 DPI is 24 pt, giving 16.8 pt.
-        Me.Font = New Font(Me.Font.FontFamily, pt * 0.7F, Me.Font.Style)
+        If pt > 0 Then
+            Dim newFont As New Font(Me.Font.FontFamily, pt * 0.7F, Me.Font.Style)
+            Me.Font = newFont
+            ' An equal font is not taken, and the one in use stays.
+            If Me.Font Is newFont Then
+                If resizedFont IsNot Nothing Then resizedFont.Dispose()
+                resizedFont = newFont
+            Else
+                newFont.Dispose()
+            End If
+        End If
 
         MyBase.OnResize(e)
     End Sub
