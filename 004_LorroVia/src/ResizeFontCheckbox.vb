@@ -2,6 +2,9 @@ Option Strict On
 Public Class ResizeFontCheckbox
     Inherits System.Windows.Forms.CheckBox
 
+    ' OnResizeで作成したフォント
+    Private m_ResizedFont As Font
+
 #Region "コンストラクタ"
 
     Public Sub New()
@@ -25,7 +28,17 @@ Public Class ResizeFontCheckbox
         End If
         ' The font is 80% of the side; e.g. 20 pixels high at 96 DPI is 15 pt, giving a 12 pt
         ' font.
-        Me.Font = New Font(Me.Font.FontFamily, pt * 0.8F, Me.Font.Style)
+        If pt > 0 Then
+            Dim newFont As New Font(Me.Font.FontFamily, pt * 0.8F, Me.Font.Style)
+            Me.Font = newFont
+            ' An equal font is not taken, and the one in use stays.
+            If Me.Font Is newFont Then
+                If m_ResizedFont IsNot Nothing Then m_ResizedFont.Dispose()
+                m_ResizedFont = newFont
+            Else
+                newFont.Dispose()
+            End If
+        End If
 
         MyBase.OnResize(e)
     End Sub
