@@ -5,6 +5,9 @@ Option Strict On
 Public Class ResizeFontLabel
     Inherits GradationLabel
 
+    ' OnResize で生成したフォント
+    Private _resizedFont As Font
+
 #Region "コンストラクタ"
 
     Public Sub New()
@@ -29,7 +32,17 @@ Public Class ResizeFontLabel
         End If
 
         ' The font is 70% of the side; e.g. 40 pixels wide at 96 DPI is 30 pt, giving 21 pt.
-        Me.Font = New Font(Me.Font.FontFamily, pt * 0.7F, Me.Font.Style)
+        If pt > 0 Then
+            Dim newFont As New Font(Me.Font.FontFamily, pt * 0.7F, Me.Font.Style)
+            Me.Font = newFont
+            ' An equal font is not taken, and the one in use stays.
+            If Me.Font Is newFont Then
+                If _resizedFont IsNot Nothing Then _resizedFont.Dispose()
+                _resizedFont = newFont
+            Else
+                newFont.Dispose()
+            End If
+        End If
 
         MyBase.OnResize(e)
     End Sub
