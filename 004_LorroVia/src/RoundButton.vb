@@ -300,9 +300,9 @@ Public Class RoundButton
     End Sub
 
     Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
-        ' Every Space press, including auto-repeat while the key is held, passes this test and
-        ' raises Click.
-        If Not mouseDowning AndAlso (e.KeyCode = Keys.Space) OrElse e.KeyCode = Keys.Space Then
+        ' Only the first Space press passes this test and raises Click; auto-repeat while the key
+        ' is held does not.
+        If Not mouseDowning AndAlso e.KeyCode = Keys.Space Then
             mouseDowning = True
 
             'ひとまず再描画
@@ -401,8 +401,9 @@ Public Class RoundButton
             strRect.Y = strRect.Y + 2
 
             Dim downbrush As New SolidBrush(ForeColor)
-            g.DrawString(newStr.ToString, Font, downbrush, strRect, sFormat)
+            g.DrawString(newStr.ToString, downFOnt, downbrush, strRect, sFormat)
             downbrush.Dispose()
+            downFOnt.Dispose()
 
         ElseIf Enabled Then
             Dim brush As New SolidBrush(ForeColor)
@@ -523,9 +524,9 @@ Public Class RoundButton
         ' shorter side the shadow band covers. Shadow 1 on a 100 × 30 button gives 2 / 30 ≈ 0.067.
         Dim per As Single = 0
         If Width < Height Then
-            per = ((m_shadowSize * 2.0F) / Height)
-        Else
             per = ((m_shadowSize * 2.0F) / Width)
+        Else
+            per = ((m_shadowSize * 2.0F) / Height)
         End If
 
         ' The positions stay ascending only while twice the shadow size is no more than the
