@@ -104,11 +104,11 @@ Public Class SqlDbAccess
             myCommand.Connection = myCon
             Return True
         Catch ex As Exception
-            ' Connection failure is reported only by the return value and myError. The connection
-            ' string is copied into the message.
+            ' Connection failure is reported only by the return value and myError. The server
+            ' name is copied into the message.
             myCon = Nothing
             _myError = "接続エラーです" & vbCrLf
-            _myError &= "接続文字列=" & myConnectString & vbCrLf
+            _myError &= "接続先=" & New SqlConnectionStringBuilder(myConnectString).DataSource & vbCrLf
             _myError &= "システムのメッセージ=" & ex.Message & vbCrLf
             Return False
         End Try
@@ -174,7 +174,7 @@ Public Class SqlDbAccess
 
         Try
             ' This path does not set _SqlString or attach Tran. Any failure returns Nothing and
-            ' leaves myError unchanged.
+            ' sets myError.
             Using adp As New SqlDataAdapter(SQL, myCon)
                 adp.Fill(myTbl)
                 If Not String.IsNullOrEmpty(tableName) Then
@@ -182,7 +182,8 @@ Public Class SqlDbAccess
                 End If
                 Return myTbl
             End Using
-        Catch
+        Catch ex As Exception
+            _myError = ex.Message
             Return Nothing
         End Try
 
