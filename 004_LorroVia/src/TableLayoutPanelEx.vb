@@ -11,7 +11,7 @@ Public Class TableLayoutPanelEx
 
     End Sub
 
-    Private _FocusedBackColor As Color
+    Private _FocusedBackColor As Color = Color.White
     <DefaultValue(GetType(Color), "White"), Browsable(True)> _
         Public Property FocusedBackColor() As Color
         Get
