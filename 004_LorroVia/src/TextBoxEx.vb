@@ -64,6 +64,7 @@ Public Class TextBoxEx
                 g.DrawRectangle(p, rectangle.X, rectangle.Y, _
                     rectangle.Width - 1, rectangle.Height - 1)
             End Using
+            g.Dispose()
         End If
     End Sub
 
@@ -359,7 +360,7 @@ Public Class TextBoxEx
             Case InputType.NumericOnly
                 '数字&BACKSPACE以外
                 If e.KeyChar < "0"c OrElse e.KeyChar > "9"c Then
-                    If e.KeyChar <> ControlChars.Back Then
+                    If e.KeyChar <> ControlChars.Back AndAlso e.KeyChar <> ChrW(3) AndAlso e.KeyChar <> ChrW(22) AndAlso e.KeyChar <> ChrW(24) Then
                         e.Handled = True
                     End If
                 End If
