@@ -34,8 +34,8 @@ Public Class WaitDisplay
     End Sub
 
     ''' <summary>
-    ''' This runs on every Start, so each call adds another PictureBox to the form and another Paint
-    ''' and Tick handler.
+    ''' This runs on every Start, so each call replaces the previous PictureBox on the form and its
+    ''' Tick handler.
     ''' </summary>
     Private Sub CreateWaitForm()
 
@@ -62,6 +62,11 @@ Public Class WaitDisplay
             CInt((mbounds.Height - cbounds.Height - SystemInformation.CaptionHeight) / 2.0 + SystemInformation.CaptionHeight), _
             cbounds.Width, cbounds.Height)
         '画面イメージの作成
+        If pctbox IsNot Nothing Then
+            pctbox.Dispose()
+            pctbox = Nothing
+        End If
+        If screen IsNot Nothing Then screen.Dispose()
         screen = New Bitmap(_form.ClientSize.Width, _form.ClientSize.Height)
         g = Graphics.FromImage(screen)
         '作成したフォームから必要なクライアント部分のみを転送
@@ -94,6 +99,7 @@ Public Class WaitDisplay
         'Z-Orderを一番上にする
         pctbox.BringToFront()
 
+        RemoveHandler timer.Tick, AddressOf Timer_Tick
         AddHandler timer.Tick, AddressOf Timer_Tick
         timer.Interval = 100
         timer.Stop()
@@ -140,6 +146,7 @@ Public Class WaitDisplay
             g.Transform = mtrx
             '回転
             g.FillEllipse(ballbrush, -currentsize, -currentsize, currentsize * 2, currentsize * 2)
+            mtrx.Dispose()
         Next
         '座標変換を元に戻す
         g.ResetTransform()
@@ -169,6 +176,8 @@ Public Class WaitDisplay
         ' With centred alignment the x value is the text midpoint, and h / 2 leaves 5 px above the
         ' text.
         g.DrawString(Me.WaitString, MeasureFont, Brushes.White, pctbox.Width \ 2, pctbox.Height \ 2 + margin_y + (h / 2), sf)
+        MeasureFont.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -223,6 +232,10 @@ Public Class WaitDisplay
                 If timer IsNot Nothing Then
                     timer.Dispose()
                     timer = Nothing
+                End If
+                If screen IsNot Nothing Then
+                    screen.Dispose()
+                    screen = Nothing
                 End If
             End If
         End If
