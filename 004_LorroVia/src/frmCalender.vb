@@ -187,9 +187,9 @@ Public Class frmCalender
                 DateButtons(ii).Text = sText
             Next
             '6週ボタンを表示するかを決める
-            WeekButtons(5).Enabled = DateButtons(35).Visible
+            WeekButtons(5).Enabled = DateButtons(35).Enabled
             '6週目の有無で6週ボタンのテキストを変化させる
-            WeekButtons(5).Text = If(DateButtons(35).Visible, "6週", "")
+            WeekButtons(5).Text = If(DateButtons(35).Enabled, "6週", "")
 
             '見出しに表示年月を表示する
             lblMonthView.Text = String.Format("{0}年{1}月", firstDayOfMonth.Year, firstDayOfMonth.Month)
