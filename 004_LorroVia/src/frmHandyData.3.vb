@@ -75,9 +75,9 @@ Partial Public Class frmHandyData
                         & "MST_SYOHIN.名称1 AS " & CType(SettingsHb.Setting.HbSyoLimitKomoku, Dictionary(Of String, String)).Item("商品名１") & ", " _
                         & "t_HtFuri.数量 " _
                         & "FROM (((t_HtFuri " _
-                        & "LEFT JOIN MST_TANTO ON t_HtFuri.担当CD = MST_TANTO.担当者コード) " _
+                        & "LEFT JOIN MST_TANTO ON t_HtFuri.担当CD = MST_TANTO.コード) " _
                         & "LEFT JOIN MST_SYOHIN ON t_HtFuri.商品CD = MST_SYOHIN.コード) " _
-                        & "LEFT JOIN MST_SOUKO ON t_HtFuri.出庫倉庫CD = MST_SOUKO.倉庫コード) " _
+                        & "LEFT JOIN MST_SOUKO ON t_HtFuri.出庫倉庫CD = MST_SOUKO.コード) " _
                         & "LEFT JOIN MST_SOUKO AS MST_SOUKO_1 ON t_HtFuri.入庫倉庫CD = MST_SOUKO_1.コード " _
                         & "ORDER BY t_HtFuri.日付;"
 
@@ -112,9 +112,9 @@ Partial Public Class frmHandyData
                         & "MST_SYOHIN.名称5 AS " & CType(SettingsHb.Setting.HbSyoLimitKomoku, Dictionary(Of String, String)).Item("商品名５") & ", " _
                         & "t_HtItaku.数量, t_HtItaku.単価 " _
                         & "FROM (((t_HtItaku " _
-                        & "LEFT JOIN MST_TANTO ON t_HtItaku.担当CD = MST_TANTO.担当者コード) " _
+                        & "LEFT JOIN MST_TANTO ON t_HtItaku.担当CD = MST_TANTO.コード) " _
                         & "LEFT JOIN MST_SYOHIN ON t_HtItaku.商品CD = MST_SYOHIN.コード) " _
-                        & "LEFT JOIN MST_SOUKO ON t_HtItaku.出庫倉庫CD = MST_SOUKO.倉庫コード) " _
+                        & "LEFT JOIN MST_SOUKO ON t_HtItaku.出庫倉庫CD = MST_SOUKO.コード) " _
                         & "LEFT JOIN MST_SOUKO AS MST_SOUKO_1 ON t_HtItaku.入庫倉庫CD = MST_SOUKO_1.コード " _
                         & "ORDER BY t_HtItaku.日付, t_HtItaku.入庫倉庫CD, t_HtItaku.担当CD, t_HtItaku.商品CD, t_HtItaku.ID;"
 
@@ -332,6 +332,7 @@ Partial Public Class frmHandyData
                         Dim OutSouko As String
                         Dim InSouko As String
                         Dim i As Integer
+                        Dim doneWhere As New List(Of String)
 
                         MenuUtils.StatusToolStrip("伝票を作成しています。しばらくお待ち下さい....", False, Me.ParentForm, False)
                         Cursor = Cursors.WaitCursor
@@ -375,40 +376,43 @@ Partial Public Class frmHandyData
                                         ConsignSlip.DetailCategory.Add(1)
                                         ConsignSlip.ItemCode.Add(Convert.ToString(ItemTable.Rows(LineCount).Item("商品CD")))
                                         ConsignSlip.ItemName.Add(CommonUtil.GetSyohin(Convert.ToString(ItemTable.Rows(LineCount).Item("商品CD"))))
-                                        ' The quantity on each line is fixed at 1, whatever 数量 the
-                                        ' handheld sent.
-                                        ConsignSlip.Quantity.Add(1)
+                                        ' The quantity on each line is the largest 数量 the
+                                        ' handheld sent for that item.
+                                        ConsignSlip.Quantity.Add(Convert.ToInt32(Nz(ItemTable.Rows(LineCount).Item("数量の最大"), Nothing)))
                                         ConsignSlip.Tanka.Add(Convert.ToDecimal(Nz(ItemTable.Rows(LineCount).Item("単価の最大"), Nothing)))
                                         ConsignSlip.DetailNote.Add("")
                                     Next
                                 End If
                                 If ConsignSlip.Add() Then
                                     CommonUtil.SetDenNo(CommonUtil.DenType.Itaku, SlipNo + 1)
+                                    doneWhere.Add("((日付)=#" & dtSlipTable & "#) AND ((担当CD)='" & TanCode.Replace("'", "''") & "') AND ((出庫倉庫CD)='" & OutSouko.Replace("'", "''") & "') AND ((入庫倉庫CD)='" & InSouko.Replace("'", "''") & "')")
                                 End If
                             End Using
                         Next
 
-                        ' The count shown is the number of groups processed, whether or not each
-                        ' Add succeeded. Answering No leaves t_HtItaku as it is, so running this
+                        ' The count shown is the number of slips whose Add succeeded. Answering
+                        ' No leaves t_HtItaku as it is, so running this
                         ' again builds the same slips again with new numbers.
-                        If MessageBoxEx.Show(Me.ParentForm, "[" & CStr(HtTable.Rows.Count) & "]件の伝票を作成しました。" & vbCrLf & "委託ハンディデータを削除しますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                        If MessageBoxEx.Show(Me.ParentForm, "[" & CStr(doneWhere.Count) & "]件の伝票を作成しました。" & vbCrLf & "委託ハンディデータを削除しますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                             Dim delSqlStr As String = ""
                             ' The copy into t_HtItaku_Bk must run before the DELETE, or the
                             ' handheld rows would be lost with no backup. Both statements are run
                             ' separately on the same connection.
-                            delSqlStr = delSqlStr & "INSERT INTO t_HtItaku_Bk "
-                            delSqlStr = delSqlStr & "SELECT t_HtItaku.* "
-                            delSqlStr = delSqlStr & "FROM t_HtItaku;"
-                            jetDa.Execute(delSqlStr)
+                            For Each doneCond As String In doneWhere
+                                delSqlStr = "INSERT INTO t_HtItaku_Bk "
+                                delSqlStr = delSqlStr & "SELECT t_HtItaku.* "
+                                delSqlStr = delSqlStr & "FROM t_HtItaku WHERE " & doneCond & ";"
+                                jetDa.Execute(delSqlStr)
 
-                            delSqlStr = "DELETE * FROM t_HtItaku;"
-                            jetDa.Execute(delSqlStr)
+                                delSqlStr = "DELETE * FROM t_HtItaku WHERE " & doneCond & ";"
+                                jetDa.Execute(delSqlStr)
+                            Next
 
                             ' Reloads the consignment grid so it no longer lists the deleted rows.
                             Call SetDatatable(HtDataType.Itaku)
                         End If
 
-                        MenuUtils.StatusToolStrip("伝票の作成が終了しました。作成した伝票は[" & CStr(HtTable.Rows.Count) & "]件です。", False, Me.ParentForm, True)
+                        MenuUtils.StatusToolStrip("伝票の作成が終了しました。作成した伝票は[" & CStr(doneWhere.Count) & "]件です。", False, Me.ParentForm, True)
 
                     Else
                         MessageBoxEx.Show(Me.ParentForm, "ハンディデータがありません。", "データ無", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -417,6 +421,7 @@ Partial Public Class frmHandyData
 
 
                 End Using
+                CreateConsignSlip = True
 
             Catch ex As Exception
                 MessageBoxEx.Show(Me, ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -573,13 +578,14 @@ Partial Public Class frmHandyData
             Dim rct As Rectangle = e.CellBounds
             ' The row number is drawn in 12-point bold whatever the grid's own font size, so
             ' narrow row headers can clip numbers with many digits.
-            Dim fnt As New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
+            Using fnt As New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
 
             '矩形をテキスト描画に適した大きさに縮小する
             rct.Inflate(-2, -2)
 
             '行番号を描く
             TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString, fnt, rct, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+            End Using
 
             ' Marks the cell as painted, so the default row-header painting does not draw over the
             ' number.
