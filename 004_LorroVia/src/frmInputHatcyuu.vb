@@ -238,8 +238,11 @@ Public Partial Class frmInputHatcyuu
 
                 Case Windows.Forms.DialogResult.Yes
                     If InputCheck() Then
+                        gridMeisai.CommitEdit(DataGridViewDataErrorContexts.Commit)
                         '----- 更新 -----
-                        PutApp(Convert.ToInt32(txtDenNum.Text))
+                        If Not PutApp(Convert.ToInt32(txtDenNum.Text)) Then
+                            e.Cancel = True
+                        End If
                     Else
                         e.Cancel = True
                     End If
@@ -523,8 +526,10 @@ Public Partial Class frmInputHatcyuu
         ' each edit would add another subscription and KeyPress or PreviewKeyDown would run
         ' several times. VB matches the new delegate by target and method, so RemoveHandler finds
         ' the one added in EditingControlShowing.
-        RemoveHandler TextEditCtrl.KeyPress, New KeyPressEventHandler(AddressOf TextEditCtrl_KeyPress)
-        RemoveHandler TextEditCtrl.PreviewKeyDown, New PreviewKeyDownEventHandler(AddressOf dataGridViewTextBox_PreviewKeyDown)
+        If TextEditCtrl IsNot Nothing Then
+            RemoveHandler TextEditCtrl.KeyPress, New KeyPressEventHandler(AddressOf TextEditCtrl_KeyPress)
+            RemoveHandler TextEditCtrl.PreviewKeyDown, New PreviewKeyDownEventHandler(AddressOf dataGridViewTextBox_PreviewKeyDown)
+        End If
 
 
     End Sub
@@ -569,11 +574,12 @@ Public Partial Class frmInputHatcyuu
             'e.AdvancedBorderStyleや e.CellStyle.Paddingは無視しています
             Dim indexRect As New Rectangle(e.CellBounds.Location, e.CellBounds.Size)
             '行番号を描画する
-            Dim NewFont As New Font(e.CellStyle.Font.Name, 12.0F, FontStyle.Bold)
+            Using NewFont As New Font(e.CellStyle.Font.Name, 12.0F, FontStyle.Bold)
 
-            ' Leaves a 2-pixel margin inside the header cell.
-            indexRect.Inflate(-2, -2)
-            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), NewFont, indexRect, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+                ' Leaves a 2-pixel margin inside the header cell.
+                indexRect.Inflate(-2, -2)
+                TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), NewFont, indexRect, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+            End Using
             e.Handled = True
 
         End If
@@ -1349,6 +1355,7 @@ Public Partial Class frmInputHatcyuu
                 Exit Sub
             End If
         Catch ex As Exception
+            MessageBoxEx.Show(Me.ParentForm, ex.Message)
         Finally
             PrtDt.Dispose()
         End Try
@@ -1477,6 +1484,11 @@ Public Partial Class frmInputHatcyuu
                     Case Else
                         e.Handled = True
                 End Select
+            Case gridMeisai.Columns("clmCode").Index
+                If e.KeyChar = " "c Then
+                    FindSyoCode(gridMeisai.CurrentRow.Index, gridMeisai.CurrentCell.ColumnIndex)
+                    e.Handled = True
+                End If
         End Select
 
     End Sub
@@ -1497,11 +1509,11 @@ Public Partial Class frmInputHatcyuu
         If ret > 0 Then
             Initialize()
 
-            ReadApp(ret)
-
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtDenNum.Enabled = False
+            If ReadApp(ret) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtDenNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
         End If
@@ -1522,11 +1534,11 @@ Public Partial Class frmInputHatcyuu
         If ret > 0 Then
             Initialize()
 
-            ReadApp(ret)
-
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtDenNum.Enabled = False
+            If ReadApp(ret) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtDenNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
         End If
@@ -1859,6 +1871,7 @@ Public Partial Class frmInputHatcyuu
             Try
                 ' 転送前入力チェック（単価が0の明細があるか）
                 Dim zeroflg As Boolean = False
+                Dim transferred As Boolean = False
                 ' This pre-check reads the grid's dt and looks only at kind-1 rows that have a
                 ' product code. The first zero price found is enough to ask the user.
                 For Each row As DataRow In dt.Rows
@@ -1946,6 +1959,7 @@ Public Partial Class frmInputHatcyuu
                                 Using consign As LorroVia.ConsignHatcyuu = New LorroVia.ConsignHatcyuu
                                     consign.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.HATCYUU), True)
                                 End Using
+                                transferred = True
                             End If
                         Catch ex As NothingDataException
                             MessageBoxEx.Show(Me.ParentForm, "データが1件もありませんでした。", "データ無", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -1958,9 +1972,11 @@ Public Partial Class frmInputHatcyuu
                     End Using
                 End Using
 
-                Initialize()
+                If transferred Then
+                    Initialize()
 
-                MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", "転送完了", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", "転送完了", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                End If
 
 
             Catch ex As CancelException
@@ -2058,7 +2074,9 @@ Public Partial Class frmInputHatcyuu
                 End Using
             End Using
 
-            Initialize()
+            If Not Inputed Then
+                Initialize()
+            End If
 
             MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", "転送完了", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
