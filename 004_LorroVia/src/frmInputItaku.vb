@@ -222,7 +222,10 @@ Public Class frmInputItaku
                                 MessageBoxDefaultButton.Button1)
                 Case DialogResult.Yes
                     If InputCheck() Then
-                        PutApp(Convert.ToInt32(txtSlipNum.Text))
+                        gridMeisai.CommitEdit(DataGridViewDataErrorContexts.Commit)
+                        If Not PutApp(Convert.ToInt32(txtSlipNum.Text)) Then
+                            e.Cancel = True
+                        End If
                     Else
                         e.Cancel = True
                     End If
@@ -535,10 +538,11 @@ Public Class frmInputItaku
 
             Dim grid As DataGridView = CType(sender, DataGridView)
             Dim rect As Rectangle = e.CellBounds
-            Dim fnt As Font = New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
-            rect.Inflate(-2, -2)
-            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), fnt, rect, _
-                        e.CellStyle.ForeColor, (TextFormatFlags.Right Or TextFormatFlags.VerticalCenter))
+            Using fnt As Font = New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
+                rect.Inflate(-2, -2)
+                TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), fnt, rect, _
+                            e.CellStyle.ForeColor, (TextFormatFlags.Right Or TextFormatFlags.VerticalCenter))
+            End Using
 
             e.Handled = True
         End If
@@ -1234,6 +1238,11 @@ Public Class frmInputItaku
                     Case Else
                         e.Handled = True
                 End Select
+            Case gridMeisai.Columns("clmCode").Index
+                If e.KeyChar = " "c Then
+                    FindSyoCode(gridMeisai.CurrentRow.Index, gridMeisai.CurrentCell.ColumnIndex)
+                    e.Handled = True
+                End If
         End Select
     End Sub
 
@@ -1259,10 +1268,11 @@ Public Class frmInputItaku
             ' 表示クリア
             Initialize()
 
-            ReadApp(no)
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtSlipNum.Enabled = False
+            If ReadApp(no) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtSlipNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
             Exit Sub
@@ -1285,10 +1295,11 @@ Public Class frmInputItaku
             ' 表示クリア
             Initialize()
 
-            ReadApp(no)
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtSlipNum.Enabled = False
+            If ReadApp(no) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtSlipNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
             Exit Sub
@@ -1645,6 +1656,7 @@ Public Class frmInputItaku
         If AddOrEdit = App.Edit AndAlso no > 0 Then
             Try
                 Dim confirm As Boolean = False
+                Dim transferred As Boolean = False
                 For Each row As DataRow In dt.Rows
                     ' Stops at the first product line with a price of 0 and asks once.
                     If Convert.ToInt32(Nz(row("明細区分"), Nothing)) = 1 Then
@@ -1731,6 +1743,7 @@ Public Class frmInputItaku
                                     ' The sent flag is set only when the transfer reports success.
                                     itaku.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(no, CommonUtil.DenType.Itaku), True)
                                 End Using
+                                transferred = True
                             End If
                         Catch ex As NothingDataException
                             MessageBoxEx.Show(Me.ParentForm, "データが1件もありませんでした。", _
@@ -1738,8 +1751,6 @@ Public Class frmInputItaku
                                             MessageBoxButtons.OK, _
                                             MessageBoxIcon.Information, _
                                             MessageBoxDefaultButton.Button1)
-                            ' After the no-data message, execution carries on to the screen reset
-                            ' and the completion message.
                             Exit Try
                         Catch ex As Exception
                             ' Rethrown so the outer handlers show cancel and error messages.
@@ -1748,12 +1759,14 @@ Public Class frmInputItaku
                     End Using
                 End Using
                 '画面クリア
-                Initialize()
-                MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", _
-                                          "転送完了", _
-                                         MessageBoxButtons.OK, _
-                                             MessageBoxIcon.Information, _
-                                             MessageBoxDefaultButton.Button1)
+                If transferred Then
+                    Initialize()
+                    MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", _
+                                              "転送完了", _
+                                             MessageBoxButtons.OK, _
+                                                 MessageBoxIcon.Information, _
+                                                 MessageBoxDefaultButton.Button1)
+                End If
             Catch ex As CancelException
                 MessageBoxEx.Show(Me.ParentForm, ex.Message + "データ確認して下さい。", "キャンセル処理")
             Catch ex As Exception
@@ -1860,7 +1873,9 @@ Public Class frmInputItaku
                 End Using
             End Using
             '画面クリア
-            Initialize()
+            If Not Inputed Then
+                Initialize()
+            End If
             MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", _
                                       "転送完了", _
                                      MessageBoxButtons.OK, _
