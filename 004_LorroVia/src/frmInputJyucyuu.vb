@@ -196,8 +196,8 @@ Public Class frmInputJyucyuu
         frm.Dispose()
 
         If selected Then
-            ReadAppDjn(info)
-            NewEditChanged(True)
+            Initialize()
+            If ReadAppDjn(info) Then NewEditChanged(True)
             Dim row() As DataRow
             ' The filter needs the date as #yyyy/MM/dd# for a DataTable expression. The matching
             ' history row becomes the current one, so "<" and ">" continue from the slip just
@@ -220,9 +220,12 @@ Public Class frmInputJyucyuu
                     ' Invalid input cancels the close so the user can correct it. Valid input is
                     ' saved through PutAppDjn.
                     If InputCheck() Then
+                        gridMeisai.CommitEdit(DataGridViewDataErrorContexts.Commit)
                         ' IIf evaluates both arguments. A slip number that is not numeric is
                         ' passed as 0.
-                        PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0")))
+                        If Not PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0"))) Then
+                            e.Cancel = True
+                        End If
                     Else
                         e.Cancel = True
                     End If
@@ -350,25 +353,28 @@ Public Class frmInputJyucyuu
                         stsmsg = "データを更新中です...."
                     End If
 
-                    MenuUtils.StatusToolStrip(stsmsg, False, Me.ParentForm, False)
-                    PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0")))
-                    ' Reloads the history so a newly added slip can be reached with the navigation
-                    ' keys.
-                    Call GetDenRireki()
-                    MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+                    If MessageBoxEx.Show(Me.ParentForm, msg, "確認", _
+                            MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
+                        MenuUtils.StatusToolStrip(stsmsg, False, Me.ParentForm, False)
+                        PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0")))
+                        ' Reloads the history so a newly added slip can be reached with the navigation
+                        ' keys.
+                        Call GetDenRireki()
+                        MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
+                    End If
                 End If
 
             Case 10
                 DelDataDjn()
             Case 11 : Initialize()          'クリア
             Case 12
-                ' When p_Call is True, the main form is hidden as this one closes. Dispose also
-                ' clears the shared instance.
-                If p_Call Then
+                ' When p_Call is True, the main form is hidden once this one has closed. Close
+                ' disposes the form, which also clears the shared instance; a close cancelled in
+                ' the closing prompt keeps both.
+                Me.Close()
+                If p_Call AndAlso Me.IsDisposed Then
                     frmMain.Hide()
                 End If
-                Me.Close()
-                Me.Dispose()
         End Select
     End Sub
 #End Region
@@ -491,12 +497,13 @@ Public Class frmInputJyucyuu
             e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
 
             Dim rect As Rectangle = e.CellBounds
-            Dim font As New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
-            rect.Inflate(-2, -2)
-            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), _
-                font, rect, _
-                e.CellStyle.ForeColor, _
-                TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+            Using font As New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
+                rect.Inflate(-2, -2)
+                TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), _
+                    font, rect, _
+                    e.CellStyle.ForeColor, _
+                    TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+            End Using
             e.Handled = True
         End If
     End Sub
@@ -664,10 +671,8 @@ Public Class frmInputJyucyuu
                                     .ItemName.Add(Convert.ToString(rowData("商品名")))
                                     .Quantity.Add(Convert.ToInt32(CommonUtil.Nz(rowData("数量"), 0)))
                                     .Unit.Add(Convert.ToString(rowData("単位")))
-                                    ' The unit ID is converted with no Nz default, so every kept
-                                    ' line needs one. An empty value throws, the outer Catch shows
-                                    ' the exception, and nothing is sent.
-                                    .UnitId.Add(Convert.ToInt32(rowData("単位ID")))
+                                    ' An empty unit ID, as on a memo line, is sent as 0.
+                                    .UnitId.Add(Convert.ToInt32(CommonUtil.Nz(rowData("単位ID"), 0)))
                                     .Tanka.Add(Convert.ToDecimal(CommonUtil.Nz(rowData("単価"), 0)))
                                     .Kingaku.Add(Convert.ToDecimal(CommonUtil.Nz(rowData("金額"), 0)))
                                     .DetailNote.Add(Convert.ToString(rowData("備考")))
@@ -1216,6 +1221,11 @@ Public Class frmInputJyucyuu
                     Case Else
                         e.Handled = True
                 End Select
+            Case gridMeisai.Columns("clmCode").Index
+                If e.KeyChar = ChrW(Keys.Space) Then
+                    FindSyoCode(gridMeisai.CurrentRow.Index, gridMeisai.CurrentCell.ColumnIndex)
+                    e.Handled = True
+                End If
         End Select
     End Sub
 #End Region
@@ -1230,10 +1240,11 @@ Public Class frmInputJyucyuu
 
         If retInfo.denNo > 0 Then
             Initialize()
-            ReadAppDjn(retInfo)
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtDenNum.Enabled = False
+            If ReadAppDjn(retInfo) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtDenNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
         End If
@@ -1248,10 +1259,11 @@ Public Class frmInputJyucyuu
 
         If retInfo.denNo > 0 Then
             Initialize()
-            ReadAppDjn(retInfo)
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtDenNum.Enabled = False
+            If ReadAppDjn(retInfo) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtDenNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
         End If
