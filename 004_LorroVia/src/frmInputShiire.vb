@@ -174,7 +174,10 @@ Public Class frmInputShiire
                     ' A failed check cancels the close, so the form cannot close with data the
                     ' user chose to save but that did not pass.
                     If Me.InputCheck Then
-                        Me.PutApp(Convert.ToInt32(Me.txtDenNum.Text))
+                        Me.gridMeisai.CommitEdit(DataGridViewDataErrorContexts.Commit)
+                        If Not Me.PutApp(Convert.ToInt32(Me.txtDenNum.Text)) Then
+                            e.Cancel = True
+                        End If
                     Else
                         '修正項目に問題あり
                         e.Cancel = True
@@ -447,8 +450,10 @@ Public Class frmInputShiire
         ' The grid reuses its editing control, so the handlers added in EditingControlShowing are
         ' removed here. Without this they would be added again on every edit and fire more than
         ' once.
-        RemoveHandler Me.TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
-        RemoveHandler Me.TextEditCtrl.PreviewKeyDown, AddressOf Me.dataGridViewTextBox_PreviewKeyDown
+        If Me.TextEditCtrl IsNot Nothing Then
+            RemoveHandler Me.TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
+            RemoveHandler Me.TextEditCtrl.PreviewKeyDown, AddressOf Me.dataGridViewTextBox_PreviewKeyDown
+        End If
     End Sub
     ''' <summary>
     ''' データグリッドクリックイベント
@@ -489,6 +494,7 @@ Public Class frmInputShiire
             rect.Inflate(-2, -2)
             'DataGridViewの行番号を描画する
             TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), fnt, rect, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Right)
+            fnt.Dispose()
             'すべて描画が終了したことを知らせる
             e.Handled = True
         End If
@@ -1118,6 +1124,7 @@ Public Class frmInputShiire
                 MsgBox("バーコード印刷できるデータがありません", MsgBoxStyle.Information)
             End If
         Catch ex As Exception
+            MessageBoxEx.Show(Me.ParentForm, ex.Message)
         Finally
             dt.Dispose()
         End Try
@@ -1217,6 +1224,11 @@ Public Class frmInputShiire
                     Case Else
                         e.Handled = True
                 End Select
+            Case Me.gridMeisai.Columns("clmCode").Index
+                If e.KeyChar = " "c Then
+                    Me.FindSyoCode(Me.gridMeisai.CurrentRow.Index, Me.gridMeisai.CurrentCell.ColumnIndex)
+                    e.Handled = True
+                End If
         End Select
 
     End Sub
@@ -1227,10 +1239,11 @@ Public Class frmInputShiire
         Dim youNo As Integer = Me.SearchCode(intNo, 0)
         If youNo > 0 Then
             Me.Initialize()
-            Me.ReadApp(youNo)
-            Me.NewEditChanged(True)
-            Me.gridMeisai.Enabled = True
-            Me.txtDenNum.Enabled = False
+            If Me.ReadApp(youNo) Then
+                Me.NewEditChanged(True)
+                Me.gridMeisai.Enabled = True
+                Me.txtDenNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
         End If
@@ -1241,10 +1254,11 @@ Public Class frmInputShiire
         Dim youNo As Integer = Me.SearchCode(intNo, 1)
         If youNo > 0 Then
             Me.Initialize()
-            Me.ReadApp(youNo)
-            Me.NewEditChanged(True)
-            Me.gridMeisai.Enabled = True
-            Me.txtDenNum.Enabled = False
+            If Me.ReadApp(youNo) Then
+                Me.NewEditChanged(True)
+                Me.gridMeisai.Enabled = True
+                Me.txtDenNum.Enabled = False
+            End If
         Else
             MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
         End If
@@ -1523,6 +1537,7 @@ Public Class frmInputShiire
             Try
                 '単価0確認
                 Dim Cancel0 As Boolean = False
+                Dim Transferred As Boolean = False
                 For Each Row As DataRow In Me.dt.Rows
                     ' Only kind 1 lines with a product code are checked for a zero unit price. The
                     ' batch transfer skips this check, as its prompt says.
@@ -1578,6 +1593,7 @@ Public Class frmInputShiire
 
                                     Dmei.SetTransferFlag(CommonUtil.GetAppNoFromSlipNo(DenNo, CommonUtil.DenType.Shiire), True)
                                 End Using
+                                Transferred = True
                             End If
 
                         Catch ex As Common.NothingDataException
@@ -1591,10 +1607,12 @@ Public Class frmInputShiire
                     End Using
                 End Using
 
-                Me.Initialize()
+                If Transferred Then
+                    Me.Initialize()
 
-                MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", "転送完了", _
-                            MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", "転送完了", _
+                                MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                End If
             Catch ex As Common.CancelException
                 MessageBoxEx.Show(Me.ParentForm, ex.Message & "データ確認して下さい。", "キャンセル処理")
             Catch ex As Exception
@@ -1680,7 +1698,9 @@ Public Class frmInputShiire
 
                 End Using
 
-                Me.Initialize()
+                If Not Me.Inputed Then
+                    Me.Initialize()
+                End If
 
                 MessageBoxEx.Show(Me, "データ転送が終了しました。販売大臣を開いてデータを確認して下さい。", "転送完了", _
                             MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
