@@ -211,8 +211,8 @@ Public Class frmInputUriage
         frm.Dispose()
 
         If Selected Then
-            ReadAppDjn(info)
-            NewEditChanged(True)
+            Initialize()
+            If ReadAppDjn(info) Then NewEditChanged(True)
             ' DataTable expressions take dates between # marks. Number, date and customer together
             ' identify the slip.
             Dim rec() As DataRow = gDenNoBuf.Select("伝票番号=" & info.denNo & " AND 伝票日付=#" & Format(info.denDate, "yyyy/MM/dd") & "# AND 得意先コード='" & info.tCode & "'")
@@ -231,12 +231,13 @@ Public Class frmInputUriage
         If Inputed Then
             Select Case MessageBoxEx.Show(Me.ParentForm, "変更を保存して終了しますか？", Me.Text, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                 Case Windows.Forms.DialogResult.Yes
-                    ' Yes saves if the input is valid. Invalid input cancels the close so the
-                    ' entry stays on screen.
+                    ' Yes saves if the input is valid. Invalid input or a failed save cancels the
+                    ' close so the entry stays on screen.
                     If InputCheck() Then
+                        Me.gridMeisai.CommitEdit(DataGridViewDataErrorContexts.Commit)
                         ' A non-numeric slip number is sent as 0. PutAppDjn uses the number only
                         ' in Edit mode.
-                        PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0")))
+                        If Not PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0"))) Then e.Cancel = True
                     Else
                         '前回入力は残そう
                         e.Cancel = True
@@ -365,6 +366,7 @@ Public Class frmInputUriage
                     cMsg = "この伝票を修正しますか？"
                     sMsg = "データを更新中です...."
                 End If
+                If MessageBoxEx.Show(Me.ParentForm, cMsg, "確認", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Cancel Then Exit Sub
                 LorroVia.MenuUtils.StatusToolStrip(sMsg, False, Me.ParentForm, False)
                 PutAppDjn(Convert.ToInt32(IIf(IsNumeric(txtDenNum.Text), txtDenNum.Text, "0")))
                 '伝票履歴一覧取得
@@ -379,10 +381,10 @@ Public Class frmInputUriage
             Case 11
                 Initialize()
             Case 12
-                ' Disposed runs Form_Disposed, which clears the shared instance.
-                If p_Call Then frmMain.Hide()
+                ' Close disposes the form, which runs Form_Disposed and clears the shared instance. A
+                ' close cancelled in the closing prompt keeps the form and the main window.
                 Me.Close()
-                Me.Dispose()
+                If p_Call AndAlso Me.IsDisposed Then frmMain.Hide()
         End Select
     End Sub
 
@@ -476,10 +478,11 @@ Public Class frmInputUriage
         If e.ColumnIndex < 0 And e.RowIndex >= 0 Then
             e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
             Dim rowNumberRect As Rectangle = e.CellBounds
-            Dim fnt As New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
+            Using fnt As New Font(e.CellStyle.Font.Name, 12, FontStyle.Bold)
             rowNumberRect.Inflate(-2, -2)
 
             TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString, fnt, rowNumberRect, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Right)
+            End Using
             e.Handled = True
         End If
     End Sub
@@ -625,10 +628,9 @@ Public Class frmInputUriage
                             cUri.ItemName.Add(Convert.ToString(drRow("商品名")))
                             cUri.Quantity.Add(Convert.ToInt32(Common.CommonUtil.Nz(drRow("数量"), 0)))
                             cUri.Unit.Add(Convert.ToString(drRow("単位")))
-                            ' A row that is sent must hold a numeric kind and a unit ID. DBNull in
-                            ' 単位ID makes this conversion throw, the outer Catch shows the
-                            ' exception, and nothing is sent.
-                            cUri.UnitId.Add(Convert.ToInt32(drRow("単位ID")))
+                            ' A row that is sent must hold a numeric kind. An empty 単位ID, as on a
+                            ' memo line, is sent as 0.
+                            cUri.UnitId.Add(Convert.ToInt32(Common.CommonUtil.Nz(drRow("単位ID"), 0)))
                             cUri.Tanka.Add(Convert.ToDecimal(Common.CommonUtil.Nz(drRow("単価"), 0)))
                             cUri.Kingaku.Add(Convert.ToDecimal(Common.CommonUtil.Nz(drRow("金額"), 0)))
                             cUri.DetailNote.Add(Convert.ToString(drRow("備考")))
@@ -1219,6 +1221,11 @@ Public Class frmInputUriage
                     Case Else
                         e.Handled = True
                 End Select
+            Case gridMeisai.Columns.Item("clmCode").Index
+                If e.KeyChar = ChrW(Keys.Space) Then
+                    FindSyoCode(gridMeisai.CurrentRow.Index, gridMeisai.CurrentCell.ColumnIndex)
+                    e.Handled = True
+                End If
             Case Else
 
         End Select
@@ -1232,10 +1239,11 @@ Public Class frmInputUriage
         info = SearchCodeDjn(dnum, 0)
         If info.denNo > 0 Then
             Initialize()
-            ReadAppDjn(info)
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtDenNum.Enabled = False
+            If ReadAppDjn(info) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtDenNum.Enabled = False
+            End If
         Else
             LorroVia.MenuUtils.StatusToolStrip("次伝票は存在しません", False, Me.ParentForm, False)
         End If
@@ -1249,10 +1257,11 @@ Public Class frmInputUriage
         info = SearchCodeDjn(dnum, 1)
         If info.denNo > 0 Then
             Initialize()
-            ReadAppDjn(info)
-            NewEditChanged(True)
-            gridMeisai.Enabled = True
-            txtDenNum.Enabled = False
+            If ReadAppDjn(info) Then
+                NewEditChanged(True)
+                gridMeisai.Enabled = True
+                txtDenNum.Enabled = False
+            End If
         Else
             LorroVia.MenuUtils.StatusToolStrip("前伝票は存在しません", False, Me.ParentForm, False)
         End If
