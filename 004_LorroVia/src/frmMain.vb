@@ -448,7 +448,11 @@ Public Class frmMain
         ' stop the exit.
         NotifyIcon1.Visible = False
         Me.Visible = True
-        Application.Exit()
+        Dim ce As New System.ComponentModel.CancelEventArgs()
+        Application.Exit(ce)
+        If ce.Cancel Then
+            NotifyIcon1.Visible = True
+        End If
     End Sub
 
     Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -620,7 +624,11 @@ Public Class frmMain
 
     Public Sub AppClose()
         NotifyIcon1.Visible = False
-        Application.Exit()
+        Dim ce As New System.ComponentModel.CancelEventArgs()
+        Application.Exit(ce)
+        If ce.Cancel Then
+            NotifyIcon1.Visible = True
+        End If
     End Sub
 
     ''' <summary>
