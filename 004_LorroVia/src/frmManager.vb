@@ -108,7 +108,7 @@ Public Class frmManager
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' A code that converts to 0 is refused. The dialog stays open and nothing is saved.
         If Convert.ToInt32(Nz(NumConv(txtTantoCode.Text), 0)) <> 0 Then
-            SettingsMain.Setting.InputManagerCode = Convert.ToInt32(Nz(txtTantoCode.Text, 0))
+            SettingsMain.Setting.InputManagerCode = Convert.ToInt32(Nz(NumConv(txtTantoCode.Text), 0))
             ' Written to the settings file right after the in-memory setting, so both hold the
             ' same code.
             SettingsMain.EditToXmlFile("InputManagerCode", SettingsMain.Setting.InputManagerCode.ToString)
