@@ -28,6 +28,12 @@ Public Class frmRegiImport
     Private SelectRowsIndex As New List(Of Integer)
 
     ''' <summary>
+    ''' Fonts for the status column, created on first paint and released when the form is disposed.
+    ''' </summary>
+    Private StatusRegularFont As Font
+    Private StatusBoldFont As Font
+
+    ''' <summary>
     ''' True only while Ctrl+Shift+D is held. Releasing D and the end of DeleteDenpyo both reset it,
     ''' so F1 deletes only in that window.
     ''' </summary>
@@ -52,6 +58,8 @@ Public Class frmRegiImport
         ' Cleared on dispose so the next GetInstance builds a new form instead of returning a
         ' disposed one.
         instance = Nothing
+        If StatusRegularFont IsNot Nothing Then StatusRegularFont.Dispose()
+        If StatusBoldFont IsNot Nothing Then StatusBoldFont.Dispose()
     End Sub
 #End Region
 
@@ -150,6 +158,9 @@ Public Class frmRegiImport
         Application.DoEvents()
 
         MenuUtils.StatusToolStrip("POSデータを確認しています。しばらくお待ち下さい....", False, Me.ParentForm, False)
+
+        ' Row positions refer to the previous binding, so they are dropped on reload.
+        Me.SelectRowsIndex.Clear()
 
         ' The cursor, controls and status are all restored in Finally, including when an error is
         ' thrown below.
@@ -864,10 +875,12 @@ Public Class frmRegiImport
             If status = "取得済" Then
                 e.CellStyle.ForeColor = Color.Blue
                 ' Regular is 0, so the OR keeps the current style. Unsent days get Bold added.
-                e.CellStyle.Font = New Font(e.CellStyle.Font, e.CellStyle.Font.Style Or FontStyle.Regular)
+                If StatusRegularFont Is Nothing Then StatusRegularFont = New Font(e.CellStyle.Font, e.CellStyle.Font.Style Or FontStyle.Regular)
+                e.CellStyle.Font = StatusRegularFont
             Else
                 e.CellStyle.ForeColor = Color.Red
-                e.CellStyle.Font = New Font(e.CellStyle.Font, e.CellStyle.Font.Style Or FontStyle.Bold)
+                If StatusBoldFont Is Nothing Then StatusBoldFont = New Font(e.CellStyle.Font, e.CellStyle.Font.Style Or FontStyle.Bold)
+                e.CellStyle.Font = StatusBoldFont
             End If
         Catch
             '処理なし
@@ -1031,7 +1044,9 @@ Public Class frmRegiImport
         Dim ret As Boolean
 
         Dim fileList As New List(Of String)
-        fileList.AddRange(System.IO.Directory.GetFiles(Common.SettingsMain.Setting().PosDataOutPutFolder, "RegiNounyuMst_*.csv", System.IO.SearchOption.TopDirectoryOnly))
+        If System.IO.Directory.Exists(Common.SettingsMain.Setting().PosDataOutPutFolder) Then
+            fileList.AddRange(System.IO.Directory.GetFiles(Common.SettingsMain.Setting().PosDataOutPutFolder, "RegiNounyuMst_*.csv", System.IO.SearchOption.TopDirectoryOnly))
+        End If
 
         If fileList.Count > 0 Then
             MessageBoxEx.Show(Me, "レジから出力された納入先マスタ情報があります。" & ControlChars.CrLf & _
@@ -1069,7 +1084,9 @@ Public Class frmRegiImport
         Dim ret As Boolean
 
         Dim fileList As New List(Of String)
-        fileList.AddRange(System.IO.Directory.GetFiles(Common.SettingsMain.Setting().PosDataOutPutFolder, "RegiTanaNo_*.csv", System.IO.SearchOption.TopDirectoryOnly))
+        If System.IO.Directory.Exists(Common.SettingsMain.Setting().PosDataOutPutFolder) Then
+            fileList.AddRange(System.IO.Directory.GetFiles(Common.SettingsMain.Setting().PosDataOutPutFolder, "RegiTanaNo_*.csv", System.IO.SearchOption.TopDirectoryOnly))
+        End If
 
         If fileList.Count > 0 Then
             MessageBoxEx.Show(Me, "レジから出力された予備コード・棚番号情報があります。" & ControlChars.CrLf & _
