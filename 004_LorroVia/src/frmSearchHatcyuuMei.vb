@@ -160,6 +160,7 @@ Public Class frmSearchHatcyuuMei
     Private ErrProvider As ErrorProvider = New ErrorProvider
 #End Region
     Private OrgSQL As String
+    Private _BikouJoken As Integer = -1
 
     Public Sub New()
         InitializeComponent()
@@ -275,7 +276,7 @@ Public Class frmSearchHatcyuuMei
                     ' step.
                     Dim ExpBikou As String = _
                         System.Text.RegularExpressions.Regex.Replace(Bikou, _
-                        "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|\&|\||\^|" & Chr(34) & "|\[|\])", "[$1]")
+                        "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|_|\&|\||\^|" & Chr(34) & "|\[|\])", "[$1]")
                     SQL &= "AND 明細備考 Like '%" & ExpBikou.Replace("'", "''") & "%' "
                 End If
             End If
@@ -518,6 +519,28 @@ Public Class frmSearchHatcyuuMei
             focusCon = mTxtEditDate2
         End If
 
+        '数値チェック
+        Dim num As Decimal
+        For Each numCon As Control In New Control() {txtKingaku1, txtKingaku2}
+            If numCon.Text <> "" AndAlso Not Decimal.TryParse(numCon.Text, num) Then
+                Result = False
+                focusCon = numCon
+                ErrProvider.SetError(numCon, "数値として認識できません")
+            Else
+                ErrProvider.SetError(numCon, "")
+            End If
+        Next
+        Dim slip As Integer
+        For Each numCon As Control In New Control() {txtSlipNo1, txtSlipNo2}
+            If numCon.Text <> "" AndAlso Not Integer.TryParse(numCon.Text, slip) Then
+                Result = False
+                focusCon = numCon
+                ErrProvider.SetError(numCon, "数値として認識できません")
+            Else
+                ErrProvider.SetError(numCon, "")
+            End If
+        Next
+
         Msg = ""
         Msg = "備考条件が選択されていません。"
         ' This check runs last, so when it fails its control takes the focus over any date field.
@@ -594,6 +617,7 @@ Public Class frmSearchHatcyuuMei
         txtKingaku1.Text = Kingaku1
         txtKingaku2.Text = Kingaku2
         txtBikou.Text = Bikou
+        cmbJoken.SelectedIndex = _BikouJoken
 
         mTxtEditDate1.Text = If(EditDate1, "")
         mTxtEditDate2.Text = If(EditDate2, "")
@@ -612,6 +636,7 @@ Public Class frmSearchHatcyuuMei
         Kingaku1 = txtKingaku1.Text
         Kingaku2 = txtKingaku2.Text
         Bikou = txtBikou.Text
+        _BikouJoken = cmbJoken.SelectedIndex
 
         SyohinCode1 = txtSyohin1.Text
         SyohinCode2 = txtSyohin2.Text
