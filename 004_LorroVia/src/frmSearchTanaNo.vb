@@ -22,6 +22,7 @@ Public Class frmSearchTanaNo
     Private MessageDeleted As Boolean = True
     Private ErrProvider As New ErrorProvider
     Private ComboBoxes As ComboBox()
+    Private SavedIndexes As Integer()
 #End Region
 
 #Region "プロパティ"
@@ -291,7 +292,7 @@ Public Class frmSearchTanaNo
             ' Each character this pattern matches is wrapped in brackets so that LIKE treats it as
             ' a literal. For example, "50%" becomes "50[%]" and "A*B" becomes "A[*]B". The
             ' apostrophe is not in the pattern; it is doubled separately after this replacement.
-            Dim regKey As String = "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|\&|\||\^|" + Chr(34) + "|\[|\])"
+            Dim regKey As String = "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|_|\&|\||\^|" + Chr(34) + "|\[|\])"
             Dim regVal As String = "[$1]"
 
             ' Index 0 adds an exact comparison and index 1 adds a contains-LIKE. At -1 no clause
@@ -454,6 +455,11 @@ Public Class frmSearchTanaNo
         ' empty.
         Call PropertyToControlValue()
 
+        SavedIndexes = New Integer(ComboBoxes.Length - 1) {}
+        For i As Integer = 0 To ComboBoxes.Length - 1
+            SavedIndexes(i) = ComboBoxes(i).SelectedIndex
+        Next
+
         MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
 
         Dim ctr As Control
@@ -507,6 +513,7 @@ Public Class frmSearchTanaNo
             Case Keys.Escape
                 '閉じる
                 'ボタン押下による選択値なし
+                Call RestoreComboIndexes()
                 Me.Close()
 
         End Select
@@ -533,7 +540,15 @@ Public Class frmSearchTanaNo
     ' ----------------------------------------------------------------------------------------
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         IsCanceled = True
+        Call RestoreComboIndexes()
         Me.Close()
+    End Sub
+
+    Private Sub RestoreComboIndexes()
+        If SavedIndexes Is Nothing Then Return
+        For i As Integer = 0 To ComboBoxes.Length - 1
+            ComboBoxes(i).SelectedIndex = SavedIndexes(i)
+        Next
     End Sub
 #End Region
 
