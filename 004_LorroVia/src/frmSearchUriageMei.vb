@@ -14,6 +14,7 @@ Public Class frmSearchUriageMei
     Private cu As CultureInfo = CultureInfo.CurrentCulture
     Private MessageDeleted As Boolean = True
     Private ErrProvider As New ErrorProvider
+    Private JokenIndex As Integer = -1
 
 #Region "プロパティ(SQL)"
     Property mySQL As String
@@ -126,7 +127,7 @@ Public Class frmSearchUriageMei
                     ' Each character in the list is wrapped in square brackets so LIKE matches it
                     ' literally; "10%" becomes "10[%]". The apostrophe is not in the list, so
                     ' quotes are doubled afterwards.
-                    Dim like_Bikou As String = Regex.Replace(Bikou, "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|\&|\||\^|""|\[|\])", "[$1]")
+                    Dim like_Bikou As String = Regex.Replace(Bikou, "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|\&|\||\^|""|\[|\]|_)", "[$1]")
                     whereSQL += "AND 明細備考 Like '%" & like_Bikou.Replace("'", "''") & "%' "
                 End If
             End If
@@ -373,6 +374,28 @@ Public Class frmSearchUriageMei
             cntlFlg = Me.mTxtEditDate2
         End If
 
+        Dim checkDec As Decimal
+        Dim checkInt As Integer
+        txt = "数値として認識できません。"
+        For Each numBox As Control In New Control() {Me.txtKingaku1, Me.txtKingaku2}
+            If numBox.Text <> "" AndAlso Not Decimal.TryParse(numBox.Text, checkDec) Then
+                RetErr = False
+                cntlFlg = numBox
+                ErrProvider.SetError(numBox, txt)
+            Else
+                ErrProvider.SetError(numBox, "")
+            End If
+        Next numBox
+        For Each numBox As Control In New Control() {Me.txtSlipNo1, Me.txtSlipNo2}
+            If numBox.Text <> "" AndAlso Not Integer.TryParse(numBox.Text, checkInt) Then
+                RetErr = False
+                cntlFlg = numBox
+                ErrProvider.SetError(numBox, txt)
+            Else
+                ErrProvider.SetError(numBox, "")
+            End If
+        Next numBox
+
         txt = ""
         txt = "備考条件が選択されていません。"
         ' Remark text with no match condition chosen counts as an error.
@@ -449,6 +472,7 @@ Public Class frmSearchUriageMei
         Me.txtKingaku2.Text = Kingaku2
 
         Me.txtBikou.Text = Bikou
+        Me.cmbJoken.SelectedIndex = JokenIndex
         Me.mTxtEditDate1.Text = If(EditDate1, "")
         Me.mTxtEditDate2.Text = If(EditDate2, "")
         Me.mTxtAddDate1.Text = If(AddDate1, "")
@@ -468,6 +492,7 @@ Public Class frmSearchUriageMei
         Kingaku2 = Me.txtKingaku2.Text
 
         Bikou = Me.txtBikou.Text
+        JokenIndex = Me.cmbJoken.SelectedIndex
 
         SyohinCode1 = Me.txtSyohin1.Text
         SyohinCode2 = Me.txtSyohin2.Text
