@@ -134,7 +134,7 @@ Public Class frmSelect
                 End If
                 If Not isMultilineTextBox Then
                     Dim reverse As Boolean = Not (e.Modifiers = Keys.Shift)
-                    reverse = Not (e.KeyCode = Keys.Up)
+                    reverse = reverse AndAlso Not (e.KeyCode = Keys.Up)
                     Me.SelectNextControl(Me.ActiveControl, reverse, True, True, True)
                 End If
 
@@ -252,7 +252,7 @@ Public Class frmSelect
                         Case "使用コード"
                             dbName = "ORDER BY MST_SYOHIN.コード"
                         Case "商品コード"
-                            dbName = "ORDER BY MST_SYOHIN.得意先コード"
+                            dbName = "ORDER BY MST_SYOHIN.商品コード"
                         Case "検索コード"
                             dbName = "ORDER BY MST_SYOHIN.検索コード"
                         Case "商品分類1"
@@ -309,7 +309,7 @@ Public Class frmSelect
                             dbName = "ORDER BY MST_SHIIRE.仕入先コード"
                         Case "検索コード"
                             dbName = "ORDER BY MST_SHIIRE.検索コード"
-                        Case "得意先分類1"
+                        Case "仕入先分類1"
                             dbName = "ORDER BY MST_SHIIREBUN1.名称"
                         Case "名称1"
                             dbName = "ORDER BY MST_SHIIRE.名称1"
@@ -557,6 +557,7 @@ Public Class frmSelect
         Dim search As String = Me.txtSearchNm.Text
 
         If String.IsNullOrEmpty(search) Then
+            GridSql = DefSQL
             ShowListView(Me.listItem, DefSQL) '=======================検索文字列が無ければ全件抽出
 
             lblKensu.Text = Me.listItem.Items.Count.ToString()
@@ -564,7 +565,7 @@ Public Class frmSelect
 
         Else
             '2ちゃんの記事:たいした文字じゃないけど"\"もキターーーーーー
-            search = Regex.Replace(search, "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|\&|\||\^|""|\[|\])", "[$1]")
+            search = Regex.Replace(search, "(\\n|\\t|\\r|\~|\(|\)|\#|\\|\/|\=|\>|\<|\+|\-|\*|\%|_|\&|\||\^|""|\[|\])", "[$1]")
             search = search.Replace("'", "''")
         End If
 
@@ -687,8 +688,9 @@ Public Class frmSelect
         '再びエクセレント3、ORDER BYに入れよう
         Dim sqlcmd As String = ""
         temp = GridSql.IndexOf(data)
-        If temp >= 0 Then
-            sqlcmd = GridSql.Insert(temp, where)
+        If temp >= 0 AndAlso DefSQL.IndexOf(data) >= 0 Then
+            sqlcmd = DefSQL.Substring(0, DefSQL.IndexOf(data)) & where & GridSql.Substring(temp)
+            GridSql = sqlcmd
         End If
         ShowListView(Me.listItem, sqlcmd)
 
