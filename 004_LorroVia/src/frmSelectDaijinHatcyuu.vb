@@ -112,7 +112,7 @@ Public Class frmSelectDaijinHatcyuu
 
         If Not bolIsMultilineTextBox Then
           Dim forward As Boolean = Not (e.Modifiers = Keys.Shift)
-          forward = Not (e.KeyCode = Keys.Up)
+          forward = forward AndAlso Not (e.KeyCode = Keys.Up)
           Me.SelectNextControl(Me.ActiveControl, forward, True, True, True)
         End If
 
@@ -259,6 +259,10 @@ Public Class frmSelectDaijinHatcyuu
       date1) Then
       strDate2 = date1.ToString("yyyy/MM/dd")
     End If
+    If strDate1 = "" OrElse strDate2 = "" Then
+      MessageBoxEx.Show(Me, "日付として認識できません")
+      Exit Sub
+    End If
     date2 = CDate(strDate1)
     date3 = CDate(strDate2)
 
@@ -296,7 +300,7 @@ Public Class frmSelectDaijinHatcyuu
         End If
       End Using
     Catch ex As Exception
-
+      MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
     End Try
 
   End Sub
@@ -384,7 +388,7 @@ Public Class frmSelectDaijinHatcyuu
       End If
 
     Catch ex As Exception
-
+      MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
     End Try
 
   End Sub
