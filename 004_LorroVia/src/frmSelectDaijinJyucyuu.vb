@@ -144,7 +144,7 @@ Public Class frmSelectDaijinJyucyuu
                 If Not isSendKeys Then
                     Dim forward As Boolean
                     forward = Not (e.Modifiers = Keys.Shift)
-                    forward = Not (e.KeyCode = Keys.Up)
+                    forward = forward AndAlso Not (e.KeyCode = Keys.Up)
                     Me.SelectNextControl(Me.ActiveControl, forward, True, True, True)
                 End If
             Case Keys.Escape
@@ -270,6 +270,11 @@ Public Class frmSelectDaijinJyucyuu
             edate = eddate.ToString("yyyy/MM/dd")
         End If
 
+        If sdate = "" OrElse edate = "" Then
+            MessageBoxEx.Show(Me, "日付として認識できません")
+            Exit Sub
+        End If
+
         Dim sdate_ As Date = CDate(sdate)
         Dim edate_ As Date = CDate(edate)
 
@@ -280,6 +285,7 @@ Public Class frmSelectDaijinJyucyuu
         End If
         wd.Start()
 
+        Dim fetchError As Exception = Nothing
         Try
             Using odds As New HbOdds
                 odds.Connect(False)
@@ -304,6 +310,8 @@ Public Class frmSelectDaijinJyucyuu
                                 denshu = "仮売上"
                             Case 71 '受注
                                 denshu = "受注"
+                            Case Else
+                                denshu = ""
                         End Select
                         ' Sub-items must be added in the same order as the columns added above.
                         listItem.Items(ii - 1).SubItems.Add(denshu)
@@ -318,12 +326,17 @@ Public Class frmSelectDaijinJyucyuu
                 End If
             End Using
         Catch ex As Exception
-
+            fetchError = ex
         End Try
 
         ' Exceptions inside the Try are caught, so the wait display is stopped even when the fetch
         ' fails.
         wd.Stop()
+        If fetchError IsNot Nothing Then
+            listItem.Items.Clear()
+            lblKensu.Text = "0"
+            MessageBoxEx.Show(Me, fetchError.Message)
+        End If
     End Sub
 
     Private Sub SetDate(distance As Integer)
@@ -421,7 +434,7 @@ Public Class frmSelectDaijinJyucyuu
             Using aJDB As New JetDbAccess(Common.SettingsMain.Setting.strConnectLink)
                 Listdt = aJDB.GetDataTable(strSQL, "")
             End Using
-            SetListview(listItem)
+            SetListview(list)
             Return Listdt.Rows.Count
         Catch ex As Exception
             MsgBox("エラー")
@@ -438,7 +451,7 @@ Public Class frmSelectDaijinJyucyuu
         Try
             Listdt = New DataTable
             Listdt = dt
-            SetListview(listItem)
+            SetListview(list)
             Return Listdt.Rows.Count
         Catch ex As Exception
             MsgBox("エラー")
