@@ -104,7 +104,7 @@ Public Class frmSelectDaijinShiire
                 End If
                 If Not isMultilineControlWithCtrlEnterPressed Then
                     Dim isForward As Boolean = Not (e.Modifiers = Keys.Shift)
-                    isForward = Not (e.KeyCode = Keys.Up)
+                    isForward = isForward AndAlso Not (e.KeyCode = Keys.Up)
 
                     Me.SelectNextControl(Me.ActiveControl, isForward, True, True, True)
                 End If
@@ -227,6 +227,10 @@ Public Class frmSelectDaijinShiire
             StrLastdate = dateA.ToString("yyyy/MM/dd")
         End If
 
+        If strStartdate = "" OrElse StrLastdate = "" Then
+            MessageBoxEx.Show(Me, "日付として認識できません")
+            Exit Sub
+        End If
 
         luStartDate = CDate(strStartdate)
         luLastDate = CDate(StrLastdate)
@@ -256,7 +260,7 @@ Public Class frmSelectDaijinShiire
                 End If
             End Using
         Catch ex As Exception
-
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
     End Sub
 
@@ -327,7 +331,7 @@ Public Class frmSelectDaijinShiire
                 frmhatcyuu.Dispose()
             End If
         Catch ex As Exception
-
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
 
     End Sub
