@@ -138,7 +138,7 @@ Public Class frmSelectDaijinUriage
                     End If
                     If Not blnstopProcess Then
                         Dim forward As Boolean = Not (e.Modifiers = Keys.Shift)
-                        forward = (Not e.KeyCode = Keys.Up)
+                        forward = forward AndAlso (Not e.KeyCode = Keys.Up)
                         Me.SelectNextControl(ActiveControl, forward, True, True, True)
                     End If
                 End If
@@ -278,6 +278,12 @@ Public Class frmSelectDaijinUriage
             wen = sTempDate.ToString("yyyy/MM/dd")
         End If
 
+        If wStr.Length = 0 OrElse wen.Length = 0 Then
+            Me.lblKensu.Text = "0"
+            MessageBoxEx.Show(Me, "日付として認識できません")
+            Exit Sub
+        End If
+
         sDenDate = CDate(wStr)
         eDenDate = CDate(wen)
 
@@ -305,7 +311,7 @@ Public Class frmSelectDaijinUriage
                         listItem.Items(i - 1).SubItems.Add(rd.plNo.ToString)
 
                         ' Codes 51, 52 and 59 map to the three slip kinds. Any other code leaves
-                        ' wDenNm as it was before this row.
+                        ' the kind blank.
                         Select Case rd.plDshu      '伝票種別
                             Case 51
                                 wDenNm = "掛売"
@@ -313,6 +319,8 @@ Public Class frmSelectDaijinUriage
                                 wDenNm = "現金売"
                             Case 59
                                 wDenNm = "仮売上"
+                            Case Else
+                                wDenNm = ""
                         End Select
                         listItem.Items(i - 1).SubItems.Add(wDenNm)
 
@@ -326,9 +334,9 @@ Public Class frmSelectDaijinUriage
                 End If
             End Using
         Catch ex As Exception
-
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
-        ' Any error inside the Try is swallowed. The rows added so far stay in the list, and the
+        ' Any error inside the Try is shown in a message box. The rows added so far stay in the list, and the
         ' wait display is still stopped here.
         Me.wd.Stop()
     End Sub
