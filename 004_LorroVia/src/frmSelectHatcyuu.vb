@@ -79,8 +79,8 @@ Public Class frmSelectHatcyuu
 
                     If Multi = False Then
                         Dim forward As Boolean
-                        forward = e.Modifiers <> Keys.Shift
-                        forward = e.KeyCode <> Keys.Up
+                        forward = e.Modifiers <> Keys.Shift AndAlso
+                                  e.KeyCode <> Keys.Up
                         Me.SelectNextControl(Me.ActiveControl, forward, True, True, True)
                     End If
                 End If
@@ -182,6 +182,7 @@ Public Class frmSelectHatcyuu
                 ' Clear removes the columns as well as the items, so the list stays empty until
                 ' the next search rebuilds it.
                 listItem.BeginUpdate()
+                listItem.VirtualMode = False
                 listItem.Clear()
                 listItem.EndUpdate()
             Case 12
@@ -396,6 +397,7 @@ Public Class frmSelectHatcyuu
                 .Visible = False
 
                 .BeginUpdate()
+                .VirtualMode = False
                 .Items.Clear()
                 .Columns.Clear()
                 'Column
@@ -469,19 +471,19 @@ Public Class frmSelectHatcyuu
             Dim strWholeConsignDateClause As String = ""
 
             Dim indexOf As Integer = DefSQL.IndexOf(strWhere)
-            If indexOf > -1 Then
+            If indexOf > -1 AndAlso Not String.IsNullOrEmpty(drClause) Then
                 ' The date clause goes in just before the first "ORDER BY" of DefSQL, which must
                 ' therefore contain one. If DefSQL already has a WHERE, the clause's own "WHERE"
                 ' becomes "AND", e.g. "WHERE x=1 ORDER BY 伝票番号" becomes "WHERE x=1 AND
                 ' t_HatcyuuDen.伝票日付 >=#...# ORDER BY 伝票番号".
                 strWholeConsignDateClause = DefSQL.Insert(DefSQL.IndexOf(strOrderBy), "AND " & drClause.Remove(0, strWhere.Length))
             Else
-                ' With no WHERE and neither date parsed, drClause is empty and DefSQL is used as
-                ' is, so every row is listed.
+                ' When neither date parsed, drClause is empty and DefSQL is used as is, so every
+                ' row is listed.
                 strWholeConsignDateClause = DefSQL.Insert(DefSQL.IndexOf(strOrderBy), drClause)
             End If
 
-            ' mySQL changes only after the insert succeeds. Any exception is swallowed and leaves
+            ' mySQL changes only after the insert succeeds. Any exception is reported and leaves
             ' the previous query and list in place.
             mySQL = strWholeConsignDateClause
 
@@ -490,7 +492,7 @@ Public Class frmSelectHatcyuu
             lblKensu.Text = Me.ShowListView(listItem, mySQL).ToString
 
         Catch ex As Exception
-
+            Call MessageBoxEx.Show(Me, ex.ToString)
         End Try
 
     End Sub
