@@ -91,7 +91,7 @@ Public Class frmSelectJyucyuu
                     If Not isCtrlEnter Then
                         Dim IsForward As Boolean
                         IsForward = Not (e.Modifiers = Keys.Shift)
-                        IsForward = Not (e.KeyCode = Keys.Up)
+                        IsForward = IsForward AndAlso Not (e.KeyCode = Keys.Up)
                         ' Moving focus off mtxtLastDate raises its Validated event, so Enter there
                         ' runs the search.
                         Me.SelectNextControl(Me.ActiveControl, IsForward, True, True, True)
@@ -182,6 +182,7 @@ Public Class frmSelectJyucyuu
                 listItem.BeginUpdate()
                 ' Clear also drops the columns. The next search rebuilds them from the query
                 ' result.
+                listItem.VirtualMode = False
                 listItem.Clear()
                 listItem.EndUpdate()
             Case 12
@@ -379,6 +380,7 @@ Public Class frmSelectJyucyuu
                 .Visible = False
                 '流し込みじゃなくてフェッチ方式に変更
                 .BeginUpdate()
+                .VirtualMode = False
                 .Items.Clear()
                 .Columns.Clear()
                 '各フィールドをヘッダーカラムへセット
@@ -457,9 +459,9 @@ Public Class frmSelectJyucyuu
             Dim tmp As String = ""
             'SQLのWhere条件の開始位置
             Dim foundWhere As Integer = DefSQL.IndexOf(wordWhere)
-            If foundWhere > -1 Then
+            If foundWhere > -1 AndAlso Not String.IsNullOrEmpty(strF) Then
                 ' The condition goes right before "ORDER BY". If DefSQL lacks that clause, IndexOf
-                ' gives -1, Insert throws, and the empty Catch leaves the list as it was.
+                ' gives -1, Insert throws, and the Catch shows the error and leaves the list as it was.
                 tmp = DefSQL.Insert(DefSQL.IndexOf(wordOrederBy), "AND " & strF.Remove(0, wordWhere.Length))
             Else
                 tmp = DefSQL.Insert(DefSQL.IndexOf(wordOrederBy), strF)
@@ -474,7 +476,7 @@ Public Class frmSelectJyucyuu
 
 
         Catch ex As Exception
-
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
     End Sub
 
