@@ -87,7 +87,7 @@ Public Class frmSelectShiire
                     End If
                     If bc = False Then
                         Dim bf As Boolean = If((e.Modifiers = Keys.Shift), False, True)
-                        bf = Not e.KeyCode = Keys.Up
+                        bf = bf AndAlso Not e.KeyCode = Keys.Up
                         Me.SelectNextControl(Me.ActiveControl, bf, True, True, True)
                     End If
                 End If
@@ -175,6 +175,7 @@ Public Class frmSelectShiire
                 ' result.
                 InitList()
                 listItem.BeginUpdate()
+                listItem.VirtualMode = False
                 listItem.Clear()
                 listItem.EndUpdate()
             Case 12
@@ -386,6 +387,7 @@ Public Class frmSelectShiire
             With list
                 .Visible = False
                 .BeginUpdate()
+                .VirtualMode = False
                 .Items.Clear()
                 .Columns.Clear()
                 For i As Integer = 0 To Listdt.Columns.Count - 1
@@ -460,9 +462,9 @@ Public Class frmSelectShiire
             ' replaced by DefSQL's own ORDER BY. If DefSQL already has a WHERE, the date condition
             ' is joined with AND instead.
             Dim j As Integer = DefSQL.IndexOf(where)
-            If j > -1 Then
+            If j > -1 AndAlso Not String.IsNullOrEmpty(status) Then
                 ' DefSQL must contain ORDER BY, because the clause is inserted just before it. Any
-                ' exception here is swallowed, and the list and count stay as they were.
+                ' exception here is shown, and the list and count stay as they were.
                 insertSQL = DefSQL.Insert(DefSQL.IndexOf(order), "AND " & status.Remove(0, where.Length))
             Else
                 insertSQL = DefSQL.Insert(DefSQL.IndexOf(order), status)
@@ -473,6 +475,7 @@ Public Class frmSelectShiire
             ' query fails, since a Function that ends without Return yields its type's default.
             lblKensu.Text = ShowListView(listItem, mySQL).ToString()
         Catch ex As Exception
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
     End Sub
 
