@@ -101,7 +101,7 @@ Public Class frmSelectSlip
                     If boolReturn = False Then
 
                         Dim forward As Boolean = CBool(e.Modifiers <> Keys.Shift)
-                        forward = CBool(e.KeyCode <> Keys.Up)
+                        forward = forward AndAlso CBool(e.KeyCode <> Keys.Up)
                         Me.SelectNextControl(Me.ActiveControl, forward, True, True, True)
 
                     End If
@@ -191,6 +191,7 @@ Public Class frmSelectSlip
                 InitList()
 
                 listItem.BeginUpdate()            ' ListView の再描画を一旦停止する
+                listItem.VirtualMode = False
                 listItem.Clear()                           ' 全てのアイテムを削除する
                 listItem.EndUpdate()
             Case 12
@@ -424,6 +425,7 @@ Public Class frmSelectSlip
                 ' are rebuilt.
                 .Visible = False
                 .BeginUpdate()
+                .VirtualMode = False
                 .Items.Clear()
                 .Columns.Clear()
 
@@ -514,7 +516,7 @@ Public Class frmSelectSlip
             root2 = "ORDER BY"
             SQL = ""
             idx = DefSQL.IndexOf(root)
-            If idx > -1 Then   'WHEREが有れば
+            If idx > -1 AndAlso Not String.IsNullOrEmpty(datestr) Then   'WHEREが有れば
                 ' The base query must contain "ORDER BY", since the date condition is inserted
                 ' just before it. When it already has a WHERE, the leading "WHERE" is cut from
                 ' datestr and "AND" is put in its place, so the two conditions join into one
@@ -535,7 +537,7 @@ Public Class frmSelectSlip
             Me.lblKensu.Text = Me.ShowListView(listItem, mySQL).ToString()
 
         Catch ex As Exception
-
+            MessageBoxEx.Show(Me, ex.ToString)
         End Try
     End Sub
 
