@@ -57,6 +57,7 @@ Public Class frmSelectVersion
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Closes without setting SelectVersion.
+        Me._IsOk = False
         Me.Close()
     End Sub
 
