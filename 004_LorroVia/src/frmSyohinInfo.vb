@@ -320,14 +320,13 @@ Public Class frmSyohinInfo
                         If oleDb.Execute(sql) < 0 Then
                             MessageBoxEx.Show(Me.ParentForm, "登録に失敗しました。", "エラー", MessageBoxButtons.OK)
                             Exit Sub
-                        Else
-                            ' Once written, the row stops counting as an edit.
-                            row.AcceptChanges()
                         End If
                     End If
                 Next
                 ' The commit happens only after every modified row has been written.
                 oleDb.CommitTransaction()
+                ' Once committed, the written rows stop counting as edits.
+                GridTable.AcceptChanges()
             End Using
 
             ' Reloading picks up the saved dates and reapplies the current filter.
