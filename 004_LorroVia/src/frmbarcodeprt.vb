@@ -139,6 +139,7 @@ Public Class frmbarcodeprt
             ' four buttons. WaitForExit keeps this form unresponsive until the program closes.
             ppth = Process.Start("BarcodePrt.exe", "0 0")
             ppth.WaitForExit()
+            ppth.Dispose()
 
         Catch ErrMsg
             ' A failed start is only reported. The rows just written stay in the table.
@@ -188,6 +189,7 @@ Public Class frmbarcodeprt
         Try
             ppth = Process.Start("BarcodePrt.exe", "0 1")
             ppth.WaitForExit()
+            ppth.Dispose()
 
         Catch ErrMsg
             MsgBox(ErrMsg.ToString, MsgBoxStyle.Exclamation, "バーコード印刷エラー")
@@ -239,6 +241,7 @@ Public Class frmbarcodeprt
         Try
             ppth = Process.Start("BarcodePrt.exe", "1 0")
             ppth.WaitForExit()
+            ppth.Dispose()
 
         Catch ErrMsg
             MsgBox(ErrMsg.ToString, MsgBoxStyle.Exclamation, "バーコード印刷エラー")
@@ -289,6 +292,7 @@ Public Class frmbarcodeprt
         Try
             ppth = Process.Start("BarcodePrt.exe", "1 1")
             ppth.WaitForExit()
+            ppth.Dispose()
 
         Catch ErrMsg
             MsgBox(ErrMsg.ToString, MsgBoxStyle.Exclamation, "バーコード印刷エラー")
