@@ -140,6 +140,55 @@ Public Class HandyPosTests
         Assert.False(data.ToDB())
     End Sub
 
+    ' An empty terminal file stages nothing and is not an error.
+    <Fact>
+    Public Sub EmptyFileStagesNothing()
+        Dim file As String = SettingsMain.Setting().HtRecvFolder & SettingsMain.Setting().HtRecvFiles.Uri
+        IO.File.WriteAllText(file, "")
+        Assert.True(New HTData(file).ToDB())
+    End Sub
+
+    ' Rule: in a later import, scans of a key not yet stored become one row too.
+    <Fact>
+    Public Sub NewKeyScansOfALaterImportBecomeOneRow()
+        Dim files As SettingsMain.HtRecv = SettingsMain.Setting().HtRecvFiles
+        Assert.True(Import(TerminalFile(files.Uri, "20261210,0930,15,HT01,2026/12/10,1,1,2,000123,3,100")))
+        Assert.True(Import(TerminalFile(files.Uri, "20261210,1500,00,HT01,2026/12/10,1,1,2,000456,2,100",
+                                                   "20261210,1501,00,HT01,2026/12/10,1,1,2,000456,1,100")))
+        Assert.True(Import(TerminalFile(files.Furi, "20261210,1100,00,HT01,2026/12/10,1,1,2,000123,4")))
+        Assert.True(Import(TerminalFile(files.Furi, "20261210,1200,00,HT01,2026/12/10,1,1,2,000456,1",
+                                                    "20261210,1201,00,HT01,2026/12/10,1,1,2,000456,2")))
+
+        Dim link As String = SettingsMain.Setting().strConnectLink
+        Assert.Equal(3.0, CDbl(Table(link, "SELECT 数量 FROM t_HtUri WHERE 商品CD='000456'").Rows.Cast(Of DataRow).Single()(0)))
+        Assert.Equal(3.0, CDbl(Table(link, "SELECT 数量 FROM t_HtFuri WHERE 商品CD='000456'").Rows.Cast(Of DataRow).Single()(0)))
+    End Sub
+
+    ' Job: CSVtoMDB converts the received sales and transfer files, sums them into t_HtUri and
+    ' TBL_FURIKAE with the transfer's codes looked up in the masters, and removes the files.
+    <Fact>
+    Public Sub ReceivedFilesAreConvertedMergedAndRemoved()
+        Dim link As String = SettingsMain.Setting().strConnectLink
+        Exec(link, "INSERT INTO MST_TANTO (コード, 担当者コード) VALUES ('1', 'T01')",
+                   "INSERT INTO MST_SOUKO (コード, 倉庫コード) VALUES ('2', 'W02')",
+                   "INSERT INTO MST_SYOHIN (コード, 商品コード) VALUES ('123', 'P123')")
+        Dim files As SettingsMain.HtRecv = SettingsMain.Setting().HtRecvFiles
+        Dim uri As String = TerminalFile(files.Uri, "20261210,0930,15,HT01,2026/12/10,1,1,2,000123,3,100")
+        Dim furi As String = TerminalFile(files.Furi, "20261210,1100,00,HT01,2026/12/10,1,1,2,000123,4")
+        Assert.Empty(Answering(DialogResult.OK, AddressOf CommonUtil.CSVtoMDB))
+        Assert.False(IO.File.Exists(uri))
+        Assert.False(IO.File.Exists(furi))
+        Dim row As DataRow = Table(link, "SELECT * FROM TBL_FURIKAE").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(New Object() {"T01", "", "W02", "P123"}, New Object() {row("担当CD"), row("出庫倉庫CD"), row("入庫倉庫CD"), row("商品CD")})
+
+        TerminalFile(files.Uri, "20261211,0900,00,HT01,2026/12/10,1,1,2,000123,4,100",
+                                "20261211,0901,00,HT01,2026/12/10,1,1,2,000456,1,100",
+                                "20261211,0902,00,HT01,2026/12/10,1,1,2,000456,1,100")
+        Assert.Empty(Answering(DialogResult.OK, AddressOf CommonUtil.CSVtoMDB))
+        Dim dt As DataTable = Table(link, "SELECT 数量 FROM t_HtUri ORDER BY 商品CD")
+        Assert.Equal(New Double() {7.0, 2.0}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
+    End Sub
+
     ' Job 64: the review screen lists the imported handy data.
     <Fact>
     Public Sub HandyDataScreenListsTheImportedRows()
