@@ -45,15 +45,23 @@ Public Class HostSlipTests
     Private Class UriageSlip
         Inherits ConsignUriage
 
-        Public Sub New(ByVal d As Date, ByVal tokui As String, ByVal amount As Decimal)
+        Public Sub New(ByVal d As Date, ByVal tokui As String, ByVal amount As Decimal, Optional ByVal lines As Integer = 1)
             DenNo = 0 : DenDate = d : DenCategory = 51 : TokuiCode = tokui
-            SlipDetailNo.Add(1) : LineNo.Add(1) : DetailCategory.Add(1) : ItemCode.Add("000501") : ItemName.Add("みかん")
-            Unit.Add("個") : UnitId.Add(1) : Quantity.Add(1) : Tanka.Add(amount) : Kingaku.Add(amount) : DetailNote.Add("")
+            For i As Integer = 1 To lines
+                SlipDetailNo.Add(i) : LineNo.Add(i) : DetailCategory.Add(1) : ItemCode.Add("000501") : ItemName.Add("みかん")
+                Unit.Add("個") : UnitId.Add(1) : Quantity.Add(1) : Tanka.Add(amount) : Kingaku.Add(amount) : DetailNote.Add("")
+            Next
         End Sub
 
         Public ReadOnly Property No As Integer
             Get
                 Return DenNo
+            End Get
+        End Property
+
+        Public ReadOnly Property Names As String()
+            Get
+                Return ItemName.ToArray()
             End Get
         End Property
     End Class
@@ -147,6 +155,65 @@ Public Class HostSlipTests
     Private Shared Function Member(Of T)(ByVal form As Form, ByVal name As String) As T
         Return DirectCast(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form, Nothing), T)
     End Function
+
+    Private Shared Function Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
+    End Function
+
+    ''' <summary>The sales slip screen's detail table.</summary>
+    Private Shared Function Detail(ByVal screen As frmInputUriage) As DataTable
+        Return DirectCast(GetType(frmInputUriage).GetField("dt", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(screen), DataTable)
+    End Function
+
+    Private Shared Function Lines(ByVal screen As frmInputUriage) As DataRow()
+        Return Detail(screen).Rows.Cast(Of DataRow)().Where(Function(r) Not IsDBNull(r("明細区分"))).ToArray()
+    End Function
+
+    ''' <summary>A slip picked with F4 shows its own line only, none left from the longer slip shown before.</summary>
+    <Fact>
+    Public Sub SalesSlipPickedInTheSearchShowsOnlyItsOwnLines()
+        Dim long_ As New UriageSlip(#12/14/2026#, "000901", 100D, 3)
+        _hb.HjjUriageToHbDirect(long_, True)
+        Dim short_ As Integer = AddUriage(#12/14/2026#, "000901")
+        Using screen As New frmInputUriage(False, "000901", 0), t As New Windows.Forms.Timer With {.Interval = 100}
+            screen.Show()
+            Run(screen, "ReadAppDjn", New frmInputUriage.DEN_INFO With {.denNo = long_.No, .denDate = #12/14/2026#, .tCode = "000901"})
+            Assert.Equal(3, Lines(screen).Length)
+            AddHandler t.Tick, Sub()
+                                   Dim dlg As frmSelectDaijinUriage = Application.OpenForms.OfType(Of frmSelectDaijinUriage)().FirstOrDefault(Function(f) f.Visible)
+                                   If dlg Is Nothing Then Return
+                                   t.Stop()
+                                   dlg.p_SelectDate = #12/14/2026# : dlg.p_SelectCode = short_ : dlg.p_SelectTokui = "000901"
+                                   GetType(frmSelectDaijinUriage).GetField("_IsSelect", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dlg, True)
+                                   dlg.Close()
+                               End Sub
+            t.Start()
+            Run(screen, "FindDenDjn")
+            Assert.Equal(1, Lines(screen).Length)
+        End Using
+    End Sub
+
+    ''' <summary>A memo line (kind 9, no product, so no unit id) is sent with the slip.</summary>
+    <Fact>
+    Public Sub SalesSlipWithAMemoLineIsSent()
+        Using screen As New frmInputUriage(False, "000901", 0)
+            screen.Show()
+            Member(Of Control)(screen, "mtxtDenDate").Text = "20261214"
+            Member(Of Control)(screen, "TxtTokuiCode").Text = "000901"
+            Dim dt As DataTable = Detail(screen)
+            For Each pair As Object() In {New Object() {"明細区分", 1, 9}, New Object() {"商品コード", "000501", ""}, New Object() {"商品名", "みかん", "12月分"},
+                                           New Object() {"数量", 1, DBNull.Value}, New Object() {"単価", 100D, DBNull.Value}, New Object() {"金額", 100D, DBNull.Value}, New Object() {"単位ID", 1, DBNull.Value}}
+                dt.Rows(0)(CStr(pair(0))) = pair(1)
+                dt.Rows(1)(CStr(pair(0))) = pair(2)
+            Next
+            Assert.True(CBool(Run(screen, "PutAppDjn", 0)))
+        End Using
+        Dim buf As DataTable = History()
+        _hb.GetHbUriageDennoALL("000901", buf)
+        Dim back As New UriageSlip(#12/14/2026#, "000901", 0D, 0)
+        Assert.True(_hb.GetHbUriageDen(CInt(buf.Rows(0)("伝票番号")), "000901", #12/14/2026#, back))
+        Assert.Equal({"みかん", "12月分"}, back.Names)
+    End Sub
 
     Private Function HostProduct(ByVal code As String) As HBSHOLib.Shohin
         Dim sho As HBSHOLib.Shohin = _hb.HbObj.Sho
