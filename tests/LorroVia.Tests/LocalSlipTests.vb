@@ -242,6 +242,23 @@ Public Class LocalSlipTests
         End Using
     End Sub
 
+    ''' <summary>A sales slip read and then edited is the one updated, not slip 1.</summary>
+    <Fact>
+    Public Sub SalesSlipReadAndEditedIsTheOneUpdated()
+        For Each no As Integer In {1, 2}
+            Using slip As New ConsignUriage
+                SetValues(slip, "DenNo", no, "DenDate", CType(#12/14/2026#, Date?), "DenCategory", 51, "TokuiCode", "000101", "Note1", "元")
+                Assert.True(slip.Add())
+            End Using
+        Next
+        Using slip As New ConsignUriage
+            Assert.True(slip.Read(2))
+            SetValues(slip, "Note1", "訂正")
+            Assert.True(slip.Edit())
+        End Using
+        Assert.Equal({"元", "訂正"}, Table("SELECT 備考1 FROM t_UriageDen ORDER BY 伝票番号").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
     <Fact>
     Public Sub PurchaseSlipIsStoredWithItsLines()
         AddPurchase()
