@@ -102,6 +102,38 @@ Public Class HbOddsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ProductCodeListNarrowsTheCopiedProducts()
+        SettingsMain.Setting().GetSyoMstCheck = True
+        SettingsMain.Setting().GetSyoLimitType1 = 1
+        SettingsMain.Setting().GetSyoCodeValue = "123,124"
+        Try
+            Using odds As HbOdds = Connected()
+                Dim sho As HBSHOLib.Shohin = odds.HbObj.Sho
+                For Each code As String In {"123", "124", "125"}
+                    sho.ClearBuffer()
+                    sho.strCode = code
+                    sho.AddNew()
+                Next
+                Dim count As Integer
+                odds.GetHbMaster(CommonValue.MasterType.Syohin, True, count)
+                Assert.Equal(2, count)
+            End Using
+        Finally
+            SettingsMain.Setting().GetSyoMstCheck = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SpareItemUsingOnlyItsSecondNumberIsCopied()
+        JetTests.Sqlite3(_dataPath, "INSERT INTO MASSHODUM(MODE, DUMKG2, USEDUMKG2) VALUES(1, 5, 1)")
+        Using odds As HbOdds = Connected()
+            Dim count As Integer
+            odds.GetHbMaster(CommonValue.MasterType.TokShoYobi, True, count)
+            Assert.Equal(1, count)
+        End Using
+    End Sub
+
     ' Job 7 (with job 17): マスタメンテナンス's F5 fetches the host's price tables (単価表) into
     ' MST_TANKAHYO and F9 sends them to the register's text folder.
     <Fact>
