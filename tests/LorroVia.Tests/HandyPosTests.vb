@@ -421,6 +421,7 @@ Public Class HandyPosTests
         Dim slips As DataTable = Table(link, "SELECT 登録番号, 委託元コード, 委託先コード FROM t_ItakuDen ORDER BY 委託先コード")
         Assert.Equal({"2", "3"}, slips.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("委託先コード"))).ToArray())
         Assert.Equal({"1:000123", "1:000456", "2:000456"}, Table(link, "SELECT 伝票登録番号 & ':' & 商品コード FROM t_ItakuDenMei ORDER BY 伝票明細番号").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal({6.0, 2.0, 1.0}, Table(link, "SELECT 数量 FROM t_ItakuDenMei ORDER BY 伝票明細番号").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
         Assert.Equal(3, CInt(Table(link, "SELECT COUNT(*) FROM t_HtItaku_Bk").Rows(0)(0)))
     End Sub
 
