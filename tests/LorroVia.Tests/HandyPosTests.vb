@@ -279,6 +279,18 @@ Public Class HandyPosTests
         Assert.Equal(0, CInt(Table(SettingsMain.Setting().strConnectLink, "SELECT 転送フラグ FROM MST_TANTO").Rows(0)(0)))
     End Sub
 
+    ' A product transfer that fails on a later product leaves every product flagged for the next one.
+    <Fact>
+    Public Sub FailedProductTransferKeepsTheProductsFlagged()
+        Exec(SettingsMain.Setting().strConnectLink,
+             "INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1, 転送フラグ) VALUES('A1', 'A1', 'りんご', 1), ('A2', 'A2', 'みかん', 1)")
+        JetTests.Sqlite3(SettingsMain.Setting().PosDbFolder & "PcMst.dat", "CREATE TRIGGER t BEFORE INSERT ON T_商品マスタ WHEN NEW.商品コード='A2' BEGIN SELECT RAISE(ABORT, 'full'); END;")
+        Using r As New Regi()
+            Assert.ThrowsAny(Of Exception)(Function() r.SendRegiSyohinToDb(False))
+        End Using
+        Assert.Equal(2, CInt(Table(SettingsMain.Setting().strConnectLink, "SELECT SUM(転送フラグ) FROM MST_SYOHIN").Rows(0)(0)))
+    End Sub
+
     ''' <summary>The product-name titles the handy data screen uses as column names.</summary>
     Private Shared Sub SetItemTitles()
         For Each key As String In {"商品名１", "商品名２", "商品名３", "商品名４", "商品名５"}
