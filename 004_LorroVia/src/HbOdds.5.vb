@@ -564,7 +564,7 @@ Partial Public Class HbOdds
                         Case CommonValue.DigitMethod.LeftZero
                             sCodeFixed = RTrim(Convert.ToString(row("CODE"))).PadLeft(Setting.Digit.Souko, "0"c)        'コード
                         Case CommonValue.DigitMethod.LeftDelete
-                            sCodeFixed = RTrim(Convert.ToString(row("CODE"))).Remove(0, Setting.Digit.Souko)         'コード
+                            sCodeFixed = RTrim(Convert.ToString(row("CODE"))).Remove(0, Math.Min(RTrim(Convert.ToString(row("CODE"))).Length, Setting.Digit.Souko))         'コード
                         Case Else
                             sCodeFixed = RTrim(Convert.ToString(row("CODE")))                                         'コード
                     End Select
@@ -600,7 +600,7 @@ Partial Public Class HbOdds
                         Case CommonValue.DigitMethod.LeftZero
                             sCodeFixed = RTrim(Convert.ToString(row("CODE"))).PadLeft(Setting.Digit.Tanto, "0"c)       'コード
                         Case CommonValue.DigitMethod.LeftDelete
-                            sCodeFixed = RTrim(Convert.ToString(row("CODE"))).Remove(0, Setting.Digit.Tanto)        'コード
+                            sCodeFixed = RTrim(Convert.ToString(row("CODE"))).Remove(0, Math.Min(RTrim(Convert.ToString(row("CODE"))).Length, Setting.Digit.Tanto))        'コード
                         Case Else
                             sCodeFixed = RTrim(Convert.ToString(row("CODE")))                                         'コード
                     End Select
