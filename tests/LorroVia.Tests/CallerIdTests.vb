@@ -351,6 +351,21 @@ Public Class CallerIdTests
         Assert.Equal({"1", "000201", "65535", "1", "memo-sato"}, links(1).ItemArray.Select(Function(v) Convert.ToString(v)))
     End Sub
 
+    ' Memos written on the card are saved before the link editor's close reloads the card.
+    <Fact>
+    Public Sub Card_KeepsItsMemosThroughTheLinkEditor()
+        Ring(0, CustomerTel)
+        lineStatus.DoAnything(TORLETROMsg.EV_CONNECT, 0, "")
+        Dim info As FormCustomerInfo = Card(0)
+        Ctl(Of TextBox)(info, "TxtComment1").Text = "月末締め"
+        WhenOpen(Of FormKanrenEdit)(Sub(edit) edit.Close())
+
+        Click(info, "BtnKanrenEdit")
+        FormKanrenEdit.Instance("", "").Dispose() ' the closed editor, kept for the next Instance
+
+        Assert.Equal("月末締め", Ctl(Of TextBox)(info, "TxtComment1").Text)
+    End Sub
+
     ' Job 36: an unknown caller's number linked to a customer from the card.
     <Fact>
     Public Sub UnknownCaller_IsLinkedToACustomerFromTheCard()
@@ -503,6 +518,23 @@ Public Class CallerIdTests
         Dim fields As String() = lines.Single().Split(","c)
         Assert.Equal({CustomerTel, "得意先", "山田商店", "PC1"}, fields.Skip(2))
         Assert.Equal(Today, Date.Parse(fields(0)))
+    End Sub
+
+    ' A name holding a comma is one quoted field of the CSV file.
+    <Fact>
+    Public Sub History_QuotesANameWithACommaInTheCsv()
+        Exec("INSERT INTO T_着信履歴(着信日,着信時刻,着信番号,名前,端末,大臣コード,区分,開始終了) VALUES(#" & Today.ToShortDateString & "#,#9:05#,'" & CustomerTel & "','山田商店,本店','PC1','000101',0,0)")
+        Dim history As FormRireki = FormRireki.Instance
+        history.Show()
+        Dim csv As String = Path.Combine(folder, "rireki.csv")
+        WhenOpen(Of Form)(Sub(f)
+                              AllControls(f).OfType(Of ComboBox)().First(Function(c) c.Text = "着信履歴.csv").Text = csv
+                              AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                          End Sub, Function(f) AllControls(f).OfType(Of Button)().Any(Function(b) b.Text = "Save"))
+
+        Click(history, "BtnCSV")
+
+        Assert.EndsWith("," & CustomerTel & ",得意先,""山田商店,本店"",PC1", File.ReadAllLines(csv, Encoding.GetEncoding("shift_jis")).Single())
     End Sub
 
 End Class
