@@ -331,4 +331,27 @@ Public Class HostSlipTests
         Assert.Equal({700D, 400D, 1100D}, {totals.cyZenzan, totals.cyUriage, totals.cyKonkaiZan})
     End Sub
 
+    ''' <summary>The receivables ledger totals the customers up to the upper code when the lower is empty.</summary>
+    <Fact>
+    Public Sub ReceivablesLedgerTotalsUpToTheUpperCodeAlone()
+        Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
+            Assert.True(db.Execute("INSERT INTO MST_TOKUI(コード,得意先コード,名称1) VALUES('000901','000901','山田商店')") >= 0, db.MyError)
+        End Using
+        AddUriage(Today, "000901")
+        ' A failed run ends in a message box: closed here, so the test fails rather than waits.
+        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+        Using ledger As FormUriMotocyou = FormUriMotocyou.GetInstance(False, "")
+            ledger.Show()
+            ledger.Controls.Find("TxtCode1", True)(0).Text = ""
+            ledger.Controls.Find("TxtCode2", True)(0).Text = "000901"
+
+            DirectCast(ledger.Controls.Find("ButtonF10", True)(0), Button).PerformClick()
+
+            closer.Dispose()
+            Dim grid As DataGridView = DirectCast(ledger.Controls.Find("GridMoto", True)(0), DataGridView)
+            Assert.Equal({"000901"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToString(r.Cells(0).Value)))
+        End Using
+    End Sub
+
 End Class
