@@ -164,10 +164,10 @@ Partial Class frmSyohinInfo
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF11, 0, 0)
-        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF12, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF11, 2, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF12, 3, 0)
         Me.TableLayoutPanel3.Controls.Add(Me.ButtonF9, 0, 0)
-        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF10, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF10, 1, 0)
         Me.TableLayoutPanel3.Location = New System.Drawing.Point(678, 6)
         Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
         Me.TableLayoutPanel3.RowCount = 1
