@@ -272,8 +272,9 @@ Public Partial Class FormLineStatus
                 sSQL = "SELECT * FROM MST_TOKUI WHERE 電話番号='" & Replace(bangou, "'", "''") & "' "
                 DB.Query(sSQL)
                 ' Every matching row is written to T_変換, so the next call from this number is
-                ' found by Chakusin_Kensaku. If several rows match, the last row's code is the one
-                ' kept in memory.
+                ' found by Chakusin_Kensaku. If several rows match, the first row's code is the one
+                ' kept in memory, the one Chakusin_Kensaku reads back on later calls.
+                Dim first As String = Nothing
                 Do While DB.Read()
                     Gt_Chakusin(Index).iKubun = 0
                     Gt_Chakusin(Index).sCode = DB.GetValue("得意先コード")
@@ -281,7 +282,9 @@ Public Partial Class FormLineStatus
                     Gt_Chakusin(Index).iCol2 = System.Drawing.ColorTranslator.FromWin32(Common.SettingsMain.Setting().lColor_3)
                     Gt_Chakusin(Index).tel1 = DB.GetValue("電話番号")
                     Henkan_Put(Gt_Chakusin(Index))
+                    If first Is Nothing Then first = Gt_Chakusin(Index).sCode
                 Loop
+                If first IsNot Nothing Then Gt_Chakusin(Index).sCode = first
             End Using
             Log_Write("IdToTel_tokuisaki", "情報検索終了 ", Gt_Chakusin(Index).sNumber)
         Catch ex As Exception
@@ -320,6 +323,7 @@ Public Partial Class FormLineStatus
                 Dim bangou As String = Gt_Chakusin(Index).sNumber
                 sSQL = "SELECT * FROM MST_SHIIRE WHERE 電話番号='" & Replace(bangou, "'", "''") & "' "
                 DB.Query(sSQL)
+                Dim first As String = Nothing
                 Do While DB.Read()
                     Gt_Chakusin(Index).iKubun = 1
                     Gt_Chakusin(Index).sCode = DB.GetValue("仕入先コード")
@@ -327,7 +331,9 @@ Public Partial Class FormLineStatus
                     Gt_Chakusin(Index).iCol2 = System.Drawing.ColorTranslator.FromWin32(Common.SettingsMain.Setting().lColor_3S)
                     Gt_Chakusin(Index).tel1 = DB.GetValue("電話番号")
                     Henkan_Put(Gt_Chakusin(Index))
+                    If first Is Nothing Then first = Gt_Chakusin(Index).sCode
                 Loop
+                If first IsNot Nothing Then Gt_Chakusin(Index).sCode = first
             End Using
             Log_Write("IdToTel_Shiiresaki", "情報検索終了 ", Gt_Chakusin(Index).sNumber)
         Catch ex As Exception
