@@ -351,6 +351,19 @@ Public Class StartupTests
         Assert.Equal(7, SettingsMain.Setting().InputManagerCode)
     End Sub
 
+    ' Cancel in the host's version box ends the start without a version saved.
+    <Fact>
+    Public Sub CancelInTheVersionBoxEndsTheStart()
+        SaveSettings()
+        RunMain(New Dialogs().
+                Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").
+                Click("情報", "OK").
+                Click("販売大臣のバージョンを選択して下さい", "btnCancel").
+                Click("", "OK"))
+
+        Assert.False(Exists(Of SettingsHbVer)())
+    End Sub
+
 End Class
 
 ''' <summary>
