@@ -303,6 +303,23 @@ Public Class StartupTests
         Assert.Equal(FormWindowState.Maximized, menuState)
     End Sub
 
+    ' Exit from the tray's menu, cancelled in the closing prompt, leaves the tray icon shown.
+    <Fact>
+    Public Sub CancelledExitFromTheTrayKeepsTheTrayIcon()
+        FirstStart()
+        Dim trayShown As Boolean
+        RunMain(New Dialogs().
+                Act("通信事務次官テスト", Sub(f)
+                                           Member(Of ToolStripMenuItem)(Main(), "MenuItemExit").PerformClick()
+                                           trayShown = Member(Of NotifyIcon)(Main(), "NotifyIcon1").Visible
+                                           Main().AppClose()
+                                       End Sub).
+                Click("確認", "Cancel").
+                Click("確認", "No"))
+
+        Assert.True(trayShown)
+    End Sub
+
     ' Job 10: leaving with Yes compacts the databases and zips them into the backup folder.
     <Fact>
     Public Sub ExitWithBackupZipsTheDatabases()
