@@ -10,13 +10,13 @@ Public Class MaskedTextBoxEx
     <System.ComponentModel.Browsable(True), System.ComponentModel.DefaultValue(True)> _
     Public Property Calender As Boolean = True
     ''' <summary>
-    ''' DefaultValue attributes only guide the designer; CalenderFormat starts as Nothing and
-    ''' FocusedBackColor as Empty until they are set.
+    ''' DefaultValue attributes only guide the designer; CalenderFormat starts as Nothing until it
+    ''' is set.
     ''' </summary>
     <System.ComponentModel.Browsable(True), System.ComponentModel.DefaultValue("yyyy/MM/dd")> _
     Public Property CalenderFormat As String
     <System.ComponentModel.Browsable(True), System.ComponentModel.DefaultValue(GetType(Color), "White")> _
-    Public Property FocusedBackColor As Color
+    Public Property FocusedBackColor As Color = Color.White
     <System.ComponentModel.Browsable(True), System.ComponentModel.DefaultValue(GetType(String), "")> _
     Public Property FocusedMessage As String
     <System.ComponentModel.Browsable(True), System.ComponentModel.DefaultValue(GetType(System.Windows.Forms.ToolStripStatusLabel), Nothing)> _
