@@ -260,6 +260,73 @@ Public Class LocalSlipTests
     End Sub
 
     <Fact>
+    Public Sub SalesNoteConditionMatchesAnUnderscoreAndOutlivesClearAndCancel()
+        Exec("INSERT INTO t_UriageDen(伝票番号, 得意先コード, 得意先名) VALUES(21, '000101', '山田商店')")
+        Exec("INSERT INTO t_UriageDen(伝票番号, 得意先コード, 得意先名) VALUES(22, '000101', '山田商店')")
+        Exec("INSERT INTO t_UriageDenMei(伝票登録番号, 行, 備考) SELECT 登録番号, 1, 'A_1' FROM t_UriageDen WHERE 伝票番号 = 21")
+        Exec("INSERT INTO t_UriageDenMei(伝票登録番号, 行, 備考) SELECT 登録番号, 1, 'AB1' FROM t_UriageDen WHERE 伝票番号 = 22")
+        Using list As frmInputUriageList = frmInputUriageList.GetInstance()
+            list.Show()
+            Dim grid As DataGridView = DirectCast(list.Controls.Find("gridList", True)(0), DataGridView)
+            Dim listed = Function() grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToInt32(r.Cells("伝票番号").Value)).ToArray()
+            ' F4, with the dialog's buttons clicked in turn
+            Dim answer = Sub(bikou As String, buttons() As String)
+                             Using t As New Windows.Forms.Timer With {.Interval = 100}
+                                 AddHandler t.Tick, Sub()
+                                                        Dim dlg As frmSearchUriageMei = Application.OpenForms.OfType(Of frmSearchUriageMei)().FirstOrDefault(Function(f) f.Visible)
+                                                        If dlg Is Nothing Then Return
+                                                        t.Stop()
+                                                        If bikou IsNot Nothing Then
+                                                            dlg.Controls.Find("txtBikou", True)(0).Text = bikou
+                                                            DirectCast(dlg.Controls.Find("cmbJoken", True)(0), ComboBox).SelectedIndex = 1
+                                                        End If
+                                                        For Each b As String In buttons
+                                                            DirectCast(dlg.Controls.Find(b, True)(0), Button).PerformClick()
+                                                        Next
+                                                    End Sub
+                                 t.Start()
+                                 Invoke(list, "FunctionKey", 4)
+                             End Using
+                         End Sub
+            ' a note containing "A_"
+            answer("A_", {"btnOK"})
+            Assert.Equal({21}, listed())
+            answer(Nothing, {"btnClear", "btnCancel"})
+            Assert.Equal({21}, listed())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProductSearchMatchesAnUnderscoreAndKeepsItsFilterWhenSortedByProductCode()
+        Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('3001', '3001', 'box_a')")
+        Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('3002', '3002', 'box_b')")
+        Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('3003', '3003', 'boxxc')")
+        Using f As New frmSelect("SELECT MST_SYOHIN.コード AS 使用コード, MST_SYOHIN.商品コード, MST_SYOHIN.名称1 FROM MST_SYOHIN ORDER BY MST_SYOHIN.コード;")
+            f.SelectMst = frmSelect.SelectMaster.Syohin
+            f.Show()
+            f.Controls.Find("txtSearchNm", True)(0).Text = "box_"
+            Invoke(f, "SetCondition")
+            ' the first click on 商品コード sorts descending
+            Invoke(f, "listItem_ColumnClick", Member(f, "listItem"), New ColumnClickEventArgs(1))
+            Dim rows As DataTable = DirectCast(Member(f, "Listdt"), DataTable)
+            Assert.Equal({"3002", "3001"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("使用コード"))).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConsignmentSearchListIsClearedAfterASearch()
+        ' the search lists this month's slips
+        Exec("INSERT INTO t_ItakuDen(伝票番号, 伝票日付) VALUES(1, #" & Now.ToString("yyyy/MM/dd") & "#)")
+        Using f As New frmSelectSlip("SELECT 伝票番号 FROM t_ItakuDen ORDER BY 伝票番号")
+            f.Show()
+            Invoke(f, "SetConsignDate")
+            Assert.Equal("1", DirectCast(Member(f, "lblKensu"), Label).Text)
+            Invoke(f, "FuncButton_Click", Member(f, "ButtonF11"), EventArgs.Empty)
+            Assert.Equal(0, DirectCast(Member(f, "listItem"), ListView).Columns.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PurchaseSlipIsStoredWithItsLines()
         AddPurchase()
         Dim den As DataRow = Table("SELECT 伝票区分, 仕入先コード, 備考1, 転送フラグ FROM t_ShiireDen").Rows.Cast(Of DataRow).Single()
