@@ -65,10 +65,10 @@ Partial Class frmSelectDaijinUriage
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 80.0!))
-        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF11, 0, 0)
-        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF12, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF11, 2, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF12, 3, 0)
         Me.TableLayoutPanel3.Controls.Add(Me.ButtonF9, 0, 0)
-        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF10, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.ButtonF10, 1, 0)
         Me.TableLayoutPanel3.Location = New System.Drawing.Point(694, 6)
         Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
         Me.TableLayoutPanel3.RowCount = 1
@@ -383,7 +383,7 @@ Partial Class frmSelectDaijinUriage
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(1062, 17)
+        Me.Label5.Location = New System.Drawing.Point(964, 17)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(17, 12)
         Me.Label5.TabIndex = 101
