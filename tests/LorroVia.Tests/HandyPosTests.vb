@@ -140,6 +140,55 @@ Public Class HandyPosTests
         Assert.False(data.ToDB())
     End Sub
 
+    ' An empty terminal file stages nothing and is not an error.
+    <Fact>
+    Public Sub EmptyFileStagesNothing()
+        Dim file As String = SettingsMain.Setting().HtRecvFolder & SettingsMain.Setting().HtRecvFiles.Uri
+        IO.File.WriteAllText(file, "")
+        Assert.True(New HTData(file).ToDB())
+    End Sub
+
+    ' Rule: in a later import, scans of a key not yet stored become one row too.
+    <Fact>
+    Public Sub NewKeyScansOfALaterImportBecomeOneRow()
+        Dim files As SettingsMain.HtRecv = SettingsMain.Setting().HtRecvFiles
+        Assert.True(Import(TerminalFile(files.Uri, "20261210,0930,15,HT01,2026/12/10,1,1,2,000123,3,100")))
+        Assert.True(Import(TerminalFile(files.Uri, "20261210,1500,00,HT01,2026/12/10,1,1,2,000456,2,100",
+                                                   "20261210,1501,00,HT01,2026/12/10,1,1,2,000456,1,100")))
+        Assert.True(Import(TerminalFile(files.Furi, "20261210,1100,00,HT01,2026/12/10,1,1,2,000123,4")))
+        Assert.True(Import(TerminalFile(files.Furi, "20261210,1200,00,HT01,2026/12/10,1,1,2,000456,1",
+                                                    "20261210,1201,00,HT01,2026/12/10,1,1,2,000456,2")))
+
+        Dim link As String = SettingsMain.Setting().strConnectLink
+        Assert.Equal(3.0, CDbl(Table(link, "SELECT 数量 FROM t_HtUri WHERE 商品CD='000456'").Rows.Cast(Of DataRow).Single()(0)))
+        Assert.Equal(3.0, CDbl(Table(link, "SELECT 数量 FROM t_HtFuri WHERE 商品CD='000456'").Rows.Cast(Of DataRow).Single()(0)))
+    End Sub
+
+    ' Job: CSVtoMDB converts the received sales and transfer files, sums them into t_HtUri and
+    ' TBL_FURIKAE with the transfer's codes looked up in the masters, and removes the files.
+    <Fact>
+    Public Sub ReceivedFilesAreConvertedMergedAndRemoved()
+        Dim link As String = SettingsMain.Setting().strConnectLink
+        Exec(link, "INSERT INTO MST_TANTO (コード, 担当者コード) VALUES ('1', 'T01')",
+                   "INSERT INTO MST_SOUKO (コード, 倉庫コード) VALUES ('2', 'W02')",
+                   "INSERT INTO MST_SYOHIN (コード, 商品コード) VALUES ('123', 'P123')")
+        Dim files As SettingsMain.HtRecv = SettingsMain.Setting().HtRecvFiles
+        Dim uri As String = TerminalFile(files.Uri, "20261210,0930,15,HT01,2026/12/10,1,1,2,000123,3,100")
+        Dim furi As String = TerminalFile(files.Furi, "20261210,1100,00,HT01,2026/12/10,1,1,2,000123,4")
+        Assert.Empty(Answering(DialogResult.OK, AddressOf CommonUtil.CSVtoMDB))
+        Assert.False(IO.File.Exists(uri))
+        Assert.False(IO.File.Exists(furi))
+        Dim row As DataRow = Table(link, "SELECT * FROM TBL_FURIKAE").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(New Object() {"T01", "", "W02", "P123"}, New Object() {row("担当CD"), row("出庫倉庫CD"), row("入庫倉庫CD"), row("商品CD")})
+
+        TerminalFile(files.Uri, "20261211,0900,00,HT01,2026/12/10,1,1,2,000123,4,100",
+                                "20261211,0901,00,HT01,2026/12/10,1,1,2,000456,1,100",
+                                "20261211,0902,00,HT01,2026/12/10,1,1,2,000456,1,100")
+        Assert.Empty(Answering(DialogResult.OK, AddressOf CommonUtil.CSVtoMDB))
+        Dim dt As DataTable = Table(link, "SELECT 数量 FROM t_HtUri ORDER BY 商品CD")
+        Assert.Equal(New Double() {7.0, 2.0}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
+    End Sub
+
     ' Job 64: the review screen lists the imported handy data.
     <Fact>
     Public Sub HandyDataScreenListsTheImportedRows()
@@ -228,6 +277,18 @@ Public Class HandyPosTests
         Dim text As String = File.ReadAllText(csv & SettingsMain.Setting().SendRegiMaster.Tanto, Encoding.GetEncoding(932))
         Assert.Contains("佐藤", text)
         Assert.Equal(0, CInt(Table(SettingsMain.Setting().strConnectLink, "SELECT 転送フラグ FROM MST_TANTO").Rows(0)(0)))
+    End Sub
+
+    ' A product transfer that fails on a later product leaves every product flagged for the next one.
+    <Fact>
+    Public Sub FailedProductTransferKeepsTheProductsFlagged()
+        Exec(SettingsMain.Setting().strConnectLink,
+             "INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1, 転送フラグ) VALUES('A1', 'A1', 'りんご', 1), ('A2', 'A2', 'みかん', 1)")
+        JetTests.Sqlite3(SettingsMain.Setting().PosDbFolder & "PcMst.dat", "CREATE TRIGGER t BEFORE INSERT ON T_商品マスタ WHEN NEW.商品コード='A2' BEGIN SELECT RAISE(ABORT, 'full'); END;")
+        Using r As New Regi()
+            Assert.ThrowsAny(Of Exception)(Function() r.SendRegiSyohinToDb(False))
+        End Using
+        Assert.Equal(2, CInt(Table(SettingsMain.Setting().strConnectLink, "SELECT SUM(転送フラグ) FROM MST_SYOHIN").Rows(0)(0)))
     End Sub
 
     ''' <summary>The product-name titles the handy data screen uses as column names.</summary>
@@ -372,6 +433,7 @@ Public Class HandyPosTests
         Dim slips As DataTable = Table(link, "SELECT 登録番号, 委託元コード, 委託先コード FROM t_ItakuDen ORDER BY 委託先コード")
         Assert.Equal({"2", "3"}, slips.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("委託先コード"))).ToArray())
         Assert.Equal({"1:000123", "1:000456", "2:000456"}, Table(link, "SELECT 伝票登録番号 & ':' & 商品コード FROM t_ItakuDenMei ORDER BY 伝票明細番号").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal({6.0, 2.0, 1.0}, Table(link, "SELECT 数量 FROM t_ItakuDenMei ORDER BY 伝票明細番号").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
         Assert.Equal(3, CInt(Table(link, "SELECT COUNT(*) FROM t_HtItaku_Bk").Rows(0)(0)))
     End Sub
 

@@ -303,6 +303,23 @@ Public Class StartupTests
         Assert.Equal(FormWindowState.Maximized, menuState)
     End Sub
 
+    ' Exit from the tray's menu, cancelled in the closing prompt, leaves the tray icon shown.
+    <Fact>
+    Public Sub CancelledExitFromTheTrayKeepsTheTrayIcon()
+        FirstStart()
+        Dim trayShown As Boolean
+        RunMain(New Dialogs().
+                Act("通信事務次官テスト", Sub(f)
+                                           Member(Of ToolStripMenuItem)(Main(), "MenuItemExit").PerformClick()
+                                           trayShown = Member(Of NotifyIcon)(Main(), "NotifyIcon1").Visible
+                                           Main().AppClose()
+                                       End Sub).
+                Click("確認", "Cancel").
+                Click("確認", "No"))
+
+        Assert.True(trayShown)
+    End Sub
+
     ' Job 10: leaving with Yes compacts the databases and zips them into the backup folder.
     <Fact>
     Public Sub ExitWithBackupZipsTheDatabases()
@@ -349,6 +366,19 @@ Public Class StartupTests
         Assert.Equal("担当者:佐藤", operatorName)
         SettingsMain.Load()
         Assert.Equal(7, SettingsMain.Setting().InputManagerCode)
+    End Sub
+
+    ' Cancel in the host's version box ends the start without a version saved.
+    <Fact>
+    Public Sub CancelInTheVersionBoxEndsTheStart()
+        SaveSettings()
+        RunMain(New Dialogs().
+                Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").
+                Click("情報", "OK").
+                Click("販売大臣のバージョンを選択して下さい", "btnCancel").
+                Click("", "OK"))
+
+        Assert.False(Exists(Of SettingsHbVer)())
     End Sub
 
 End Class
