@@ -88,9 +88,9 @@ Public Class FormCustomerInfo
         Labels(10) = Me.LblTelNo
         Labels(11) = Me.LblZenkai
         ' InitializeComponent() 呼び出しの後で初期化処理を追加します。
-        C1 = ColorTranslator.FromWin32(14737632)
-        C2 = ColorTranslator.FromWin32(8421504)
-        C2T = ColorTranslator.FromWin32(16777215)
+        UnregisteredFormBackColor = ColorTranslator.FromWin32(14737632)
+        UnregisteredBackColor = ColorTranslator.FromWin32(8421504)
+        UnregisteredForeColor = ColorTranslator.FromWin32(16777215)
     End Sub
 
     ' ウィンドウズフォームの閉じるボタン非表示
@@ -418,11 +418,11 @@ Public Class FormCustomerInfo
             Log_Write("Joho_Re_Disp", "着信　担当者表示 ", Me.gChakusinNumber)
         Else
             '地色
-            Me.BackColor = C1
-            Me.Panel1.BackColor = C2
+            Me.BackColor = UnregisteredFormBackColor
+            Me.Panel1.BackColor = UnregisteredBackColor
             For ci = 0 To gLblCnt - 1
-                Labels(ci).BackColor = C2
-                Labels(ci).ForeColor = C2T
+                Labels(ci).BackColor = UnregisteredBackColor
+                Labels(ci).ForeColor = UnregisteredForeColor
             Next
 
             '未登録
@@ -947,7 +947,7 @@ Public Class FormCustomerInfo
         End Set
     End Property
     Private m_SetTimeCallByrireki As String = ""
-    Private C1 As Color
-    Private C2 As Color
-    Private C2T As Color
+    Private UnregisteredFormBackColor As Color
+    Private UnregisteredBackColor As Color
+    Private UnregisteredForeColor As Color
 End Class
