@@ -1047,12 +1047,12 @@ Public Class frmInputUriage
         Dim ChecDt As DataTable
         Dim code As String
         Dim name As String
-        Dim sou As Decimal = Nothing
         Dim baika As Decimal = Nothing
+        Dim tanka As Decimal = Nothing
         Dim suryo As Integer
         Dim ChecDt2 As DataTable = New DataTable
-        Dim id As String = String.Empty
-        Dim name2 As String = String.Empty
+        Dim kata As String = String.Empty
+        Dim jan As String = String.Empty
 
         Try
             ChecDt2.Columns.Add("商品コード", GetType(String))
@@ -1081,19 +1081,19 @@ Public Class frmInputUriage
 
                         Using jDb As New JetDbAccess(dbPath)
                             If jDb.QueryAndRead(sql) Then
-                                baika = jDb.GetDecimal("標準単価")
-                                sou = jDb.GetDecimal("売価1")
-                                id = jDb.GetValue("名称2")
-                                name2 = jDb.GetValue("名称3")
+                                tanka = jDb.GetDecimal("標準単価")
+                                baika = jDb.GetDecimal("売価1")
+                                kata = jDb.GetValue("名称2")
+                                jan = jDb.GetValue("名称3")
                             Else
+                                tanka = Nothing
                                 baika = Nothing
-                                sou = Nothing
-                                id = String.Empty
-                                name2 = String.Empty
+                                kata = String.Empty
+                                jan = String.Empty
                             End If
                         End Using
 
-                        ChecDt2.Rows.Add(New Object() {code, name, baika, sou, id, name2, suryo})
+                        ChecDt2.Rows.Add(New Object() {code, name, tanka, baika, kata, jan, suryo})
 
                     End If
                 Next i
