@@ -102,18 +102,18 @@ Public Class FrmDaijinShiireMei
         Dim i As Integer        '行
         Dim ii As Integer
         Dim syoCd As String
-        Dim genka As Decimal
+        Dim baika As Decimal
         Dim hinban As String
         Dim Jan As String
-        Dim genkatanka As Decimal
+        Dim tanka As Decimal
         Dim meisaiDt As DataTable
         Dim rows As DataRow()
         Dim suryo As Integer            '数量
         Dim syoName As String           '商品名
         Dim prtdt As New DataTable      '印刷データ格納用
 
-        genkatanka = 0
-        genka = 0
+        tanka = 0
+        baika = 0
         hinban = String.Empty
         Jan = String.Empty
 
@@ -161,15 +161,15 @@ Public Class FrmDaijinShiireMei
                         'データ取得できなかった時
                         Using cnSyohin As New JetDbAccess(dbPath)
                             If cnSyohin.QueryAndRead(sSql) Then
-                                genkatanka = cnSyohin.GetDecimal("標準単価")
-                                genka = cnSyohin.GetDecimal("売価1")
+                                tanka = cnSyohin.GetDecimal("標準単価")
+                                baika = cnSyohin.GetDecimal("売価1")
                                 hinban = cnSyohin.GetValue("名称2")
                                 Jan = cnSyohin.GetValue("名称3")
                             Else
                                 ' Reset when the product is missing from the master, so the
                                 ' previous row's price, model number and JAN are not reused.
-                                genkatanka = 0
-                                genka = 0
+                                tanka = 0
+                                baika = 0
                                 hinban = String.Empty
                                 Jan = String.Empty
                             End If
@@ -177,8 +177,8 @@ Public Class FrmDaijinShiireMei
                         ' The argument order must match the column order added to prtdt above.
                         prtdt.Rows.Add(syoCd, _
                                        syoName, _
-                                       genkatanka, _
-                                       genka, _
+                                       tanka, _
+                                       baika, _
                                        hinban, _
                                        Jan, _
                                        suryo)
