@@ -1278,9 +1278,9 @@ Public Partial Class frmInputHatcyuu
     ''' <remarks></remarks>
     Private Sub BcPrint()
 
-        Dim mSyohin As Decimal = 0.0#
-        Dim mSyohin2 As Decimal = 0.0#
-        Dim MeiBikou As String = String.Empty
+        Dim Tanka As Decimal = 0.0#
+        Dim Baika As Decimal = 0.0#
+        Dim Kata As String = String.Empty
         Dim Jan As String = String.Empty
 
         '印刷用データテーブル
@@ -1326,21 +1326,21 @@ Public Partial Class frmInputHatcyuu
                         Using db As New JetDbAccess(dbPath)
                             If db.QueryAndRead(sql) Then
                                 '繰り返し処理定数取得
-                                mSyohin = db.GetDecimal("標準単価")
-                                mSyohin2 = db.GetDecimal("売価1")
-                                MeiBikou = db.GetValue("名称2")
+                                Tanka = db.GetDecimal("標準単価")
+                                Baika = db.GetDecimal("売価1")
+                                Kata = db.GetValue("名称2")
                                 Jan = db.GetValue("名称3")
                             Else
                                 ' Nothing assigned to a Decimal gives 0, so a product not found
                                 ' prints with zero prices.
-                                mSyohin = Nothing
-                                mSyohin2 = Nothing
-                                MeiBikou = String.Empty
+                                Tanka = Nothing
+                                Baika = Nothing
+                                Kata = String.Empty
                                 Jan = String.Empty
                             End If
                         End Using
                         ' 2013/06/02 標準単価追加
-                        PrtDt.Rows.Add(SyohinCode, SyohinName, mSyohin, mSyohin2, MeiBikou, Jan, siuryou)
+                        PrtDt.Rows.Add(SyohinCode, SyohinName, Tanka, Baika, Kata, Jan, siuryou)
                     End If
                 Next
 
