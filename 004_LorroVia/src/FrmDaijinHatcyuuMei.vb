@@ -104,7 +104,7 @@ Public Class FrmDaijinHatcyuuMei
         Dim HyojyunPrice As Decimal = 0
         Dim Price As Decimal = 0
         Dim Katn As String = String.Empty
-        Dim Honsu As String = String.Empty
+        Dim Jan As String = String.Empty
         Dim Suryo As Integer
 
         Dim Dt_prt As New DataTable
@@ -156,18 +156,18 @@ Public Class FrmDaijinHatcyuuMei
                                 HyojyunPrice = MstsyoDb.GetDecimal("標準単価")     '標準単価
                                 Price = MstsyoDb.GetDecimal("売価1")         '売価1取得
                                 Katn = MstsyoDb.GetValue("名称2")      '名称2取得 型番
-                                Honsu = MstsyoDb.GetValue("名称3")       '名称3取得 本数
+                                Jan = MstsyoDb.GetValue("名称3")       '名称3取得 JAN
                             Else
                                 ' Assigning Nothing to a Decimal gives 0, so an unknown product
                                 ' still gets a label with zero prices and empty texts.
                                 HyojyunPrice = Nothing
                                 Price = 0
                                 Katn = String.Empty
-                                Honsu = String.Empty
+                                Jan = String.Empty
                             End If
                         End Using
                         ' Values are positional and must follow the column order added above.
-                        Dt_prt.Rows.Add(Shncd, Shnnm, HyojyunPrice, Price, Katn, Honsu, Suryo)
+                        Dt_prt.Rows.Add(Shncd, Shnnm, HyojyunPrice, Price, Katn, Jan, Suryo)
                     End If
                 Next
 
