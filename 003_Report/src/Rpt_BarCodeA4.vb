@@ -13,7 +13,7 @@ Public Class Rpt_BarCodeA4
     End Sub
 
     '--- データ無し
-    Private Sub Rpt_Uriage_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_BarCodeA4_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         '--- 取消する
         Me.Cancel()
     End Sub

@@ -12,7 +12,7 @@ Public Class Rpt_Furikae
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Rpt_Shiire_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
+    Private Sub Rpt_Furikae_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
 
         ' Cancelling when there are no rows stops an empty report from printing.
         Me.Cancel()

@@ -8,7 +8,7 @@ Partial Public Class Rpt_Itaku
     ''' <summary>
     ''' Cancelling here stops an empty report from being produced.
     ''' </summary>
-    Private Sub Rpt_Shiire_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.NoData
+    Private Sub Rpt_Itaku_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.NoData
         Me.Cancel()
     End Sub
     Private Sub Rpt_Kakunin_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart

@@ -8,7 +8,7 @@ Public Class Rpt_ItakuMeiList
     Dim lastData As Int64 = 0
 
 
-    Private Sub Rpt_Uriage_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
+    Private Sub Rpt_ItakuMeiList_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
         Me.Cancel()
     End Sub
 

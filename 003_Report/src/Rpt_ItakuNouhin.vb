@@ -19,7 +19,7 @@ Public Class Rpt_ItakuNouhin
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Report_Uriage_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_ItakuNouhin_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         ' With no rows the report is cancelled rather than printing an empty note.
         Me.Cancel()
     End Sub

@@ -9,7 +9,7 @@ Public Class Rpt_ItakuNouhinList
 
     Dim fonts() As Font
 
-    Private Sub Rpt_Uriage_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_ItakuNouhinList_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         ' With no rows, the report is cancelled and nothing prints.
         Me.Cancel()
 

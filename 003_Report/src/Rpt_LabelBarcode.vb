@@ -190,18 +190,18 @@ Public Class Rpt_LabelBarcode
   Private WithEvents txtKoumouNm As DataDynamics.ActiveReports.TextBox
     Private WithEvents txtSize2 As DataDynamics.ActiveReports.TextBox
 
-    Private Sub Rpt_Barcode_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
+    Private Sub Rpt_LabelBarcode_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         ' txtSize1 has no data field, so it is filled here for each record; for example, 名称3 "140"
         ' and 名称4 "200" print "SIZE:140 × 200".
         txtSize1.Text = "SIZE:" & Convert.ToString(Fields("名称3").Value) & " × " & Convert.ToString(Fields("名称4").Value)
     End Sub
 
-    Private Sub Rpt_Barcode_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.NoData
+    Private Sub Rpt_LabelBarcode_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.NoData
         ' With no records the run is cancelled, so nothing is sent to the label printer.
         Cancel()
     End Sub
 
-    Private Sub Rpt_Barcode_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_LabelBarcode_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         '印刷するラベルリストの指定
         Me.Document.Name = "ラベルバーコード"
         Me.Document.Printer.PrinterName = Common.SettingsMain.Setting.LabelPrinterName

@@ -2,7 +2,7 @@ Public Class Rpt_LabelBarcode3
     Inherits DataDynamics.ActiveReports.ActiveReport
 
     ''データ取得時
-    Private Sub Rpt_Barcode_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) _
+    Private Sub Rpt_LabelBarcode3_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) _
                                       Handles Me.FetchData
         ' A first field of "-99999" marks a placeholder row, which prints as a blank label cell
         ' because every control is hidden for it.
@@ -51,14 +51,14 @@ Public Class Rpt_LabelBarcode3
     End Sub
 
     ''データなし時
-    Private Sub Rpt_Barcode_NoData(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub Rpt_LabelBarcode3_NoData(ByVal sender As Object, ByVal e As System.EventArgs) _
                                    Handles Me.NoData
         Me.Cancel()
 
     End Sub
 
     ''レポートスタート時処理
-    Private Sub Rpt_Barcode_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub Rpt_LabelBarcode3_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) _
                                         Handles Me.ReportStart
         ''名称1用のフォント候補
         Dim sizes As Single() = {7, 8, 10.5, 12, 14, 16, 20, 24, 28, 32, 36, 42, 48}
@@ -105,7 +105,7 @@ Public Class Rpt_LabelBarcode3
     End Sub
 
     ''レポート終了時処理
-    Private Sub Rpt_Barcode_ReportEnd(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub Rpt_LabelBarcode3_ReportEnd(ByVal sender As Object, ByVal e As System.EventArgs) _
                                       Handles Me.ReportEnd
         If originalFont IsNot Nothing Then
             Me.txtSyoName.Font = originalFont

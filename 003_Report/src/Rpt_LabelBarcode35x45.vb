@@ -1,7 +1,7 @@
 Public Class Rpt_LabelBarcode35x45
 
     ''データ取得時
-    Private Sub Rpt_Barcode_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) _
+    Private Sub Rpt_LabelBarcode35x45_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) _
                                       Handles Me.FetchData
 
         ' Two name lines joined by a line break; a null 名称2 leaves an empty second line.
@@ -11,7 +11,7 @@ Public Class Rpt_LabelBarcode35x45
     End Sub
 
     ''データなし時
-    Private Sub Rpt_Barcode_NoData(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub Rpt_LabelBarcode35x45_NoData(ByVal sender As Object, ByVal e As System.EventArgs) _
                                    Handles Me.NoData
         ' With no rows, cancel instead of printing an empty label.
         Me.Cancel()
@@ -19,7 +19,7 @@ Public Class Rpt_LabelBarcode35x45
     End Sub
 
     ''レポートスタート時処理
-    Private Sub Rpt_Barcode_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub Rpt_LabelBarcode35x45_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) _
                                         Handles Me.ReportStart
         Document.Name = "ラベルバーコード"
         ''プリンタ設定

@@ -133,7 +133,7 @@ Public Class Rpt_LabelBarcode3QR
     ''' </summary>
     Dim fonts() As Font
 
-    Private Sub Rpt_Barcode_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
+    Private Sub Rpt_LabelBarcode3QR_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         Dim visibleFlg As Boolean
         ' A code of "-99999" marks a blank row, so every control is hidden for this record and no
@@ -176,12 +176,12 @@ Public Class Rpt_LabelBarcode3QR
         End If
     End Sub
 
-    Private Sub Rpt_Barcode_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_LabelBarcode3QR_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         ' With no records the report is cancelled, so nothing is printed.
         Me.Cancel()
     End Sub
 
-    Private Sub Rpt_Barcode_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_LabelBarcode3QR_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
         '使用可能なフォント種類を用意する
         Dim fontSize() As Single = {7, 8, 10.5, 12, 14, 16, 20, 24, 28, 32, 36, 42, 48}

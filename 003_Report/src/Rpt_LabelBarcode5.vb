@@ -101,7 +101,7 @@ Public Class Rpt_LabelBarcode5
     ''' </summary>
     Dim fonts() As Font
 
-    Private Sub Rpt_Barcode_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
+    Private Sub Rpt_LabelBarcode5_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         ' A code of "-99999" marks a blank row, so both controls are hidden for this record.
         If CType(Fields.Item(0).Value, String) = "-99999" Then
@@ -125,11 +125,11 @@ Public Class Rpt_LabelBarcode5
 
     End Sub
 
-    Private Sub Rpt_Barcode_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_LabelBarcode5_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         Me.Cancel()
     End Sub
 
-    Private Sub Rpt_Barcode_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_LabelBarcode5_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
         '名称
         Me.Document.Name() = "ラベルプリント(A4)5列"

@@ -3,7 +3,7 @@ Public Class Rpt_Tana
     '印字Noカウント
     Dim iCnt As Integer
 
-    Private Sub Rpt_Shiire_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
+    Private Sub Rpt_Tana_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
         ' With no data rows, the report is cancelled.
         Me.Cancel()
     End Sub

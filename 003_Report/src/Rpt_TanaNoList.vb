@@ -5,7 +5,7 @@ Public Class Rpt_TanaNoList
     Dim fonts As Font()
     Dim iCnt As Integer
 
-    Private Sub Rpt_Uriage_NoData(ByVal sender As Object, ByVal e As EventArgs) Handles Me.NoData
+    Private Sub Rpt_TanaNoList_NoData(ByVal sender As Object, ByVal e As EventArgs) Handles Me.NoData
 
         ' An empty data source produces no pages.
         Me.Cancel()
