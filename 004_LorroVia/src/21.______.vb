@@ -50,7 +50,7 @@ Public Class frmSelectUriage
         mySQL = strSQL
     End Sub
 
-    Private Sub F_SelectSyohin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectUriage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         '一覧・商品マスタの準備
         InitList()
 
@@ -75,7 +75,7 @@ Public Class frmSelectUriage
     End Sub
 
     ' フォームが表示されたとき
-    Private Sub F_SelectItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectUriage_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         '表示直後のコントロールがフォーカスを持つようにする(2006/8/31)
         mtxtStartDate.SelectAll()
         ' Focus is set here because the box cannot take focus until the form is visible.
@@ -84,7 +84,7 @@ Public Class frmSelectUriage
 
 #Region "キー"
     ' カーソル・キーのサポート用
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSelectUriage_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' キーが押されたときの処理
 
         Dim bShiftButtonEnabled As Boolean

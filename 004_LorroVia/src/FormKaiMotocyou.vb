@@ -283,7 +283,7 @@ Public Class FormKaiMotocyou
 
     End Sub
 
-    Private Sub FormUriMotocyou_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FormKaiMotocyou_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
     End Sub
 

@@ -45,7 +45,7 @@ Public Class FormRireki2
     ''' Codes 2, 3 and 4 map to ring, call start and disconnect, and any other code is ignored.
     ''' RaiseEvent runs this handler synchronously on the caller's thread.
     ''' </summary>
-    Private Sub formLineStatus_RcvEv(ByVal sender As Object, ByVal e As ClsCidMsg) Handles Me.RcvEv
+    Private Sub FormRireki2_RcvEv(ByVal sender As Object, ByVal e As ClsCidMsg) Handles Me.RcvEv
         Select Case e.EvCode
             Case 2 : GetCid(e.Cid, e.index, CType(SettingsMain.Setting.sMyName, String))'着信
             Case 3 : Connect(e.Cid, e.index, CType(SettingsMain.Setting.sMyName, String))'通話開始
@@ -58,7 +58,7 @@ Public Class FormRireki2
         InitializeComponent()
     End Sub
 
-    Private Sub FormLineStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormRireki2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Top = SettingsMain.Setting.iLineTop
         Me.Left = SettingsMain.Setting.iLineLeft
 
@@ -89,7 +89,7 @@ Public Class FormRireki2
         LvlLabel(3) = Me.LblLine4
     End Sub
 
-    Private Sub FormLineStatus_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FormRireki2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
@@ -185,7 +185,7 @@ Public Class FormRireki2
     Dim moving As Boolean = False
 
 
-    Private Sub FormLineStatus_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
+    Private Sub FormRireki2_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
         ' The flag is set only while visible, so moves during closing are not saved as the window
         ' position.
         If Me.Visible = True Then           '窓閉じるの時の対策
@@ -427,7 +427,7 @@ Public Class FormRireki2
 
     End Sub
 
-    Private Sub FormLineStatus_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
+    Private Sub FormRireki2_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         ' The position is saved only after a move, not after a plain resize. Load reads it back
         ' from the same settings.
         If moving = True Then

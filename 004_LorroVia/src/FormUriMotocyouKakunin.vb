@@ -127,7 +127,7 @@ Public Class FormUriMotocyouKakunin
         instance = Nothing
     End Sub
 
-    Private Sub FormUriMotocyou_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormUriMotocyouKakunin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TxtYear.Text = gSMonth.Year.ToString
         TxtMonth.Text = gSMonth.Month.ToString
         TxtCode1.Text = gKokyakuCode
@@ -340,7 +340,7 @@ Public Class FormUriMotocyouKakunin
     ''' Totals are built here rather than in Load so the texts for year and month are already set
     ''' and the form is on screen.
     ''' </summary>
-    Private Sub FormUriMotocyou_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FormUriMotocyouKakunin_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         funcSyuukei()
     End Sub
 End Class

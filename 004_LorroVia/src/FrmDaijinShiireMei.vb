@@ -39,7 +39,7 @@ Public Class FrmDaijinShiireMei
 
     End Sub
 
-    Private Sub FrmDaijinHatcyuuMei_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FrmDaijinShiireMei_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         ' If Dt is not set before Load, the grid stays unbound.
         If Not gDt Is Nothing Then

@@ -441,7 +441,7 @@ Partial Public Class frmHandyData
     ''' <summary>
     ''' Closing asks for confirmation while FinishedFlg is False. Answering No cancels the close.
     ''' </summary>
-    Private Sub frmExcelImport_FormClosing(ByVal sender As System.Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmHandyData_FormClosing(ByVal sender As System.Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         If FinishedFlg = False Then
             If MessageBoxEx.Show(Me, "現在処理中の可能性があります。" & vbCrLf & "終了するとデータが破損する可能性がありますがよろしいですか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1) = DialogResult.No Then

@@ -157,7 +157,7 @@ Public Class frmInputJyucyuu
 
     End Sub
 
-    Private Sub frmInputUriage_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmInputJyucyuu_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' History is loaded when the form is first shown and again after each F9 registration.
         GetDenRireki()
     End Sub

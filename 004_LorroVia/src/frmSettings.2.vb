@@ -248,7 +248,7 @@ Partial Friend Class frmSettings
         End If
     End Sub
 
-    Private Sub F_Config_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         TreeViewMenu.ExpandAll()
         ' Settings are loaded before the change events are associated. Swapping the two would run
         ' those handlers for every loaded value.
