@@ -686,7 +686,7 @@ Partial Friend Class frmSettings
     ''' All folder buttons share one handler. FolderBrowserButton_Click picks the target text box by
     ''' comparing the sender.
     ''' </summary>
-    Private Sub btnReportExe_Click(sender As Object, e As EventArgs) Handles btnOutPut.Click, btnDb.Click, btnDbBk.Click, _
+    Private Sub FolderButton_Click(sender As Object, e As EventArgs) Handles btnOutPut.Click, btnDb.Click, btnDbBk.Click, _
                                         btnHtBackUp.Click, btnHtRecv.Click, _
                                         btnHtSend.Click, btnRegiDb.Click, _
                                         btnRegiTextData.Click, btnRegiTextMaster1.Click, _
