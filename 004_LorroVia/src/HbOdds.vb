@@ -123,7 +123,7 @@ Partial Public Class HbOdds
     Public Function Connect(Optional ByVal IsInteractive As Boolean = True) As Integer
         Dim strBuf As String
         Dim strDaijin As String
-        Dim blnRet As Integer
+        Dim ret As Integer
         Dim lngBuf As Integer
         Try
 
@@ -206,14 +206,14 @@ Partial Public Class HbOdds
 
             ' The result is 1 on success and 0 on cancel. Any exception clears HbObj before it
             ' is rethrown, so the instance cannot be reused after a failure.
-            blnRet = 1
+            ret = 1
 
         Catch ex As Exception
             HbObj = Nothing
             Throw
         End Try
 
-        Return blnRet
+        Return ret
     End Function
 
     ''' <summary>
