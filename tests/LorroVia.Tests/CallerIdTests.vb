@@ -141,7 +141,7 @@ Public Class CallerIdTests
         lineStatus.DoAnything(TORLETROMsg.EV_CID, index, tel)
     End Sub
 
-    ' Job 29: a frame from the caller-ID box rings the line and the next one picks it up.
+    ' A frame from the caller-ID box rings the line and the next one picks it up.
     <Fact>
     Public Sub SerialFramesRingAndPickUpTheLine()
         Dim main As frmMain = MainForm()
@@ -156,7 +156,7 @@ Public Class CallerIdTests
         Assert.Equal("000101", Ctl(Of TextBox)(Card(0), "TxtCode").Text)
     End Sub
 
-    ' Job 30: FormTest's ring, pick-up and hang-up buttons of line 1.
+    ' FormTest's ring, pick-up and hang-up buttons of line 1.
     <Fact>
     Public Sub FormTestRingsPicksUpAndHangsUp()
         Using test As New FormTest
@@ -171,7 +171,7 @@ Public Class CallerIdTests
         End Using
     End Sub
 
-    ' Job 31: a customer's number is found in MST_TOKUI, kept in T_変換 and the call logged.
+    ' A customer's number is found in MST_TOKUI, kept in T_変換 and the call logged.
     <Fact>
     Public Sub RingFromCustomerNumber_LinksTheNumberAndLogsTheCall()
         Ring(1, CustomerTel)
@@ -217,7 +217,7 @@ Public Class CallerIdTests
         Assert.Equal(0, Table("SELECT * FROM T_変換").Rows.Count)
     End Sub
 
-    ' Job 32: picking up pops the card with the caller and the call before this one.
+    ' Picking up pops the card with the caller and the call before this one.
     <Fact>
     Public Sub PickUp_PopsTheCardWithTheCallerAndThePreviousCall()
         Exec("INSERT INTO T_着信履歴(着信日,着信時刻,着信番号,名前,端末,大臣コード,区分,開始終了) VALUES(#2024/01/15#,#9:05#,'" & CustomerTel & "','山田商店','PC1','000101',0,0)")
@@ -261,7 +261,7 @@ Public Class CallerIdTests
         Assert.Equal("通話中|" & CustomerTel & "|山田商店", LineText(1))
     End Sub
 
-    ' Job 33: hanging up clears the line and, when set so, closes the card.
+    ' Hanging up clears the line and, when set so, closes the card.
     <Fact>
     Public Sub HangUp_ClearsTheLineAndClosesTheCardWhenSet()
         SettingsMain.Setting().iWinClose = True
@@ -289,7 +289,7 @@ Public Class CallerIdTests
         Assert.Null(Card(1))
     End Sub
 
-    ' Job 35: memos, colour and level (FormColor) are saved to the number's link on close.
+    ' Memos, colour and level (FormColor) are saved to the number's link on close.
     <Fact>
     Public Sub Card_SavesMemosColourAndLevel()
         Ring(0, CustomerTel)
@@ -366,7 +366,7 @@ Public Class CallerIdTests
         Assert.Equal("月末締め", Ctl(Of TextBox)(info, "TxtComment1").Text)
     End Sub
 
-    ' Job 36: an unknown caller's number linked to a customer from the card.
+    ' An unknown caller's number linked to a customer from the card.
     <Fact>
     Public Sub UnknownCaller_IsLinkedToACustomerFromTheCard()
         Ring(0, "0459998888")
@@ -390,7 +390,7 @@ Public Class CallerIdTests
         Assert.Equal({"0", "0459998888", "000101", CustomerTel}, {link("Kubun"), link("RecvTEL"), link("Code"), link("Tel1")}.Select(Function(v) Convert.ToString(v)))
     End Sub
 
-    ' Job 37: a link removed from the link editor.
+    ' A link removed from the link editor.
     <Fact>
     Public Sub LinkEditor_RemovesTheLink()
         Exec("INSERT INTO T_変換(DataCode,Kubun,RecvTEL,Code,Tel1) VALUES('001',1,'0459998888','000201','" & SupplierTel & "')")
@@ -407,7 +407,7 @@ Public Class CallerIdTests
         Assert.Equal(0, Table("SELECT * FROM T_変換").Rows.Count)
     End Sub
 
-    ' Job 38: double-clicking the address opens its map in the browser (here a stand-in xdg-open
+    ' Double-clicking the address opens its map in the browser (here a stand-in xdg-open
     ' that writes down what it is given).
     <Fact>
     Public Sub Address_OpensItsMap()
@@ -437,7 +437,7 @@ Public Class CallerIdTests
         End Try
     End Sub
 
-    ' Job 39: the buttons of the card, showing the customer of a number also linked to a supplier,
+    ' The buttons of the card, showing the customer of a number also linked to a supplier,
     ' open the sales and order entry and the ledger for that customer in the main window.
     <Fact>
     Public Sub CardButtons_OpenTheCustomersSlipEntryAndLedger()
@@ -459,7 +459,7 @@ Public Class CallerIdTests
         Assert.Same(MainForm(), OpenForm(Of FormUriMotocyou)().MdiParent)
     End Sub
 
-    ' Job 40: the history of one day, the day before, and a range.
+    ' The history of one day, the day before, and a range.
     <Fact>
     Public Sub History_ListsCallsByDayAndRange()
         Dim yesterday As Date = Today.AddDays(-1)
@@ -480,7 +480,7 @@ Public Class CallerIdTests
         Assert.Equal({CustomerTel, SupplierTel}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(2).Value.ToString()))
     End Sub
 
-    ' Job 41: the card of a history row, at the time of that call.
+    ' The card of a history row, at the time of that call.
     <Fact>
     Public Sub HistoryRow_OpensTheCallersCard()
         Ring(0, CustomerTel)
@@ -499,7 +499,7 @@ Public Class CallerIdTests
         Assert.Equal(grid(0, 0).FormattedValue & " " & grid(1, 0).FormattedValue, Ctl(Of TextBox)(info, "TxtDateTime").Text)
     End Sub
 
-    ' Job 42: the listed calls written to a Shift-JIS CSV file.
+    ' The listed calls written to a Shift-JIS CSV file.
     <Fact>
     Public Sub History_ExportsTheListToCsv()
         Ring(0, CustomerTel)

@@ -92,7 +92,7 @@ Public Class HandyPosTests
         Return data.ToDB() AndAlso data.AddTmpData()
     End Function
 
-    ' Job 67: each kind of terminal file becomes rows of its t_Ht* table.
+    ' Each kind of terminal file becomes rows of its t_Ht* table.
     <Fact>
     Public Sub TerminalFilesOfEachKindAreImported()
         Dim files As SettingsMain.HtRecv = SettingsMain.Setting().HtRecvFiles
@@ -164,7 +164,7 @@ Public Class HandyPosTests
         Assert.Equal(3.0, CDbl(Table(link, "SELECT 数量 FROM t_HtFuri WHERE 商品CD='000456'").Rows.Cast(Of DataRow).Single()(0)))
     End Sub
 
-    ' Job: CSVtoMDB converts the received sales and transfer files, sums them into t_HtUri and
+    ' CSVtoMDB converts the received sales and transfer files, sums them into t_HtUri and
     ' TBL_FURIKAE with the transfer's codes looked up in the masters, and removes the files.
     <Fact>
     Public Sub ReceivedFilesAreConvertedMergedAndRemoved()
@@ -189,7 +189,7 @@ Public Class HandyPosTests
         Assert.Equal(New Double() {7.0, 2.0}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
     End Sub
 
-    ' Job 64: the review screen lists the imported handy data.
+    ' The review screen lists the imported handy data.
     <Fact>
     Public Sub HandyDataScreenListsTheImportedRows()
         SetItemTitles()
@@ -203,7 +203,7 @@ Public Class HandyPosTests
         End Using
     End Sub
 
-    ' Job 70: the register's closing dates, only closed ones, newest first.
+    ' The register's closing dates, only closed ones, newest first.
     <Fact>
     Public Sub RegisterClosingDatesAreListed()
         Exec(SettingsMain.Setting().strConnectPos & "PcSys.dat",
@@ -234,7 +234,7 @@ Public Class HandyPosTests
         End Using
     End Sub
 
-    ' Job 71: the sales of one closing are copied into t_RegiUri / t_RegiUriMei; a second import of
+    ' The sales of one closing are copied into t_RegiUri / t_RegiUriMei; a second import of
     ' the same closing replaces them.
     <Fact>
     Public Sub SalesOfAClosingAreImported()
@@ -258,7 +258,7 @@ Public Class HandyPosTests
         Assert.Equal({"りんご", "みかん"}, lines.Rows.Cast(Of DataRow).Select(Function(row) CStr(row("商品名"))).ToArray())
     End Sub
 
-    ' Job 74: masters sent to the register land in its database and in its CSV folder.
+    ' Masters sent to the register land in its database and in its CSV folder.
     <Fact>
     Public Sub MastersAreSentToTheRegister()
         Dim csv As String = folder & "poscsv" & Path.DirectorySeparatorChar
@@ -342,7 +342,7 @@ Public Class HandyPosTests
         Exec(SettingsMain.Setting().strConnectLink, rows.Select(Function(r) "INSERT INTO " & table & "(" & columns & ") VALUES(" & r & ")").ToArray())
     End Sub
 
-    ' Job 64: F9 deletes the lines selected in the current tab's grid, on screen and in t_Ht*.
+    ' F9 deletes the lines selected in the current tab's grid, on screen and in t_Ht*.
     <Fact>
     Public Sub SelectedLineIsDeleted()
         SetItemTitles()
@@ -359,7 +359,7 @@ Public Class HandyPosTests
         Assert.Equal("000123", Table(SettingsMain.Setting().strConnectLink, "SELECT 商品CD FROM t_HtUri").Rows.Cast(Of DataRow).Single()(0))
     End Sub
 
-    ' Job 64: F8 shows the rows of the date, staff and customer given; F11 clears the filters.
+    ' F8 shows the rows of the date, staff and customer given; F11 clears the filters.
     <Fact>
     Public Sub FiltersNarrowTheList()
         SetItemTitles()
@@ -380,7 +380,7 @@ Public Class HandyPosTests
         End Using
     End Sub
 
-    ' Job 65: F10 opens the selected line of the current tab; OK writes the dialog's values back,
+    ' F10 opens the selected line of the current tab; OK writes the dialog's values back,
     ' the warehouses staying on their sides.
     <Fact>
     Public Sub LineIsEditedInTheDialog()
@@ -412,7 +412,7 @@ Public Class HandyPosTests
         End Using
     End Sub
 
-    ' Job 66: F5 on the consignment tab makes one consignment slip per date, staff and warehouses,
+    ' F5 on the consignment tab makes one consignment slip per date, staff and warehouses,
     ' then moves the handy data to its backup.
     <Fact>
     Public Sub ConsignmentSlipsAreMadeFromTheHandyData()
@@ -474,7 +474,7 @@ Public Class HandyPosTests
         End Using
     End Function
 
-    ' Job 69: F9 sends the handy sales as one host slip per date, customer, staff and warehouse and
+    ' F9 sends the handy sales as one host slip per date, customer, staff and warehouse and
     ' moves them to the backup.
     <Fact>
     Public Sub HandySalesAreSentToTheHost()
@@ -490,7 +490,7 @@ Public Class HandyPosTests
         Assert.Equal(3, CInt(Table(link, "SELECT COUNT(*) FROM t_HtUri_Bk").Rows(0)(0)))
     End Sub
 
-    ' Job 73: the posted sales slips of a date range and one condition are deleted in the host;
+    ' The posted sales slips of a date range and one condition are deleted in the host;
     ' when none is left to delete, the call fails and the others stay.
     <Fact>
     Public Sub PostedSalesSlipsAreDeletedByDateAndCondition()
@@ -509,7 +509,7 @@ Public Class HandyPosTests
         Assert.Equal(1, HostSales(#12/12/2026#, "2"))
     End Sub
 
-    ' Job 72: a delivery place the register reports is checked in the host and registered; a known
+    ' A delivery place the register reports is checked in the host and registered; a known
     ' one is updated rather than added again.
     <Fact>
     Public Sub UnknownDeliveryPlacesAreRegistered()

@@ -134,7 +134,7 @@ Public Class HbOddsTests
         End Using
     End Sub
 
-    ' Job 7 (with job 17): マスタメンテナンス's F5 fetches the host's price tables (単価表) into
+    ' マスタメンテナンス's F5 fetches the host's price tables (単価表) into
     ' MST_TANKAHYO and F9 sends them to the register's text folder.
     <Fact>
     Public Sub PriceTablesAreFetchedAndSentToTheRegister()

@@ -5,7 +5,7 @@ Imports HbHost
 Imports LorroVia
 
 ''' <summary>
-''' The slip screens' and ledgers' work with the host (jobs 45-53): the slip history, the date search
+''' The slip screens' and ledgers' work with the host: the slip history, the date search
 ''' and deletion of slips, a new product registered from the slip screen, the receivable detail and
 ''' the payables ledger, with the host's stand-in installed in a new folder and empty local databases.
 ''' </summary>
@@ -99,7 +99,7 @@ Public Class HostSlipTests
         Return buf
     End Function
 
-    ''' <summary>Job 45: the history steps from the customer's oldest slip to the newest.</summary>
+    ''' <summary>The history steps from the customer's oldest slip to the newest.</summary>
     <Fact>
     Public Sub SalesHistoryListsTheCustomersSlipsOldestFirst()
         Dim first As Integer = AddUriage(#12/1/2026#, "000901")
@@ -125,7 +125,7 @@ Public Class HostSlipTests
         Assert.Equal({numbers(2), numbers(3)}, buf.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("伝票番号"))).ToArray())
     End Sub
 
-    ''' <summary>Job 46: deleting removes the slip of that customer, date and number only.</summary>
+    ''' <summary>Deleting removes the slip of that customer, date and number only.</summary>
     <Fact>
     Public Sub DeletedSalesSlipIsGoneAndTheOthersStay()
         Dim gone As Integer = AddUriage(#12/14/2026#, "000901")
@@ -137,7 +137,7 @@ Public Class HostSlipTests
         Assert.True(_hb.GetHbUriageDen(kept, "000901", #12/14/2026#, New ConsignUriage()))
     End Sub
 
-    ''' <summary>Jobs 48 and 49: the date search finds the order slip, and once deleted it does not.</summary>
+    ''' <summary>The date search finds the order slip, and once deleted it does not.</summary>
     <Fact>
     Public Sub OrderSlipIsFoundByDateUntilDeleted()
         Dim slip As New JyucyuuSlip(#12/14/2026#, "000902")
@@ -223,7 +223,7 @@ Public Class HostSlipTests
     End Function
 
     ''' <summary>
-    ''' Job 50: the product screen proposes the next free code at the host's width and registers
+    ''' The product screen proposes the next free code at the host's width and registers
     ''' the product in the host (tax class as chosen) and in the local product master.
     ''' </summary>
     <Fact>
@@ -289,7 +289,7 @@ Public Class HostSlipTests
         Assert.Equal("レモン", HostProduct("2").strNm1)
     End Sub
 
-    ''' <summary>Job 52: the receivable detail lists each payment with the sum of its kinds.</summary>
+    ''' <summary>The receivable detail lists each payment with the sum of its kinds.</summary>
     <Fact>
     Public Sub ReceivableDetailListsThePaymentsOfTheMonth()
         Dim payment As HBNHDENLib.Nhden = _hb.HbObj.Nyuden
@@ -310,7 +310,7 @@ Public Class HostSlipTests
         Assert.Equal({"入", "5000", "12月分"}, {buf.Rows(0)(2), buf.Rows(0)(8), buf.Rows(0)(10)})
     End Sub
 
-    ''' <summary>Job 53: the payable of a supplier for the month, from its purchase slips.</summary>
+    ''' <summary>The payable of a supplier for the month, from its purchase slips.</summary>
     <Fact>
     Public Sub PayableIsWorkedOutFromThePurchaseSlips()
         Dim slip As HBDENLib.Denpyo = _hb.HbObj.Shiden

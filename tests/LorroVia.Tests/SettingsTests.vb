@@ -53,7 +53,7 @@ Public Class SettingsTests
         End Using
     End Function
 
-    ' Jobs 14 to 20: what the pages show is saved by OK and shown again the next time.
+    ' What the pages show is saved by OK and shown again the next time.
     <Fact>
     Public Sub PagesAreSavedAndShownAgain()
         RunSettings(New Dialogs().
@@ -99,7 +99,7 @@ Public Class SettingsTests
         Assert.Equal(New Object() {folder & "Recv\", 3D, True, False, 1, True, 2, True}, shown.ToArray())
     End Sub
 
-    ' Job 16: ゴミ箱に移動する chosen after 削除する was saved is saved in its turn.
+    ' ゴミ箱に移動する chosen after 削除する was saved is saved in its turn.
     <Fact>
     Public Sub RecycleBinChoiceIsSaved()
         SettingsMain.Setting().SendToRecycle = FileIO.RecycleOption.DeletePermanently
@@ -112,7 +112,7 @@ Public Class SettingsTests
         Assert.Equal(FileIO.RecycleOption.SendToRecycleBin, SettingsMain.Setting().SendToRecycle)
     End Sub
 
-    ' Job 19: a user and password given for the start are checked with the host first; a wrong
+    ' A user and password given for the start are checked with the host first; a wrong
     ' password is refused and nothing is saved, the right one is kept encrypted.
     <Fact>
     Public Sub HostLoginIsCheckedBeforeItIsSaved()
@@ -140,7 +140,7 @@ Public Class SettingsTests
         Assert.Equal(SettingsMain.LoginProcess.SpecifyUser, SettingsMain.Setting().HbLogin)
     End Sub
 
-    ' Job 21: the host's transfer process is ended.
+    ' The host's transfer process is ended.
     <Fact>
     Public Sub HbOddsProcessIsKilled()
         Dim exe As String = folder & "HBODDS"
@@ -155,7 +155,7 @@ Public Class SettingsTests
         End Using
     End Sub
 
-    ' Job 22: the links of LINK.dat are made again to the four databases.
+    ' The links of LINK.dat are made again to the four databases.
     <Fact>
     Public Sub LinkedTablesAreMadeAgain()
         Using db As New JetDbAccess(folder & "LINK.dat")
@@ -175,7 +175,7 @@ Public Class SettingsTests
         Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM MST_TANTO"))
     End Sub
 
-    ' Job 23: the data of the TBL, MST, TMP and t_ tables is deleted.
+    ' The data of the TBL, MST, TMP and t_ tables is deleted.
     <Fact>
     Public Sub DataIsDeleted()
         Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
@@ -190,7 +190,7 @@ Public Class SettingsTests
         Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM MST_TANTO"))
     End Sub
 
-    ' Job 24: a missing database is copied again from EmptyData; the others keep their data.
+    ' A missing database is copied again from EmptyData; the others keep their data.
     <Fact>
     Public Sub MissingDatabaseIsCopiedAgain()
         SettingsMain.Setting().AppPath = folder & "App" & Path.DirectorySeparatorChar
@@ -213,7 +213,7 @@ Public Class SettingsTests
         Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM MST_TANTO"))
     End Sub
 
-    ' Job 26: the rows of a named table are shown in a window of their own.
+    ' The rows of a named table are shown in a window of their own.
     <Fact>
     Public Sub NamedTableIsShown()
         Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
@@ -236,7 +236,7 @@ Public Class SettingsTests
         Assert.Equal({"佐藤"}, names.ToArray())
     End Sub
 
-    ' Job 28: the handy terminal is searched for from the maintenance page; the controls come back
+    ' The handy terminal is searched for from the maintenance page; the controls come back
     ' with the answer, found or not.
     <Theory>
     <InlineData(True, "ハンディ端末が見つかりました。")>

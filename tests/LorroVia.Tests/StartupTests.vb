@@ -116,7 +116,7 @@ Public Class StartupTests
             Click("確認", backup)
     End Sub
 
-    ' Job 1: the first start opens the settings screen; OK saves the settings and the start ends.
+    ' The first start opens the settings screen; OK saves the settings and the start ends.
     <Fact>
     Public Sub FirstRunSavesTheSettingsScreenAndEnds()
         RunMain(New Dialogs().
@@ -132,7 +132,7 @@ Public Class StartupTests
         Assert.False(Directory.Exists(root & "MyData"))
     End Sub
 
-    ' Jobs 3, 4 and 5: the databases are copied and linked, the host is connected as the last user
+    ' The databases are copied and linked, the host is connected as the last user
     ' and its version, settings and company are taken in; the start reaches the main window.
     <Fact>
     Public Sub StartCopiesTheDatabasesAndTakesInTheHost()
@@ -178,7 +178,7 @@ Public Class StartupTests
         Return CType(f.GetType().GetField("_" & name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), T)
     End Function
 
-    ' Job 2: Ctrl+Shift at the start asks to delete every settings file; Yes deletes the six.
+    ' Ctrl+Shift at the start asks to delete every settings file; Yes deletes the six.
     <Fact>
     Public Sub DeleteSettingsRemovesEverySettingsFile()
         FirstStart()
@@ -194,7 +194,7 @@ Public Class StartupTests
                      Exists(Of HbMstLastDate)() OrElse Exists(Of HbLastSelectData)() OrElse Exists(Of SettingsHbUser)())
     End Sub
 
-    ' Job 4: the login asked for at the start (InputUser) is given to the host.
+    ' The login asked for at the start (InputUser) is given to the host.
     <Fact>
     Public Sub StartLogsInWithTheUserTyped()
         SettingsMain.Setting().HbLogin = SettingsMain.LoginProcess.InputUser
@@ -228,7 +228,7 @@ Public Class StartupTests
         Assert.False(Exists(Of HbLastSelectData)())
     End Sub
 
-    ' Job 6: a later start makes the folders, keeps the newest backups and deletes the log of
+    ' A later start makes the folders, keeps the newest backups and deletes the log of
     ' three years ago and older.
     <Fact>
     Public Sub StartPrunesOldBackupsAndLogs()
@@ -256,7 +256,7 @@ Public Class StartupTests
         Assert.True(Directory.Exists(SettingsMain.Setting().HtBkFolder))
     End Sub
 
-    ' Job 7: the main window fetches the masters the host changed and reports it on the status bar.
+    ' The main window fetches the masters the host changed and reports it on the status bar.
     <Fact>
     Public Sub MainWindowFetchesChangedMasters()
         FirstStart()
@@ -281,7 +281,7 @@ Public Class StartupTests
         Assert.Equal("取込処理が終了しました。", status)
     End Sub
 
-    ' Jobs 8 and 9: the main window goes to the tray with the line windows open, and the tray's
+    ' The main window goes to the tray with the line windows open, and the tray's
     ' menu brings it back with the main menu inside it.
     <Fact>
     Public Sub MainWindowGoesToTheTrayAndComesBack()
@@ -320,7 +320,7 @@ Public Class StartupTests
         Assert.True(trayShown)
     End Sub
 
-    ' Job 10: leaving with Yes compacts the databases and zips them into the backup folder.
+    ' Leaving with Yes compacts the databases and zips them into the backup folder.
     <Fact>
     Public Sub ExitWithBackupZipsTheDatabases()
         FirstStart()
@@ -334,7 +334,7 @@ Public Class StartupTests
         End Using
     End Sub
 
-    ' Jobs 12 and 13: the version box shows the host's company; the operator change takes a code
+    ' The version box shows the host's company; the operator change takes a code
     ' of the host's staff and shows the name on the status bar.
     <Fact>
     Public Sub VersionBoxAndOperatorChange()
