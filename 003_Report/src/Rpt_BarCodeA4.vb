@@ -19,7 +19,7 @@ Public Class Rpt_BarCodeA4
     End Sub
 
     '--- レポート開始時の処理
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_BarCodeA4_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         '------------------------------------------------------------------
         '　印刷パラメータの設定
         '------------------------------------------------------------------

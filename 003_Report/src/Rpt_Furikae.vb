@@ -25,7 +25,7 @@ Public Class Rpt_Furikae
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Report_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_Furikae_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
 
         '動的にレポート名を設定
         Me.Document.Name = "HT振替一覧表"

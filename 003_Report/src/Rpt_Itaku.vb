@@ -11,7 +11,7 @@ Partial Public Class Rpt_Itaku
     Private Sub Rpt_Itaku_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.NoData
         Me.Cancel()
     End Sub
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_Itaku_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         Me.Document.Name = "HT委託一覧表"
         Me.Document.Printer.PrinterName = Common.SettingsMain.Setting.ReportPrinterName
         '用紙と向きを指定する

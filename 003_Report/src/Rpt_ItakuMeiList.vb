@@ -12,7 +12,7 @@ Public Class Rpt_ItakuMeiList
         Me.Cancel()
     End Sub
 
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_ItakuMeiList_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         Me.Document.Name = "委託伝票明細一覧表"
         Me.Document.Printer.PrinterName = Common.SettingsMain.Setting().ReportPrinterName
         Me.PageSettings.PaperKind = PaperKind.A4

@@ -27,7 +27,7 @@ Public Class Rpt_ItakuNouhin
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Report_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_ItakuNouhin_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
         Me.Document.Name = "委託納品書"
         Me.Document.Printer.PrinterName = SettingsMain.Setting.ReportPrinterName

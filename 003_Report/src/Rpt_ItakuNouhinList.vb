@@ -15,7 +15,7 @@ Public Class Rpt_ItakuNouhinList
 
     End Sub
 
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_ItakuNouhinList_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
         '帳票ファイル名設定
         Me.Document.Name = "委託伝票一覧表"

@@ -32,7 +32,7 @@ Public Class Rpt_Shiire
     ''' <summary>
     ''' Activeレポートの再描画関数
     ''' </summary>
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_Shiire_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ReportStart
         '**************************************************
         '再表示時は以下はコメントアウトする。２重初期化防止
         '**************************************************

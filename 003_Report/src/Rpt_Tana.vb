@@ -8,7 +8,7 @@ Public Class Rpt_Tana
         Me.Cancel()
     End Sub
 
-    Private Sub Report_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_Tana_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
 
         Me.Document.Name = "HT棚卸一覧表"
         Me.Document.Printer.PrinterName = Common.SettingsMain.Setting.ReportPrinterName

@@ -12,7 +12,7 @@ Public Class Rpt_TanaNoList
 
     End Sub
 
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_TanaNoList_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ReportStart
 
         'プリンタ指定
         Document.Name = "棚番号表"

@@ -18,7 +18,7 @@ Public Class Rpt_Uriage
     End Sub
 
 
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_Uriage_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         'ﾄﾞｷｭﾒﾝﾄ名を指定（ｴｸｽﾎﾟｰﾄしたときのﾌｧｲﾙ名) 
         Me.Document.Name = "HT売上一覧表"
 
