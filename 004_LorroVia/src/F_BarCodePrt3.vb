@@ -36,7 +36,7 @@ Public Class F_BarCodePrt3
     ''' <summary>
     ''' KeyPreview is set, so Escape closes the form even when a button has focus.
     ''' </summary>
-    Private Sub F_BarCodePrt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub F_BarCodePrt3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.Escape Then
 
@@ -46,7 +46,7 @@ Public Class F_BarCodePrt3
 
     End Sub
 
-    Private Sub F_BarCodePrt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub F_BarCodePrt3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'バーコードのテーブル(TMP_BARCODE)に残っている削除用データを削除する
         Common.CommonUtil.ExecuteSQL("DELETE FROM TMP_BARCODE WHERE コード='-99999' AND 名称1 is Null;", Common.SettingsMain.Setting().strConnectLink)

@@ -34,13 +34,13 @@ Public Class F_BarCodePrt5
     ''' The form has KeyPreview set to True, so Escape closes the dialog even while a button or
     ''' label has focus.
     ''' </summary>
-    Private Sub F_BarCodePrt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub F_BarCodePrt5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub F_BarCodePrt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F_BarCodePrt5_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This runs every time the dialog opens and removes only rows where コード is '-99999' and
         ' 名称1 is null.
         Common.CommonUtil.ExecuteSQL("DELETE FROM TMP_BARCODE WHERE コード='-99999' AND 名称1 is Null;", Common.SettingsMain.Setting().strConnectLink)

@@ -83,7 +83,7 @@ Public Class F_InputText
         End If
     End Sub
 
-    Private Sub F_SearchList_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub F_InputText_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Unlike the button, Enter in continuous mode passes the text on even when empty and never
         ' closes the form; Escape always closes.
         If e.KeyChar = ChrW(Keys.Enter) Then
@@ -101,7 +101,7 @@ Public Class F_InputText
         End If
     End Sub
 
-    Private Sub F_StrText_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub F_InputText_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Centres on the owner, which must be set: owner X 100, owner width 500 and form width 380
         ' give X = 100 + 60 = 160.
         Me.Location = New Point(Me.Owner.Location.X + (Me.Owner.Width - Me.Width) \ 2, Me.Owner.Location.Y + (Me.Owner.Height - Me.Height) \ 2)

@@ -46,7 +46,7 @@ Public Class frmManager
     End Sub
 
 #Region "KeyDownイベント"
-    Private Sub F_ManagerChanged_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmManager_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Try
             Select Case e.KeyCode
                 Case Keys.Enter
@@ -85,7 +85,7 @@ Public Class frmManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub F_ManagerChanged_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmManager_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The reused instance is cleared first, so each opening starts from the saved code rather
         ' than the last text typed.
         Me.Initialize()
@@ -93,7 +93,7 @@ Public Class frmManager
         lblTantoNm.Text = GetTanto(SettingsMain.Setting.InputManagerCode.ToString)
     End Sub
 
-    Private Sub F_ManagerChanged_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmManager_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         '担当者
         txtTantoCode.SelectAll()
         txtTantoCode.Focus()

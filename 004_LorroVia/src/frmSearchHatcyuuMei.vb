@@ -297,7 +297,7 @@ Public Class frmSearchHatcyuuMei
         End Try
 
     End Function
-    Private Sub F_SearchAppItem_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Private Sub frmSearchHatcyuuMei_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         'フォームが最初にアクティブになる直前（=最初に表示される時）に発生する
         '※ ダイアログを閉じたり(.Hide)、別のフォームを開いたりしても発生しないので注意。再度アクティブになる時にはGotFocusイベントが発生する
 
@@ -330,7 +330,7 @@ Public Class frmSearchHatcyuuMei
         Next
         txtSlipNo1.Select()
     End Sub
-    Private Sub F_SearchAppSlip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSearchHatcyuuMei_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so the form sees Enter before the focused control does. Enter moves
         ' forward, Shift+Enter moves back, and Escape closes without touching the properties.
         If e.KeyCode = Keys.Enter Then

@@ -170,7 +170,7 @@ Public Class frmSearchItakuMei
     End Function
 
 
-    Private Sub F_SearchAppItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSearchItakuMei_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         'SQLを初期化しておく
         If String.IsNullOrEmpty(Me.OrgSQL) Then
             Me.OrgSQL = mySQL
@@ -202,7 +202,7 @@ Public Class frmSearchItakuMei
         txtSlipNo1.Select()
     End Sub
 
-    Private Sub F_SearchAppSlip_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSearchItakuMei_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If _
             e.KeyCode = Keys.Enter AndAlso ( _
             TypeOf Me.ActiveControl Is TextBoxEx OrElse _

@@ -365,7 +365,7 @@ Public Class frmSearchJyucyuuMei
         End Try
     End Function
 
-    Private Sub F_SearchAppItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSearchJyucyuuMei_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         'mySQL
         If String.IsNullOrEmpty(Me.OrgSQL) Then
             Me.OrgSQL = Me.mySQL
@@ -395,7 +395,7 @@ Public Class frmSearchJyucyuuMei
     End Sub
 
 #Region "キー操作"
-    Private Sub F_SearchAppSlip_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSearchJyucyuuMei_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.Return
                 ' TextBox,CheckBox,ComboBox,RadioButtonの場合エンターキーでフォーカス移動

@@ -206,7 +206,7 @@ Public Class frmSearchShiireMei
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub F_SearchAppItem_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSearchShiireMei_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         ' Set only on the first Shown, so showing the dialog again keeps the first mySQL.
         If String.IsNullOrEmpty(OrgSQL) Then
@@ -243,7 +243,7 @@ Public Class frmSearchShiireMei
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub F_SearchAppSlip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSearchShiireMei_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Dim moveForward As Boolean
 

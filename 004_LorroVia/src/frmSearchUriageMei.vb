@@ -150,7 +150,7 @@ Public Class frmSearchUriageMei
         End Try
     End Function
 
-    Private Sub F_SearchAppItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmSearchUriageMei_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' OrgSQL is captured only on the first show and kept across later openings.
         If String.IsNullOrEmpty(OrgSQL) Then OrgSQL = mySQL
         ''Maskedtextboxの最初のキー入力は常に"0"が先頭にある様に
@@ -173,7 +173,7 @@ Public Class frmSearchUriageMei
         Me.txtSlipNo1.Select()
     End Sub
 
-    Private Sub F_SearchAppSlip_KeyDown(sender As System.Object, _
+    Private Sub frmSearchUriageMei_KeyDown(sender As System.Object, _
             e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         '変数宣言=====================================================================
         'Capture a press of the Enter or Esc key and process.

@@ -97,7 +97,7 @@ Public Class frmSelect
     '----------------------
     'フォームShown
     '----------------------
-    Private Sub F_SelectItem_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmSelect_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         'リストビューにフォーカスを設定
         If Me.listItem.Items.Count > 0 Then

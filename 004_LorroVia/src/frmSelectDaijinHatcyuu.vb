@@ -69,7 +69,7 @@ Public Class frmSelectDaijinHatcyuu
 
     'InitializeComponent() 呼び出しの後で初期化処理を追加します。
   End Sub
-  Private Sub F_SelectSyohin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmSelectDaijinHatcyuu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     '一覧初期化
     InitList()
@@ -84,7 +84,7 @@ Public Class frmSelectDaijinHatcyuu
     Next
 
   End Sub
-  Private Sub F_SelectItem_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+  Private Sub frmSelectDaijinHatcyuu_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
 
     mtxtStartDate.SelectAll()
     ' Focus goes to the start date once the form is visible, with its text selected for
@@ -92,7 +92,7 @@ Public Class frmSelectDaijinHatcyuu
     mtxtStartDate.Select()
 
   End Sub
-  Private Sub F_SelectSyohin_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+  Private Sub frmSelectDaijinHatcyuu_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
     Select Case e.KeyCode
       ' KeyPreview is set on the form, so this handler sees keys before the focused control does.
       Case Keys.Enter         'エンターキー

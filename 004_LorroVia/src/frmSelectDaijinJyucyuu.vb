@@ -94,7 +94,7 @@ Public Class frmSelectDaijinJyucyuu
         _SelectDate = Now
     End Sub
 
-    Private Sub F_SelectSyohin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmSelectDaijinJyucyuu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         InitList()
 
         '功能键
@@ -115,14 +115,14 @@ Public Class frmSelectDaijinJyucyuu
         End If
     End Sub
 
-    Private Sub F_SelectItem_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub frmSelectDaijinJyucyuu_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         mtxtStartDate.SelectAll()
         mtxtStartDate.Select()
         ' The first listing runs on Shown, using the same-day range that InitList set during Load.
         ListDenpyo()
     End Sub
 
-    Private Sub F_SelectSyohin_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmSelectDaijinJyucyuu_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Dim isSendKeys As Boolean
         Select Case e.KeyCode
             Case Keys.Enter

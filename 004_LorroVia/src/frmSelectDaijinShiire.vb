@@ -58,7 +58,7 @@ Public Class frmSelectDaijinShiire
     End Sub
 
 
-    Private Sub F_SelectSyohin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectDaijinShiire_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim i As Integer
         ' リストの初期化
         InitList()
@@ -74,13 +74,13 @@ Public Class frmSelectDaijinShiire
 
     End Sub
 
-    Private Sub F_SelectItem_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectDaijinShiire_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Selecting the text and then the control leaves the start date ready for overtyping.
         mtxtStartDate.SelectAll()
         mtxtStartDate.Select()
     End Sub
 
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSelectDaijinShiire_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
 
             ' KeyPreview lets the form see Enter first. In the list, Enter is left alone instead

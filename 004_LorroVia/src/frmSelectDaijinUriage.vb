@@ -95,7 +95,7 @@ Public Class frmSelectDaijinUriage
 
 
     End Sub
-    Private Sub F_SelectSyohin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectDaijinUriage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Call Me.InitList()
 
@@ -115,12 +115,12 @@ Public Class frmSelectDaijinUriage
     ''' <summary>
     ''' The first search runs here with the range InitList set in Load, which is today to today.
     ''' </summary>
-    Private Sub F_SelectItem_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectDaijinUriage_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.mtxtStartDate.SelectAll()
         Me.mtxtStartDate.Select()
         Call Me.ListDenpyo()
     End Sub
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmSelectDaijinUriage_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         Select Case e.KeyCode
             Case Keys.Enter

@@ -37,7 +37,7 @@ Public Class frmSelectHatcyuu
     End Sub
 
 
-    Private Sub F_SelectSyohin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmSelectHatcyuu_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         '一覧の初期化
         Call InitList()
@@ -53,13 +53,13 @@ Public Class frmSelectHatcyuu
 
     End Sub
 
-    Private Sub F_SelectItem_Shown(sender As System.Object, e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmSelectHatcyuu_Shown(sender As System.Object, e As System.EventArgs) Handles MyBase.Shown
         ' The start date is selected on entry so typing replaces the whole value.
         mtxtStartDate.SelectAll()
         mtxtStartDate.Select()
     End Sub
 
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmSelectHatcyuu_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
 
         Select Case e.KeyCode
             Case Keys.Enter

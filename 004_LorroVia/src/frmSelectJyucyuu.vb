@@ -51,7 +51,7 @@ Public Class frmSelectJyucyuu
 
 #Region "フォームイベント"
 
-    Private Sub F_SelectSyohin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectJyucyuu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '画面項目の初期化
         InitList()
         Me.FuncButtons = New Button() {ButtonF1, ButtonF2, ButtonF3, ButtonF4, ButtonF5, ButtonF6, ButtonF7, ButtonF8, ButtonF9, ButtonF10, ButtonF11, ButtonF12}
@@ -60,7 +60,7 @@ Public Class frmSelectJyucyuu
         Next
     End Sub
 
-    Private Sub F_SelectItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmSelectJyucyuu_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         mtxtStartDate.SelectAll()
         mtxtStartDate.Select()
     End Sub
@@ -68,7 +68,7 @@ Public Class frmSelectJyucyuu
     ''' <summary>
     ''' KeyPreview is on, so these keys reach the form before the focused control.
     ''' </summary>
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmSelectJyucyuu_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
 
             Case Keys.Enter

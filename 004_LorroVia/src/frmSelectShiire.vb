@@ -43,7 +43,7 @@ Public Class frmSelectShiire
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub F_SelectSyohin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectShiire_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This sets the current month's range and resets the SQL, but it runs no query. The list
         ' stays empty until the end date is validated.
         InitList()
@@ -56,7 +56,7 @@ Public Class frmSelectShiire
         Next i
     End Sub
 
-    Private Sub F_SelectItem_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Private Sub frmSelectShiire_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         mtxtStartDate.SelectAll()
         mtxtStartDate.Select()
     End Sub
@@ -67,7 +67,7 @@ Public Class frmSelectShiire
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmSelectShiire_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 ' KeyPreview lets the form see Enter first. On the list, Enter picks the row;

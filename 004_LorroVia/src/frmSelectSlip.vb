@@ -44,7 +44,7 @@ Public Class frmSelectSlip
 
     Private FuncButtons() As Button
 
-    Private Sub F_SelectSyohin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectSlip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
 
         '画面表示時に初期化しても問題ないものはここに移す．
@@ -63,7 +63,7 @@ Public Class frmSelectSlip
 
     End Sub
 
-    Private Sub F_SelectItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectSlip_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         '開始日入力BOXに全選択状態で遷移する
         mtxtStartDate.SelectAll()
         ' Shown comes after Load, so this focus is not overridden by the select in InitList.
@@ -77,7 +77,7 @@ Public Class frmSelectSlip
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub F_SelectSyohin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSelectSlip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'ファンクションキーの操作を有効にする
         Select Case e.KeyCode
             Case Keys.Enter

@@ -30,13 +30,13 @@ Public Class frmSelectVersion
         End Get
     End Property
 
-    Private Sub SelectVer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSelectVersion_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If _IsOk = False Then
             _IsOk = False
         End If
     End Sub
 
-    Private Sub DaijinVer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectVersion_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Items are copied once when the form loads, so VersionList must be set before showing the
         ' dialog.
         Me.listDaijinVer.Items.AddRange(Me._VersionList.ToArray())

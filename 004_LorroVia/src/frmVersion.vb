@@ -40,7 +40,7 @@ Public Class frmVersion
     ''' <summary>
     ''' Labels are filled once, on Load.
     ''' </summary>
-    Private Sub F_Version_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVersion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lblVersion.Text = CommonValue.ApplicationVersion
         Me.lblAppName.Text = SettingsMain.Setting.AppName
         Me.lblUserName.Text = HbInfo.UserName
