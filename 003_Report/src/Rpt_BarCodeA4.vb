@@ -13,13 +13,13 @@ Public Class Rpt_BarCodeA4
     End Sub
 
     '--- データ無し
-    Private Sub Rpt_Uriage_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_BarCodeA4_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         '--- 取消する
         Me.Cancel()
     End Sub
 
     '--- レポート開始時の処理
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_BarCodeA4_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
         '------------------------------------------------------------------
         '　印刷パラメータの設定
         '------------------------------------------------------------------

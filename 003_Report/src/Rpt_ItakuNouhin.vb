@@ -19,7 +19,7 @@ Public Class Rpt_ItakuNouhin
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Report_Uriage_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_ItakuNouhin_NoData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         ' With no rows the report is cancelled rather than printing an empty note.
         Me.Cancel()
     End Sub
@@ -27,7 +27,7 @@ Public Class Rpt_ItakuNouhin
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Report_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_ItakuNouhin_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
         Me.Document.Name = "委託納品書"
         Me.Document.Printer.PrinterName = SettingsMain.Setting.ReportPrinterName

@@ -9,13 +9,13 @@ Public Class Rpt_ItakuNouhinList
 
     Dim fonts() As Font
 
-    Private Sub Rpt_Uriage_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
+    Private Sub Rpt_ItakuNouhinList_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.NoData
         ' With no rows, the report is cancelled and nothing prints.
         Me.Cancel()
 
     End Sub
 
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
+    Private Sub Rpt_ItakuNouhinList_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
         '帳票ファイル名設定
         Me.Document.Name = "委託伝票一覧表"

@@ -3,12 +3,12 @@ Public Class Rpt_Tana
     '印字Noカウント
     Dim iCnt As Integer
 
-    Private Sub Rpt_Shiire_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
+    Private Sub Rpt_Tana_NoData(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.NoData
         ' With no data rows, the report is cancelled.
         Me.Cancel()
     End Sub
 
-    Private Sub Report_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_Tana_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
 
         Me.Document.Name = "HT棚卸一覧表"
         Me.Document.Printer.PrinterName = Common.SettingsMain.Setting.ReportPrinterName

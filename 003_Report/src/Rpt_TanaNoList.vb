@@ -5,14 +5,14 @@ Public Class Rpt_TanaNoList
     Dim fonts As Font()
     Dim iCnt As Integer
 
-    Private Sub Rpt_Uriage_NoData(ByVal sender As Object, ByVal e As EventArgs) Handles Me.NoData
+    Private Sub Rpt_TanaNoList_NoData(ByVal sender As Object, ByVal e As EventArgs) Handles Me.NoData
 
         ' An empty data source produces no pages.
         Me.Cancel()
 
     End Sub
 
-    Private Sub Rpt_Kakunin_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ReportStart
+    Private Sub Rpt_TanaNoList_ReportStart(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ReportStart
 
         'プリンタ指定
         Document.Name = "棚番号表"
