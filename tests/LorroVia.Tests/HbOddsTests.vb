@@ -107,10 +107,12 @@ Public Class HbOddsTests
         SettingsMain.Setting().GetSyoMstCheck = True
         SettingsMain.Setting().GetSyoLimitType1 = 1
         SettingsMain.Setting().GetSyoCodeValue = "123,124"
+        ' The start sets the host's product code digits; the listed codes are zero-filled to them.
+        HbInfo.HbSyohinDigit = 6
         Try
             Using odds As HbOdds = Connected()
                 Dim sho As HBSHOLib.Shohin = odds.HbObj.Sho
-                For Each code As String In {"123", "124", "125"}
+                For Each code As String In {"000123", "000124", "000125"}
                     sho.ClearBuffer()
                     sho.strCode = code
                     sho.AddNew()
