@@ -46,7 +46,7 @@ Public Class Rpt_ItakuMeiList
 
 
         '前回のデータと違っていたら初期化
-        If Convert.ToInt64(lastData) <> q Then
+        If lastData <> q Then
             ' When the contractor code changes, both counters restart, so the "=Counter/49" page
             ' grouping and page numbers begin again for each contractor.
             pageNo = 1

@@ -244,7 +244,7 @@ Partial Public Class HbOdds
                                         CStr(iDigitTanka) & "," & _
                                         CStr(iDigitSuuryo) & "," & _
                                         CStr(iKingaku) & ",'" & _
-                                        CStr(sTekiyo) & "'," & _
+                                        sTekiyo & "'," & _
                                         CStr(iUriCalc) & ");"
                     Else
                         ' Update
@@ -283,7 +283,7 @@ Partial Public Class HbOdds
                                         "単価小数桁=" & CStr(iDigitTanka) & ", " & _
                                         "数量小数桁=" & CStr(iDigitSuuryo) & ", " & _
                                         "金額端数処理=" & CStr(iKingaku) & ", " & _
-                                        "摘要='" & CStr(sTekiyo) & "', " & _
+                                        "摘要='" & sTekiyo & "', " & _
                                         "売上計算式ID=" & CStr(iUriCalc) & _
                                         " WHERE コード ='" & sCodeFixed & "';"
                     End If
@@ -820,7 +820,7 @@ Partial Public Class HbOdds
                     zip = zip.Replace("'", "''")
                     tel = tel.Replace("'", "''")
                     fax = fax.Replace("'", "''")
-                    sqlCommand = "SELECT COUNT(*) FROM MST_NOUNYU WHERE コード ='" & CStr(sCode) & "'"
+                    sqlCommand = "SELECT COUNT(*) FROM MST_NOUNYU WHERE コード ='" & sCode & "'"
                     If Convert.ToInt32(Nz(DB.ExecuteScalar(sqlCommand), Nothing)) = 0 Then
                         ' Insert
                         sSQL = "INSERT INTO MST_NOUNYU"

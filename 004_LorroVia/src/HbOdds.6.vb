@@ -50,13 +50,13 @@ Partial Public Class HbOdds
                 Case CommonValue.DigitMethod.LeftZero
                     ' Left-pads with zeros to Digit.Syohin characters, e.g. "123" with 6 gives
                     ' "000123". Longer codes are left unchanged.
-                    Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Syohin, "0")
+                    Return strSCode.PadLeft(SettingsMain.Setting().Digit.Syohin, "0")
                 Case CommonValue.DigitMethod.LeftDelete
                     ' Drops the first Digit.Syohin characters, e.g. "000123" with 3 gives "123". A
                     ' code shorter than that count gives an empty string.
-                    Return Convert.ToString(strSCode).Remove(0, Math.Min(Convert.ToString(strSCode).Length, SettingsMain.Setting().Digit.Syohin))
+                    Return strSCode.Remove(0, Math.Min(strSCode.Length, SettingsMain.Setting().Digit.Syohin))
                 Case Else
-                    Return Convert.ToString(strSCode)
+                    Return strSCode
             End Select
         Else
             Return strSCode
@@ -98,11 +98,11 @@ Partial Public Class HbOdds
         If SettingsMain.Setting().ReplaceTokuiCode OrElse HbInfo.TokuiCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Tokui
                 Case CommonValue.DigitMethod.LeftZero
-                    Return Convert.ToString(strTCode).PadLeft(SettingsMain.Setting().Digit.Tokui, "0")
+                    Return strTCode.PadLeft(SettingsMain.Setting().Digit.Tokui, "0")
                 Case CommonValue.DigitMethod.LeftDelete
-                    Return Convert.ToString(strTCode).Remove(0, Math.Min(Convert.ToString(strTCode).Length, SettingsMain.Setting().Digit.Tokui))
+                    Return strTCode.Remove(0, Math.Min(strTCode.Length, SettingsMain.Setting().Digit.Tokui))
                 Case Else
-                    Return Convert.ToString(strTCode)
+                    Return strTCode
             End Select
         Else
             Return strTCode
@@ -144,11 +144,11 @@ Partial Public Class HbOdds
         If SettingsMain.Setting().ReplaceShiireCode OrElse HbInfo.ShiireCodeType = HbInfo.CodeType._4桁 Then
             Select Case SettingsMain.Setting().DigitMethod.Shiire
                 Case CommonValue.DigitMethod.LeftZero
-                    Return Convert.ToString(strSCode).PadLeft(SettingsMain.Setting().Digit.Shiire, "0")
+                    Return strSCode.PadLeft(SettingsMain.Setting().Digit.Shiire, "0")
                 Case CommonValue.DigitMethod.LeftDelete
-                    Return Convert.ToString(strSCode).Remove(0, Math.Min(Convert.ToString(strSCode).Length, SettingsMain.Setting().Digit.Shiire))
+                    Return strSCode.Remove(0, Math.Min(strSCode.Length, SettingsMain.Setting().Digit.Shiire))
                 Case Else
-                    Return Convert.ToString(strSCode)
+                    Return strSCode
             End Select
         Else
             Return strSCode

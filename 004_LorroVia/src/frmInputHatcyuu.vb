@@ -199,7 +199,7 @@ Public Partial Class frmInputHatcyuu
                 f.ShowDialog(Me)
 
                 ' A cancelled dialog gives Nothing, which becomes 0, so nothing is loaded.
-                Dim no As Integer = Convert.ToInt32(Nz(f.SelectItem, CType(0, Integer)))
+                Dim no As Integer = Convert.ToInt32(Nz(f.SelectItem, 0))
                 If no > 0 Then
                     GridSourceClear()
 
@@ -693,7 +693,7 @@ Public Partial Class frmInputHatcyuu
         End If
         ' The slip number on screen must map to a registration number, and deletion works by that
         ' number. A value of 0 or less means no stored slip was found.
-        Dim slipno As Integer = Convert.ToInt32(Nz(txtDenNum.Text, CInt(0)))
+        Dim slipno As Integer = Convert.ToInt32(Nz(txtDenNum.Text, 0))
         Dim appno As Integer = CommonUtil.GetAppNoFromSlipNo(slipno, CommonUtil.DenType.HATCYUU)
 
         If slipno >= 0 Then
@@ -917,7 +917,7 @@ Public Partial Class frmInputHatcyuu
         Dim msg02 As String = ""
         msg02 = "必須項目です。" & vbCrLf & "値を入力して下さい。"
         ' errCnt ends up as the last control that failed, and that control gets the focus.
-        If Not CommonUtil.CheckRequiredText(CType(mtxtDenDate, Control), msg02, Me.ErrProvider, Nothing) Then
+        If Not CommonUtil.CheckRequiredText(mtxtDenDate, msg02, Me.ErrProvider, Nothing) Then
             Result = False
             errCnt = mtxtDenDate
         End If
@@ -926,14 +926,14 @@ Public Partial Class frmInputHatcyuu
         Dim ld As New DateTime
         Dim msg03 As String = ""
         msg03 = "日付として認識できません" & vbCrLf & "正しく入力されているか確認して下さい。"
-        If Not CommonUtil.CheckDate(mtxtDenDate.Text, ld, CType(mtxtDenDate, Control), msg03, Me.ErrProvider, False) Then
+        If Not CommonUtil.CheckDate(mtxtDenDate.Text, ld, mtxtDenDate, msg03, Me.ErrProvider, False) Then
             Result = False
             errCnt = mtxtDenDate
         End If
 
         ' The delivery date must also be a valid date. Its Validating handler fills it with
         ' today's date when it is left empty.
-        If Not CommonUtil.CheckDate(MtxtNouki.Text, ld, CType(MtxtNouki, Control), msg03, Me.ErrProvider, False) Then
+        If Not CommonUtil.CheckDate(MtxtNouki.Text, ld, MtxtNouki, msg03, Me.ErrProvider, False) Then
             Result = False
             errCnt = MtxtNouki
         End If
@@ -1191,7 +1191,7 @@ Public Partial Class frmInputHatcyuu
             Dim cTanka As Decimal = Convert.ToDecimal( _
                 Nz(gridMeisai(gridMeisai.Columns("clmTanka").Index, e.RowIndex).Value, 0))
             Dim cSuryo As Integer = Convert.ToInt32( _
-                Nz(gridMeisai(gridMeisai.Columns("clmSuryo").Index, e.RowIndex).Value, CInt(0)))
+                Nz(gridMeisai(gridMeisai.Columns("clmSuryo").Index, e.RowIndex).Value, 0))
 
             ' グリッドに記録
             gridMeisai(gridMeisai.Columns("clmKingaku").Index, e.RowIndex).Value = cTanka * cSuryo
@@ -1503,7 +1503,7 @@ Public Partial Class frmInputHatcyuu
         Dim kCode As Integer
         Dim ret As Integer
 
-        kCode = Convert.ToInt32(Nz(txtDenNum.Text, CInt(0)))
+        kCode = Convert.ToInt32(Nz(txtDenNum.Text, 0))
         ret = SearchCode(kCode, 0)
 
         If ret > 0 Then
@@ -1528,7 +1528,7 @@ Public Partial Class frmInputHatcyuu
         Dim kCode As Integer
         Dim ret As Integer
 
-        kCode = Convert.ToInt32(Nz(txtDenNum.Text, CInt(0)))
+        kCode = Convert.ToInt32(Nz(txtDenNum.Text, 0))
         ret = SearchCode(kCode, 1)
 
         If ret > 0 Then
@@ -1827,7 +1827,7 @@ Public Partial Class frmInputHatcyuu
             End If
         End If
 
-        If Not ReadApp(Convert.ToInt32(Nz(realCode, CType(0, Integer)))) Then
+        If Not ReadApp(Convert.ToInt32(Nz(realCode, 0))) Then
 
             If MessageBoxEx.Show(Me.ParentForm, "データが見つかりません。登録修正をキャンセルしますか？", _
                                                     "未登録", _

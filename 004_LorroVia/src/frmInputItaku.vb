@@ -1377,11 +1377,7 @@ Public Class frmInputItaku
                 ' nearest number.
                 Dim ret As Integer = Convert.ToInt32(Nz(db.ExecuteScalar(strSQL), Nothing))
 
-                If ret = 0 Then
-                    Return 0
-                Else
-                    Return Convert.ToInt32(ret)
-                End If
+                Return ret
             End Using
         End If
     End Function
@@ -1621,7 +1617,7 @@ Public Class frmInputItaku
         Dim table As DataTable
         Using db As New DatabaseAccess.MsMdb(dbPath)
             db.Parameters.Add("@登録番号", System.Data.OleDb.OleDbType.Integer).Value = _
-                CommonUtil.GetAppNoFromSlipNo(Convert.ToInt32(Nz(txtSlipNum.Text, CInt(0))), CommonUtil.DenType.Itaku)
+                CommonUtil.GetAppNoFromSlipNo(Convert.ToInt32(Nz(txtSlipNum.Text, 0)), CommonUtil.DenType.Itaku)
             table = db.GetDataTable("SELECT d.伝票番号, d.伝票日付, d.備考1, d.備考2, t.名称 AS 担当者名, " & _
                                     "s1.名称 AS 委託元名, s2.名称 AS 委託先名, " & _
                                     "IIf(d.転送フラグ=1,'転送済','') AS 大臣転送, m.行, m.商品コード, m.商品名, " & _

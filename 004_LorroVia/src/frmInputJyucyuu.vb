@@ -1018,7 +1018,7 @@ Public Class frmInputJyucyuu
                     '該当行を初期化して、入力項目は「１」に初期化
                     LineClear(e.RowIndex)
                     CType(gridview.EditingControl, TextBox).SelectAll()
-                    CType(gridview.EditingControl, TextBox).Text = CStr(1)
+                    CType(gridview.EditingControl, TextBox).Text = "1"
                     e.Cancel = True
                     Exit Sub
                 ElseIf kbn > 1 Then

@@ -1318,7 +1318,7 @@ Public Class frmInputShiire
                 ' 0 means there is no slip in that direction, and the callers then show a status
                 ' message.
                 If _dennum = 0 Then Return 0
-                SearchCode = Convert.ToInt32(_dennum)
+                SearchCode = _dennum
             End Using
         End If
     End Function

@@ -943,7 +943,7 @@ Public Class frmInputUriage
                     'ここでRowを削除する
                     LineClear(e.RowIndex)
                     CType(dgv.EditingControl, TextBox).SelectAll()
-                    CType(dgv.EditingControl, TextBox).Text = CStr(1)
+                    CType(dgv.EditingControl, TextBox).Text = "1"
                     e.Cancel = True
                     Return
                 ElseIf kubun > 1 Then

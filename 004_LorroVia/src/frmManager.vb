@@ -89,7 +89,7 @@ Public Class frmManager
         ' The reused instance is cleared first, so each opening starts from the saved code rather
         ' than the last text typed.
         Me.Initialize()
-        txtTantoCode.Text = Convert.ToString(SettingsMain.Setting.InputManagerCode.ToString)
+        txtTantoCode.Text = SettingsMain.Setting.InputManagerCode.ToString
         lblTantoNm.Text = GetTanto(SettingsMain.Setting.InputManagerCode.ToString)
     End Sub
 
