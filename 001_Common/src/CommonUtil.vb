@@ -64,9 +64,7 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
         Dim enc As System.Text.Encoding = _
             System.Text.Encoding.GetEncoding("Shift_JIS")
 
-        Dim ByteCount As Integer = enc.GetByteCount(str)
-
-        Return ByteCount
+        Return enc.GetByteCount(str)
     End Function
 
 
@@ -155,8 +153,7 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
                     cm.Connection = cn
                     cn.Open()
                     cm.CommandText = strSQL
-                    Dim recordCount As Integer = cm.ExecuteNonQuery()
-                    Return recordCount
+                    Return cm.ExecuteNonQuery()
                 Catch ex As Exception
                     Return -2
                 End Try
@@ -1787,7 +1784,6 @@ ByVal prm1 As String _
         ' Returns 0 when no slip has that number, the value is null, or the query fails, which
         ' includes Nyuko.
         Dim sql As String
-        Dim ano As Integer = 0
         Dim tableName As String = ""
 
         Select Case den
@@ -1805,9 +1801,7 @@ ByVal prm1 As String _
 
         sql = "SELECT 登録番号 FROM " & tableName & " WHERE 伝票番号=" & denNo
 
-        ano = Convert.ToInt32(Nz(CommonUtil.ExecuteScalarSQL(sql, SettingsMain.Setting().strConnectLink)))
-
-        Return ano
+        Return Convert.ToInt32(Nz(CommonUtil.ExecuteScalarSQL(sql, SettingsMain.Setting().strConnectLink)))
 
     End Function
 

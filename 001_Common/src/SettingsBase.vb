@@ -29,10 +29,9 @@ Public MustInherit Class SettingsBase(Of T As {Class, New})
                     ' Serialize を生成し
                     Dim xs As New XmlSerializer(GetType(T))
                     ' デシリアライズ(逆シリアル化)して返却
-                    Dim st As T = CType(xs.Deserialize(fs), T)
                     ' Returning here still runs both Using and SyncLock cleanup, so the file and
                     ' the lock are always released.
-                    Return st
+                    Return CType(xs.Deserialize(fs), T)
                 End Using
             End SyncLock
         Catch e As FileNotFoundException

@@ -134,8 +134,7 @@ Public Class HtFurikae
   ''' This returns the last error text held by db. Empty means the last command succeeded.
   ''' </summary>
   Public Function Err() As String
-    Dim val As String = db.myError
-    Return val
+    Return db.myError
   End Function
 
   Public Function BeginTransaction() As Boolean

@@ -143,8 +143,7 @@ Public Class HtItaku
   ''' Returns db's last error text. Empty means success.
   ''' </summary>
   Public Function Err() As String
-    Dim val As String = db.myError
-    Return val
+    Return db.myError
   End Function
 
 

@@ -1375,9 +1375,7 @@ Public Class frmInputItaku
             Using db As New JetDbAccess(dbPath)
                 ' ExecuteScalar takes the first row, so the ORDER BY direction is what picks the
                 ' nearest number.
-                Dim ret As Integer = Convert.ToInt32(Nz(db.ExecuteScalar(strSQL), Nothing))
-
-                Return ret
+                Return Convert.ToInt32(Nz(db.ExecuteScalar(strSQL), Nothing))
             End Using
         End If
     End Function

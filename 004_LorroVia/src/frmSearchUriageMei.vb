@@ -75,7 +75,6 @@ Public Class frmSearchUriageMei
     '抽出条件のままSQL文を作成する
     Public Function Extract() As String
         Try
-            Dim retSQL As String = ""
             Dim whereSQL As String = ""
             Dim selectDate As Date
 
@@ -139,9 +138,8 @@ Public Class frmSearchUriageMei
             End If
             ' Only the first "AND " is removed; the rest stay as separators between conditions.
             If whereSQL.StartsWith("AND ") Then whereSQL = whereSQL.Remove(0, 4)
-            retSQL = whereSQL
 
-            Return retSQL
+            Return whereSQL
         Catch ex As Exception
 #If DEBUG Then
             Throw
