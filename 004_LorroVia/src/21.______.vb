@@ -525,7 +525,6 @@ Public Class frmSelectUriage
             mySQL = strSQL
 
             'カウント初期化
-            Dim intCount As String = ""
             lblKensu.Text = ShowListView(listItem, mySQL).ToString()
 
         Catch ex As Exception

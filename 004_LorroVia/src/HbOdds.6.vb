@@ -182,7 +182,6 @@ Partial Public Class HbOdds
     ''' </summary>
     Public Function GetTokShohin(ByVal prg As frmProgress) As Integer
         Dim bolFirst As Boolean = True
-        Dim intSuu As Integer = 0
         Dim intKbn As Integer
         Dim strCode, strSCode, sql As String
         Dim bolUpdate As Boolean

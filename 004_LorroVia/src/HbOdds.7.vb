@@ -432,7 +432,6 @@ Partial Public Class HbOdds
         Dim mectr As Integer
 
         Try
-            Dim j = 1
             With uDenpyo
                 .ClearBuffer()
                 .ClearJoken()

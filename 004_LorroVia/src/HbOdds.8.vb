@@ -308,7 +308,6 @@ Partial Public Class HbOdds
 
         objApl = HbObj.Jyuden
         Dim denmei As HBUJMEILib.UjmeiS = objApl.Mei
-        Dim util1 As Integer = System.Environment.TickCount()
         Console.WriteLine("売上伝票削除開始")
         Try
             With objApl

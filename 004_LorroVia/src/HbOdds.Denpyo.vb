@@ -224,7 +224,6 @@ Partial Public Class HbOdds
 
         Dim myNyukin As HBNHDENLib.Nhden
         Dim cy As Decimal
-        Dim RowCount As Integer = 1
         myNyukin = HbObj.Nyuden
 
         '***********************************************************
@@ -359,60 +358,8 @@ Partial Public Class HbOdds
 
     Public Function GetHbMaseterDAO(row As DataRow, ByVal master As Common.CommonValue.MasterType) As Boolean
 
-        Dim key As String = ""
-
-        Dim icode As Integer = 0
         Dim code As String = ""
-        Dim nyCode As Integer = 0
-        Dim kaCode As Integer = 0
-        Dim nyusyu As String = ""
-        Dim taniCode As Integer = 0
-        Dim tani As String = ""
-        Dim iriSu As Double = 0
-        Dim baikaTanka As Double = 0
-        Dim saisyuKosinDay As Date = Nothing
-        Dim risyu As String = ""
-        Dim bumon As Integer = 0
-        Dim zeiKubun As Double = 0
-        Dim zeiKbn As Integer = 0
-        Dim mem As String = ""
-
-        Dim DummyBumon As String
-        Dim blTanto As String
-        Dim blTanka As String
-        Dim blBaika As String
-        Dim blGenka As String
-
-        Dim dmBumCode1 As Integer
-        Dim dmBumCode2 As Integer
-        Dim dmBumCode3 As Integer
-
-        Dim betTek As String
-        Dim mebKey As String
-
-        Dim dumbbl1 As String = ""
-        Dim updFld As New List(Of String)
-        Dim saburoCode As String = ""
-        Dim saburoName As String = ""
-        Dim niisugataCode As String = ""
-        Dim niisugataName As String = ""
-        Dim hnsyCode As String = ""
-        Dim hnsyName As String = ""
-        Dim bunruCode As String = ""
-        Dim bunruName As String = ""
-        Dim bunmCode As String = ""
-        Dim bunmName As String = ""
-        Dim gnkDay As String = ""
-        Dim tegeKey As String = ""
-        Dim OpenUpd As Boolean = False
-        Dim TransFlag As Boolean = False
-
-        Dim Eching As Encoding = Encoding.GetEncoding("Shift_JIS")
         Dim sql As String
-        Dim JanCode As String
-        dmBumCode1 = 0
-        dmBumCode2 = 0
-        dmBumCode3 = 0
 
 
         Using myDb As New MsDao(SettingsMain.Setting.DBFolder & "LINK.dat", MsDao.DAOVersion.ACE120)

@@ -705,7 +705,6 @@ Public Class JetDbAccess
     Public Function TableLink(ByVal sourceMdbPath As String) As Boolean
         Dim cat As New ADOX.Catalog()
         Dim tableList As New List(Of String)
-        Dim errTable As New List(Of String)
 
         Try
             cat.ActiveConnection = _myConnectString

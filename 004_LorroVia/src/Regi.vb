@@ -182,7 +182,6 @@ Public Class Regi
     Public Function GetSysDateFromDb(ByVal IsAllData As Boolean) As DataTable
         Dim strSkipCond As String = ""
         Dim dt As New DataTable
-        Dim sysate As New List(Of DateTime)
         ' Without IsAllData, only closes from the last three months, counted from Now, are listed.
         If IsAllData = False Then strSkipCond = "AND システム日付 >= #" & Now.AddMonths(-3).ToString("yyyy/MM/dd HH:mm:ss") & "# "
         ' Only rows with 精算フラグ=1 are listed, newest first. 状態 starts empty for the caller to fill.

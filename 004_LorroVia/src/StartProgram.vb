@@ -459,7 +459,6 @@ Public Class StartProgram
                 '古いバックアップファイルの整理(=する)
                 splash.lblStatus.Text = "バックアップファイルを整理しています...."
                 splash.lblStatus.Update()
-                Dim searchString As String = ""
                 Try
                     ' Keeps the last DataDelDate backups in name order; oldest-first holds only if
                     ' the file names sort by date. E.g. 10 files with DataDelDate 7 deletes

@@ -19,7 +19,6 @@ Partial Public Class frmHandyData
 
         Dim WkSql As String = ""
         Dim grid As DataGridView = Nothing
-        Dim dt As DataTable = New DataTable
 
         Using jetDa As JetDbAccess = New JetDbAccess(SettingsMain.Setting.strConnectLink)
             Select Case inindex
@@ -213,7 +212,7 @@ Partial Public Class frmHandyData
         Const dateFormat As String = "yyyyMMdd"
 
         Try
-            Dim WhereWk As String = "", WhereWk2 As String = ""
+            Dim WhereWk As String = ""
             Dim ConditionWk As String
             Dim rowIndex As Integer = 0
 

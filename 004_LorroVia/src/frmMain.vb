@@ -500,8 +500,6 @@ Public Class frmMain
     '''=========================================================================
     Private Function GetDaijinMst(ByRef msg As String, Optional ByVal message As Boolean = True) As Boolean
 
-        Dim RecvStr As String = ""
-        Dim FilePath As String = ""
         Dim MstKind As String = ""
         Dim MstString As String
         Dim GetCnt As Integer
@@ -721,7 +719,6 @@ Public Class frmMain
         'デリゲートメソッドsub用の型を用意
         Dim H As New DoAnythingDelegate(AddressOf Me.DoAnything)
 
-        Dim objResult As String = String.Empty
         Try
             If rxBuf(rxptr - 1) = &HFF Then
                 ' rxptr is passed ByVal, so resetting it here does not change the caller's gPtr.

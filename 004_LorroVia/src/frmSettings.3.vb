@@ -602,7 +602,6 @@ Partial Friend Class frmSettings
 
 #Region "　フォルダ参照ボタン(uses Function)　"
     Private Sub FolderBrowserButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim btnSender As Button = TryCast(sender, Button)
         Using fld As New FolderBrowserDialog
             fld.Description = "フォルダを指定してください。"
             fld.RootFolder = Environment.SpecialFolder.Desktop
