@@ -39,11 +39,11 @@ Public Partial Class FormLineStatus
         Select Case e.EvCode
             Case 0
             Case 1
-            Case 2
+            Case TORLETROMsg.EV_CID
                 GetCid(e.Cid, e.index, Common.SettingsMain.Setting().sMyName)
-            Case 3
+            Case TORLETROMsg.EV_CONNECT
                 Connect(e.Cid, e.index, Common.SettingsMain.Setting().sMyName)
-            Case 4
+            Case TORLETROMsg.EV_DISCONNECT
                 Disconnect(e.Cid, e.index, Common.SettingsMain.Setting().sMyName)
         End Select
     End Sub

@@ -47,9 +47,9 @@ Public Class FormRireki2
     ''' </summary>
     Private Sub formLineStatus_RcvEv(ByVal sender As Object, ByVal e As ClsCidMsg) Handles Me.RcvEv
         Select Case e.EvCode
-            Case 2 : GetCid(e.Cid, e.index, SettingsMain.Setting.sMyName)'着信
-            Case 3 : Connect(e.Cid, e.index, SettingsMain.Setting.sMyName)'通話開始
-            Case 4 : Disconnect(e.Cid, e.index, SettingsMain.Setting.sMyName)'切断
+            Case TORLETROMsg.EV_CID : GetCid(e.Cid, e.index, SettingsMain.Setting.sMyName)'着信
+            Case TORLETROMsg.EV_CONNECT : Connect(e.Cid, e.index, SettingsMain.Setting.sMyName)'通話開始
+            Case TORLETROMsg.EV_DISCONNECT : Disconnect(e.Cid, e.index, SettingsMain.Setting.sMyName)'切断
         End Select
     End Sub
 
