@@ -258,7 +258,7 @@ Partial Public Class frmHandyData
             Case 5 '委託の送り状作成
                 ' Only the consignment tab (index 4) can create slips. When that tab has been
                 ' removed, no index reaches 4 and this key does nothing.
-                If Me.tabControl1.SelectedIndex <> 4 Then Return
+                If Me.tabControl1.SelectedIndex <> HtDataType.Itaku Then Return
                 ' A cell still being edited has not reached the bound data yet, so it is committed
                 ' first and the slip is built from what is on screen.
                 Me.gridItaku.CommitEdit(DataGridViewDataErrorContexts.Commit)

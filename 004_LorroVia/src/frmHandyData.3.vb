@@ -505,7 +505,7 @@ Partial Public Class frmHandyData
                 ' On tab index 4, focus is moved to ButtonF5 before the action runs. This lets the
                 ' focused field finish its leave processing first, so its value is not cleared by
                 ' the action.
-                If tabControl1.SelectedIndex = 4 Then
+                If tabControl1.SelectedIndex = HtDataType.Itaku Then
                     '----------------------------
                     'クリアされてしまうので
                     '一時避難

@@ -215,27 +215,27 @@ Partial Public Class frmHandyData
         ' Initialize runs before the tab-specific settings below are applied.
         Initialize()
         Select Case tabControl1.SelectedIndex
-            Case 0
+            Case HtDataType.Uriage
                 ' The partner label switches between customer and supplier, since the same code
                 ' box serves both tabs.
                 lblTorihiki.Text = "得意先名"
                 pnlTorihiki.Visible = True
                 ButtonF5.Text = ""
                 GridColumnsSizeResize(HtDataType.Uriage)
-            Case 1
+            Case HtDataType.Shiire
                 lblTorihiki.Text = "仕入先名"
                 pnlTorihiki.Visible = True
                 ButtonF5.Text = ""
                 GridColumnsSizeResize(HtDataType.Shiire)
-            Case 2
+            Case HtDataType.Furikae
                 pnlTorihiki.Visible = False
                 ButtonF5.Text = ""
                 GridColumnsSizeResize(HtDataType.Furikae)
-            Case 3
+            Case HtDataType.Tana
                 pnlTorihiki.Visible = False
                 ButtonF5.Text = ""
                 GridColumnsSizeResize(HtDataType.Tana)
-            Case 4
+            Case HtDataType.Itaku
                 pnlTorihiki.Visible = False
                 ' The F5 button carries a caption only on the consignment tab. On other tabs it is
                 ' cleared.
@@ -275,15 +275,15 @@ Partial Public Class frmHandyData
     Private Sub SelectLineDelete()
         Dim grid As DataGridView = Nothing
         Select Case tabControl1.SelectedIndex
-            Case 0
+            Case HtDataType.Uriage
                 grid = gridUri
-            Case 1
+            Case HtDataType.Shiire
                 grid = gridShi
-            Case 2
+            Case HtDataType.Furikae
                 grid = gridFuri
-            Case 3
+            Case HtDataType.Tana
                 grid = gridTana
-            Case 4
+            Case HtDataType.Itaku
                 grid = gridItaku
         End Select
 
@@ -324,15 +324,15 @@ Partial Public Class frmHandyData
                     Next
 
                     Select Case tabControl1.SelectedIndex
-                        Case 0
+                        Case HtDataType.Uriage
                             deleteSql = "DELETE FROM t_HtUri WHERE ID IN (" & delIds
-                        Case 1
+                        Case HtDataType.Shiire
                             deleteSql = "DELETE FROM t_HtShi WHERE ID IN (" & delIds
-                        Case 2
+                        Case HtDataType.Furikae
                             deleteSql = "DELETE FROM t_HtFuri WHERE ID IN (" & delIds
-                        Case 3
+                        Case HtDataType.Tana
                             deleteSql = "DELETE FROM t_HtTana WHERE ID IN (" & delIds
-                        Case 4
+                        Case HtDataType.Itaku
                             deleteSql = "DELETE FROM t_HtItaku WHERE ID IN (" & delIds
                     End Select
 
@@ -370,13 +370,13 @@ Partial Public Class frmHandyData
             ' Only the sales and purchase tabs have a partner lookup. Other tabs ignore the
             ' double-click, and the partner panel is hidden on them.
             Select Case tabControl1.SelectedIndex
-                Case 0
+                Case HtDataType.Uriage
                     FindTokuiCode()
-                Case 1
+                Case HtDataType.Shiire
                     FindShiireCode()
-                Case 2
+                Case HtDataType.Furikae
 
-                Case 3
+                Case HtDataType.Tana
             End Select
 
         Catch ex As Exception
@@ -648,7 +648,7 @@ Partial Public Class frmHandyData
 
     ''' <summary>
     ''' These values equal the tab indexes of tabControl1. Several handlers cast SelectedIndex to
-    ''' this enum or switch on the raw numbers 0 to 4.
+    ''' this enum or compare SelectedIndex with its values.
     ''' </summary>
     Public Enum HtDataType As Integer
         Uriage = 0
