@@ -140,7 +140,7 @@ Public Partial Class frmInputHatcyuu
             If Me.ReadApp(denNo) Then
                 ' Slip numbers are shown as 10 digits padded with zeros, matching MaxLength 10.
                 ' Example: 123 becomes 0000000123.
-                txtDenNum.Text = denNo.ToString.PadLeft(10, "0")
+                txtDenNum.Text = denNo.ToString.PadLeft(CommonValue.SlipDigit, "0")
                 NewEditChanged(True)
                 gridMeisai.Enabled = True
                 txtDenNum.Enabled = False
@@ -180,7 +180,7 @@ Public Partial Class frmInputHatcyuu
         ' The padded "0" gives a ten-zero Format pattern, so the list shows 10-digit slip numbers.
         ' Switch shows flag 0 as blank, 1 as 転送済 and anything else as 不明.
         strSQL = "SELECT Format([t_HatcyuuDen].[伝票番号],'" & _
-                "0".PadLeft(10, "0") & "') AS 伝票番号, " & _
+                "0".PadLeft(CommonValue.SlipDigit, "0") & "') AS 伝票番号, " & _
                 "Format([t_HatcyuuDen].[伝票日付],'yyyy/mm/dd') AS 伝票日付, " & _
                 "MST_TANTO.名称 AS 担当者名, " & _
                 "[t_HatcyuuDen].[仕入先名],[t_HatcyuuDen].[倉庫]," & _
@@ -204,7 +204,7 @@ Public Partial Class frmInputHatcyuu
                     GridSourceClear()
 
                     '-----追加-----
-                    Me.txtDenNum.Text = no.ToString.PadLeft(10, "0")
+                    Me.txtDenNum.Text = no.ToString.PadLeft(CommonValue.SlipDigit, "0")
 
                     If ReadApp(no) Then
                         NewEditChanged(True)
@@ -644,7 +644,7 @@ Public Partial Class frmInputHatcyuu
         Me.rBtnHbUnSend.Checked = True
 
         '''''伝票番号採番
-        txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.HATCYUU)).PadLeft(10, "0")
+        txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.HATCYUU)).PadLeft(CommonValue.SlipDigit, "0")
         ' Initialize always leaves the form in Add mode. Callers that load a slip switch to Edit
         ' afterwards.
         NewEditChanged(False)
@@ -837,7 +837,7 @@ Public Partial Class frmInputHatcyuu
             Try
                 If j.Read(orderNo, "") Then
                     'ヘッダー情報セット -->
-                    txtDenNum.Text = Convert.ToString(j.DenNo).PadLeft(10, "0")
+                    txtDenNum.Text = Convert.ToString(j.DenNo).PadLeft(CommonValue.SlipDigit, "0")
                     mtxtDenDate.Text = Convert.ToString(j.DenDate)
                     ' Codes are padded to the digit widths in the settings so they match the
                     ' search results.
@@ -1844,7 +1844,7 @@ Public Partial Class frmInputHatcyuu
             End If
 
         Else
-            txtDenNum.Text = realCode.ToString.PadLeft(10, "0")
+            txtDenNum.Text = realCode.ToString.PadLeft(CommonValue.SlipDigit, "0")
             NewEditChanged(True)
             gridMeisai.Enabled = True
             txtDenNum.Enabled = False
@@ -1914,7 +1914,7 @@ Public Partial Class frmInputHatcyuu
                 End Using
 
                 If MessageBoxEx.Show(Me, _
-                        "伝票番号[" & DenNo.ToString.PadLeft(10, "0") & "]の発注データを販売大臣に転送します。" & vbCrLf & _
+                        "伝票番号[" & DenNo.ToString.PadLeft(CommonValue.SlipDigit, "0") & "]の発注データを販売大臣に転送します。" & vbCrLf & _
                         "よろしいですか？", _
                         "確認", _
                         MessageBoxButtons.YesNo, _

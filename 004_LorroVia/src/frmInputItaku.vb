@@ -130,7 +130,7 @@ Public Class frmInputItaku
             If ReadApp(slipNo) Then
                 ' Slip numbers are shown as ten zero-padded digits, for example 42 becomes
                 ' "0000000042".
-                txtSlipNum.Text = slipNo.ToString.PadLeft(10, "0"c)
+                txtSlipNum.Text = slipNo.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                 NewEditChanged(True)
                 gridMeisai.Enabled = True
                 txtSlipNum.Enabled = False
@@ -165,9 +165,10 @@ Public Class frmInputItaku
     Private Sub FindSlip()
         Dim strSQL As String
 
-        ' "0".PadLeft(10, "0"c) gives the ten-zero format, so the list shows numbers the same way
-        ' as txtSlipNum. Switch maps flag 0 to blank, 1 to 転送済 and anything else to 不明.
-        strSQL = "SELECT Format([t_ItakuDen].[伝票番号],'" + "0".PadLeft(10, "0"c) + "') AS 伝票番号, " & _
+        ' "0".PadLeft(CommonValue.SlipDigit, "0"c) gives the ten-zero format, so the list shows
+        ' numbers the same way as txtSlipNum. Switch maps flag 0 to blank, 1 to 転送済 and anything
+        ' else to 不明.
+        strSQL = "SELECT Format([t_ItakuDen].[伝票番号],'" + "0".PadLeft(CommonValue.SlipDigit, "0"c) + "') AS 伝票番号, " & _
                  "Format([t_ItakuDen].[伝票日付],'yyyy/mm/dd') AS 伝票日付, " & _
                  "MST_TANTO.名称 AS 担当者名, " & _
                  "MST_SOUKO.名称 AS 委託先名, " & _
@@ -188,7 +189,7 @@ Public Class frmInputItaku
                 If item > 0 Then
                     ' 表示クリア
                     GridSourceClear()
-                    txtSlipNum.Text = item.ToString.PadLeft(10, "0"c)
+                    txtSlipNum.Text = item.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                     If ReadApp(item) Then
                         NewEditChanged(True)
                         gridMeisai.Enabled = True
@@ -585,7 +586,7 @@ Public Class frmInputItaku
 
         ' 伝票番号エントリー
         txtSlipNum.Text = Convert.ToString(Common.CommonUtil.GetDenNo( _
-            Common.CommonUtil.DenType.Itaku)).PadLeft(10, "0"c)
+            Common.CommonUtil.DenType.Itaku)).PadLeft(CommonValue.SlipDigit, "0"c)
         NewEditChanged(False)
 
         'ステータスバークリア
@@ -750,7 +751,7 @@ Public Class frmInputItaku
             Using cpapp As New ConsignSlip
                 Try
                     If cpapp.Read(orderNo) Then
-                        txtSlipNum.Text = Convert.ToString(cpapp.SlipNo).PadLeft(10, "0"c)
+                        txtSlipNum.Text = Convert.ToString(cpapp.SlipNo).PadLeft(CommonValue.SlipDigit, "0"c)
                         mtxtSlipDate.Text = Convert.ToString(cpapp.SlipDate)
                         ' Codes are padded to the digit widths in the settings, for example a
                         ' width of 4 turns "7" into "0007".
@@ -1597,7 +1598,7 @@ Public Class frmInputItaku
                 Initialize()
             End If
         Else
-            txtSlipNum.Text = no.ToString.PadLeft(10, "0"c)
+            txtSlipNum.Text = no.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
             NewEditChanged(True)
             gridMeisai.Enabled = True
             txtSlipNum.Enabled = False
@@ -1692,7 +1693,7 @@ Public Class frmInputItaku
                     End If
                 End Using
 
-                If MessageBoxEx.Show(Me, "伝票番号[" + no.ToString.PadLeft(10, "0"c) + "]の委託データを販売大臣に転送します。" + vbCrLf + _
+                If MessageBoxEx.Show(Me, "伝票番号[" + no.ToString.PadLeft(CommonValue.SlipDigit, "0"c) + "]の委託データを販売大臣に転送します。" + vbCrLf + _
                                          "よろしいですか？", _
                                              "確認", _
                                              MessageBoxButtons.YesNo, _

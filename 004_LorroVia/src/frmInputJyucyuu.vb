@@ -547,7 +547,7 @@ Public Class frmInputJyucyuu
         End If
         rBtnHbUnSend.Checked = True
         ' The next slip number is padded to 10 digits, so 123 shows as "0000000123".
-        txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.Jyucyuu)).PadLeft(10, "0"c)
+        txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.Jyucyuu)).PadLeft(CommonValue.SlipDigit, "0"c)
 
         ' Returns to Add mode, which unlocks the customer code and slip date.
         NewEditChanged(False)
@@ -730,7 +730,7 @@ Public Class frmInputJyucyuu
                     HBODD.Connect(False)
                     If HBODD.GetHbJyucyuuDen(info.denNo, info.tCode, info.denDate, denObj) Then
 
-                        txtDenNum.Text = Convert.ToString(denObj.DenNo).PadLeft(10, "0"c)
+                        txtDenNum.Text = Convert.ToString(denObj.DenNo).PadLeft(CommonValue.SlipDigit, "0"c)
                         mtxtDenDate.Text = Convert.ToString(denObj.DenDate)
                         MtxtNouki.Text = Convert.ToString(denObj.Nouki)
 

@@ -108,7 +108,7 @@ Public Class frmInputShiire
         ' next free number.
         If denNo > 0 Then
             If Me.ReadApp(denNo) Then
-                Me.txtDenNum.Text = denNo.ToString.PadLeft(10, "0"c)
+                Me.txtDenNum.Text = denNo.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                 Me.NewEditChanged(True)
                 Me.gridMeisai.Enabled = True
                 Me.txtDenNum.Enabled = False
@@ -133,7 +133,7 @@ Public Class frmInputShiire
     Private Sub FindDen()
         ' The Format pattern is ten zeros, so slip numbers show as ten digits, e.g. 42 as
         ' 0000000042. Switch shows flag 0 as blank, 1 as 転送済 and anything else as 不明.
-        Dim sSQL As String = "SELECT Format([t_ShiireDen].[伝票番号],'" & "0".PadLeft(10, "0"c) & "') AS 伝票番号, [t_ShiireDen].[伝票区分] AS 伝票種," & _
+        Dim sSQL As String = "SELECT Format([t_ShiireDen].[伝票番号],'" & "0".PadLeft(CommonValue.SlipDigit, "0"c) & "') AS 伝票番号, [t_ShiireDen].[伝票区分] AS 伝票種," & _
                          "Format([t_ShiireDen].[伝票日付],'yyyy/mm/dd') AS 伝票日付, MST_TANTO.名称 AS 担当者名, [t_ShiireDen].[仕入先名],[t_ShiireDen].[倉庫], " & _
                          "Switch([t_ShiireDen].[転送フラグ]=0,'',[t_ShiireDen].[転送フラグ]=1,'転送済',True,'不明') AS データ転送, t_ShiireDen.備考1, t_ShiireDen.備考2, t_ShiireDen.更新日, t_ShiireDen.作成日 " & _
                          "FROM (t_ShiireDen LEFT JOIN MST_TANTO ON t_ShiireDen.担当者コード = MST_TANTO.コード) LEFT JOIN MST_SOUKO ON t_ShiireDen.倉庫 = MST_SOUKO.コード ORDER BY t_ShiireDen.伝票番号;"
@@ -145,7 +145,7 @@ Public Class frmInputShiire
                 If ordNo > 0 Then
                     ' Clears the grid before ReadApp, which writes into the existing rows.
                     Me.GridSourceClear()
-                    Me.txtDenNum.Text = ordNo.ToString.PadLeft(10, "0"c)
+                    Me.txtDenNum.Text = ordNo.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                     If Me.ReadApp(ordNo) Then
                         '既存伝票
                         Me.NewEditChanged(True)
@@ -548,7 +548,7 @@ Public Class frmInputShiire
         Me.rBtnHbUnSend.Checked = True
         ' A new slip takes the next number from the counter, padded to ten digits, e.g. 42 becomes
         ' 0000000042.
-        Me.txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.Shiire)).PadLeft(10, "0"c)
+        Me.txtDenNum.Text = Convert.ToString(CommonUtil.GetDenNo(CommonUtil.DenType.Shiire)).PadLeft(CommonValue.SlipDigit, "0"c)
         Me.NewEditChanged(False)
         MenuUtils.StatusToolStrip("", False, Me.ParentForm, False)
     End Sub
@@ -698,7 +698,7 @@ Public Class frmInputShiire
             Try
                 If myApp.Read(orderNo, "") Then
 
-                    txtDenNum.Text = Convert.ToString(myApp.DenNo).PadLeft(10, "0"c)
+                    txtDenNum.Text = Convert.ToString(myApp.DenNo).PadLeft(CommonValue.SlipDigit, "0"c)
                     ' ReadApp fills the codes below padded to the configured digit counts, so they
                     ' match what the lookup buttons enter.
                     Me.mtxtDenDate.Text = Convert.ToString(myApp.DenDate)
@@ -1502,7 +1502,7 @@ Public Class frmInputShiire
 
             If Me.ReadApp(Convert.ToInt32(CommonUtil.Nz(strNo, 0))) Then
                 '既存仕入伝票
-                Me.txtDenNum.Text = strNo.ToString.PadLeft(10, "0"c)
+                Me.txtDenNum.Text = strNo.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                 Me.NewEditChanged(True)
                 Me.gridMeisai.Enabled = True
                 Me.txtDenNum.Enabled = False
@@ -1565,7 +1565,7 @@ Public Class frmInputShiire
                         End If
                     End If
                 End Using
-                If MessageBoxEx.Show(Me, "伝票番号[" & DenNo.ToString.PadLeft(10, "0"c) & "]の発注データを販売大臣に転送します。" & vbCrLf & _
+                If MessageBoxEx.Show(Me, "伝票番号[" & DenNo.ToString.PadLeft(CommonValue.SlipDigit, "0"c) & "]の発注データを販売大臣に転送します。" & vbCrLf & _
                          "よろしいですか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then
                     Exit Try
 

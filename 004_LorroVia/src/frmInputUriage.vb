@@ -683,7 +683,7 @@ Public Class frmInputUriage
                     If pOdd.GetHbUriageDen(info.denNo, info.tCode, info.denDate, cUri) Then
                         ' The slip number is zero-padded to ten digits, e.g. 123 shows as
                         ' 0000000123.
-                        txtDenNum.Text = Convert.ToString(cUri.DenNo).PadLeft(10, "0"c)         '伝票番号
+                        txtDenNum.Text = Convert.ToString(cUri.DenNo).PadLeft(Common.CommonValue.SlipDigit, "0"c)         '伝票番号
                         mtxtDenDate.Text = Convert.ToString(cUri.DenDate)                       '伝票日付
                         txtTantoCode.Text = Convert.ToString(cUri.ManagerCode).PadLeft(Common.SettingsMain.Setting().Digit.Tanto, "0"c)        '担当者コード
                         Call SetDenKubun(Convert.ToInt32(cUri.DenCategory))                     '伝票区分

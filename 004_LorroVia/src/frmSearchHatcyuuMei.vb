@@ -478,7 +478,7 @@ Public Class frmSearchHatcyuuMei
         Dim slipBox As TextBox = CType(sender, TextBox)
         If Not String.IsNullOrEmpty(slipBox.Text) Then
             ' Pads to 10 digits, e.g. "45" becomes "0000000045".
-            slipBox.Text = slipBox.Text.PadLeft(10, "0"c)
+            slipBox.Text = slipBox.Text.PadLeft(Common.CommonValue.SlipDigit, "0"c)
         End If
 
     End Sub

@@ -379,7 +379,7 @@ Public Class frmSearchItakuMei
         Dim slipBox As TextBox = DirectCast(sender, TextBox)
         If Not String.IsNullOrEmpty(slipBox.Text) Then
             ' For example "123" becomes "0000000123".
-            slipBox.Text = slipBox.Text.PadLeft(10, "0"c)
+            slipBox.Text = slipBox.Text.PadLeft(CommonValue.SlipDigit, "0"c)
         End If
 
     End Sub

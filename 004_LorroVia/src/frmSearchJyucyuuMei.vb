@@ -565,7 +565,7 @@ Public Class frmSearchJyucyuuMei
 #Region "伝票番号"
     Private Sub txtSlipNo_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSlipNo1.Validating, txtSlipNo2.Validating
         If Not String.IsNullOrEmpty(Me.txtSlipNo1.Text) Then
-            Me.txtSlipNo1.Text = Me.txtSlipNo1.Text.PadLeft(10, "0"c)
+            Me.txtSlipNo1.Text = Me.txtSlipNo1.Text.PadLeft(CommonValue.SlipDigit, "0"c)
         End If
     End Sub
 #End Region

@@ -415,7 +415,7 @@ Public Class frmSearchShiireMei
         If Not String.IsNullOrEmpty(slipBox.Text) Then
             ' Example: "123" becomes "0000000123". Extract converts the value back to an integer,
             ' so this padding only changes what is shown.
-            slipBox.Text = slipBox.Text.PadLeft(10, "0"c)
+            slipBox.Text = slipBox.Text.PadLeft(Common.CommonValue.SlipDigit, "0"c)
         End If
     End Sub
 #End Region

@@ -327,7 +327,7 @@ Public Class frmSearchUriageMei
         Dim slipNoBox As TextBox = DirectCast(sender, TextBox)
         If Not String.IsNullOrEmpty(slipNoBox.Text) Then
             ' An entered value is padded to 10 digits; "123" becomes "0000000123".
-            slipNoBox.Text = slipNoBox.Text.PadLeft(10, "0"c)
+            slipNoBox.Text = slipNoBox.Text.PadLeft(CommonValue.SlipDigit, "0"c)
         End If
     End Sub
 
