@@ -42,10 +42,10 @@ ByVal time As Integer, ByVal flags As AnimateWindowFlags) As Boolean
     Public Shared Sub BeginUpdate(ByVal control As Control)
         ' WM_SETREDRAW with 0 stops painting until EndUpdate. Every BeginUpdate needs a matching
         ' EndUpdate, or the control stays unpainted.
-        SendMessage(control.Handle, WM_SETREDRAW, 0, 0)
+        SendMessage(control.Handle, WM_SETREDRAW, Win32False, 0)
     End Sub
     Public Shared Sub EndUpdate(ByVal control As Control)
-        SendMessage(control.Handle, WM_SETREDRAW, 1, 0)
+        SendMessage(control.Handle, WM_SETREDRAW, Win32True, 0)
         ' Turning redraw back on does not repaint by itself, so Invalidate forces one paint of the
         ' changes.
         control.Invalidate()
