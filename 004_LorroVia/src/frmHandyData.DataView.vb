@@ -19,7 +19,6 @@ Partial Public Class frmHandyData
 
         Dim WkSql As String = ""
         Dim grid As DataGridView = Nothing
-        Dim dt As DataTable = New DataTable
 
         Using jetDa As JetDbAccess = New JetDbAccess(SettingsMain.Setting.strConnectLink)
             Select Case inindex
@@ -213,7 +212,7 @@ Partial Public Class frmHandyData
         Const dateFormat As String = "yyyyMMdd"
 
         Try
-            Dim WhereWk As String = "", WhereWk2 As String = ""
+            Dim WhereWk As String = ""
             Dim ConditionWk As String
             Dim rowIndex As Integer = 0
 
@@ -506,7 +505,7 @@ Partial Public Class frmHandyData
                 ' On tab index 4, focus is moved to ButtonF5 before the action runs. This lets the
                 ' focused field finish its leave processing first, so its value is not cleared by
                 ' the action.
-                If tabControl1.SelectedIndex = 4 Then
+                If tabControl1.SelectedIndex = HtDataType.Itaku Then
                     '----------------------------
                     'クリアされてしまうので
                     '一時避難

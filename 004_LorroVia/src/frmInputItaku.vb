@@ -130,7 +130,7 @@ Public Class frmInputItaku
             If ReadApp(slipNo) Then
                 ' Slip numbers are shown as ten zero-padded digits, for example 42 becomes
                 ' "0000000042".
-                txtSlipNum.Text = slipNo.ToString.PadLeft(10, "0"c)
+                txtSlipNum.Text = slipNo.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                 NewEditChanged(True)
                 gridMeisai.Enabled = True
                 txtSlipNum.Enabled = False
@@ -165,9 +165,10 @@ Public Class frmInputItaku
     Private Sub FindSlip()
         Dim strSQL As String
 
-        ' "0".PadLeft(10, "0"c) gives the ten-zero format, so the list shows numbers the same way
-        ' as txtSlipNum. Switch maps flag 0 to blank, 1 to 転送済 and anything else to 不明.
-        strSQL = "SELECT Format([t_ItakuDen].[伝票番号],'" + "0".PadLeft(10, "0"c) + "') AS 伝票番号, " & _
+        ' "0".PadLeft(CommonValue.SlipDigit, "0"c) gives the ten-zero format, so the list shows
+        ' numbers the same way as txtSlipNum. Switch maps flag 0 to blank, 1 to 転送済 and anything
+        ' else to 不明.
+        strSQL = "SELECT Format([t_ItakuDen].[伝票番号],'" + "0".PadLeft(CommonValue.SlipDigit, "0"c) + "') AS 伝票番号, " & _
                  "Format([t_ItakuDen].[伝票日付],'yyyy/mm/dd') AS 伝票日付, " & _
                  "MST_TANTO.名称 AS 担当者名, " & _
                  "MST_SOUKO.名称 AS 委託先名, " & _
@@ -188,7 +189,7 @@ Public Class frmInputItaku
                 If item > 0 Then
                     ' 表示クリア
                     GridSourceClear()
-                    txtSlipNum.Text = item.ToString.PadLeft(10, "0"c)
+                    txtSlipNum.Text = item.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
                     If ReadApp(item) Then
                         NewEditChanged(True)
                         gridMeisai.Enabled = True
@@ -585,7 +586,7 @@ Public Class frmInputItaku
 
         ' 伝票番号エントリー
         txtSlipNum.Text = Convert.ToString(Common.CommonUtil.GetDenNo( _
-            Common.CommonUtil.DenType.Itaku)).PadLeft(10, "0"c)
+            Common.CommonUtil.DenType.Itaku)).PadLeft(CommonValue.SlipDigit, "0"c)
         NewEditChanged(False)
 
         'ステータスバークリア
@@ -750,7 +751,7 @@ Public Class frmInputItaku
             Using cpapp As New ConsignSlip
                 Try
                     If cpapp.Read(orderNo) Then
-                        txtSlipNum.Text = Convert.ToString(cpapp.SlipNo).PadLeft(10, "0"c)
+                        txtSlipNum.Text = Convert.ToString(cpapp.SlipNo).PadLeft(CommonValue.SlipDigit, "0"c)
                         mtxtSlipDate.Text = Convert.ToString(cpapp.SlipDate)
                         ' Codes are padded to the digit widths in the settings, for example a
                         ' width of 4 turns "7" into "0007".
@@ -1375,13 +1376,7 @@ Public Class frmInputItaku
             Using db As New JetDbAccess(dbPath)
                 ' ExecuteScalar takes the first row, so the ORDER BY direction is what picks the
                 ' nearest number.
-                Dim ret As Integer = Convert.ToInt32(Nz(db.ExecuteScalar(strSQL), Nothing))
-
-                If ret = 0 Then
-                    Return 0
-                Else
-                    Return Convert.ToInt32(ret)
-                End If
+                Return Convert.ToInt32(Nz(db.ExecuteScalar(strSQL), Nothing))
             End Using
         End If
     End Function
@@ -1603,7 +1598,7 @@ Public Class frmInputItaku
                 Initialize()
             End If
         Else
-            txtSlipNum.Text = no.ToString.PadLeft(10, "0"c)
+            txtSlipNum.Text = no.ToString.PadLeft(CommonValue.SlipDigit, "0"c)
             NewEditChanged(True)
             gridMeisai.Enabled = True
             txtSlipNum.Enabled = False
@@ -1621,7 +1616,7 @@ Public Class frmInputItaku
         Dim table As DataTable
         Using db As New DatabaseAccess.MsMdb(dbPath)
             db.Parameters.Add("@登録番号", System.Data.OleDb.OleDbType.Integer).Value = _
-                CommonUtil.GetAppNoFromSlipNo(Convert.ToInt32(Nz(txtSlipNum.Text, CInt(0))), CommonUtil.DenType.Itaku)
+                CommonUtil.GetAppNoFromSlipNo(Convert.ToInt32(Nz(txtSlipNum.Text, 0)), CommonUtil.DenType.Itaku)
             table = db.GetDataTable("SELECT d.伝票番号, d.伝票日付, d.備考1, d.備考2, t.名称 AS 担当者名, " & _
                                     "s1.名称 AS 委託元名, s2.名称 AS 委託先名, " & _
                                     "IIf(d.転送フラグ=1,'転送済','') AS 大臣転送, m.行, m.商品コード, m.商品名, " & _
@@ -1698,7 +1693,7 @@ Public Class frmInputItaku
                     End If
                 End Using
 
-                If MessageBoxEx.Show(Me, "伝票番号[" + no.ToString.PadLeft(10, "0"c) + "]の委託データを販売大臣に転送します。" + vbCrLf + _
+                If MessageBoxEx.Show(Me, "伝票番号[" + no.ToString.PadLeft(CommonValue.SlipDigit, "0"c) + "]の委託データを販売大臣に転送します。" + vbCrLf + _
                                          "よろしいですか？", _
                                              "確認", _
                                              MessageBoxButtons.YesNo, _

@@ -75,7 +75,6 @@ Public Class frmSearchUriageMei
     '抽出条件のままSQL文を作成する
     Public Function Extract() As String
         Try
-            Dim retSQL As String = ""
             Dim whereSQL As String = ""
             Dim selectDate As Date
 
@@ -139,9 +138,8 @@ Public Class frmSearchUriageMei
             End If
             ' Only the first "AND " is removed; the rest stay as separators between conditions.
             If whereSQL.StartsWith("AND ") Then whereSQL = whereSQL.Remove(0, 4)
-            retSQL = whereSQL
 
-            Return retSQL
+            Return whereSQL
         Catch ex As Exception
 #If DEBUG Then
             Throw
@@ -329,7 +327,7 @@ Public Class frmSearchUriageMei
         Dim slipNoBox As TextBox = DirectCast(sender, TextBox)
         If Not String.IsNullOrEmpty(slipNoBox.Text) Then
             ' An entered value is padded to 10 digits; "123" becomes "0000000123".
-            slipNoBox.Text = slipNoBox.Text.PadLeft(10, "0"c)
+            slipNoBox.Text = slipNoBox.Text.PadLeft(CommonValue.SlipDigit, "0"c)
         End If
     End Sub
 
