@@ -268,6 +268,17 @@ Public Class DataGridViewEx
         Return MyBase.ProcessKeyPreview(m)
     End Function
 
+    ''' <summary>明細行に対応するグリッド行の位置を取得。バインドされていなければ -1。</summary>
+    Public Function RowIndexOf(ByVal dr As DataRow) As Integer
+        For Each gr As DataGridViewRow In Me.Rows
+            Dim drv As DataRowView = TryCast(gr.DataBoundItem, DataRowView)
+            If drv IsNot Nothing AndAlso drv.Row Is dr Then
+                Return gr.Index
+            End If
+        Next
+        Return -1
+    End Function
+
 End Class
 ''' <summary>
 ''' Row header cell that paints every part except ContentBackground; the grid uses it while

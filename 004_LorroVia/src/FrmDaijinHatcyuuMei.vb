@@ -124,7 +124,7 @@ Public Class FrmDaijinHatcyuuMei
 
             If MeisaiDr.Length > 0 Then
                 For i = 0 To MeisaiDr.Length - 1
-                    lineNo = FindGridRow(MeisaiDr(i))
+                    lineNo = gridMeisai.RowIndexOf(MeisaiDr(i))
 
                     ' Column indices here point at the columns generated from Dt, so column 10
                     ' must be the tick column for labels.
@@ -191,16 +191,5 @@ Public Class FrmDaijinHatcyuuMei
         End Try
 
     End Sub
-
-    Private Function FindGridRow(ByVal dr As DataRow) As Integer
-        '明細行に対応するグリッド行の位置を取得
-        For Each gr As DataGridViewRow In gridMeisai.Rows
-            Dim drv As DataRowView = TryCast(gr.DataBoundItem, DataRowView)
-            If drv IsNot Nothing AndAlso drv.Row Is dr Then
-                Return gr.Index
-            End If
-        Next
-        Return -1
-    End Function
 
 End Class

@@ -134,7 +134,7 @@ Public Class FrmDaijinShiireMei
             If rows.Length > 0 Then
                 For ii = 0 To rows.Length - 1
 
-                    i = FindGridRow(rows(ii))
+                    i = gridMeisai.RowIndexOf(rows(ii))
 
                     '行が選択されているか？
                     If CBool(gridMeisai.Item(10, i).Value) Then
@@ -204,16 +204,5 @@ Public Class FrmDaijinShiireMei
             prtdt.Dispose()
         End Try
     End Sub
-
-    Private Function FindGridRow(ByVal dr As DataRow) As Integer
-        '明細行に対応するグリッド行の位置を取得
-        For Each gr As DataGridViewRow In gridMeisai.Rows
-            Dim drv As DataRowView = TryCast(gr.DataBoundItem, DataRowView)
-            If drv IsNot Nothing AndAlso drv.Row Is dr Then
-                Return gr.Index
-            End If
-        Next
-        Return -1
-    End Function
 
 End Class
