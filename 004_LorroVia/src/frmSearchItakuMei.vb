@@ -22,6 +22,7 @@ Public Class frmSearchItakuMei
     Private ErrProvider As New ErrorProvider
 
     Private OrgSQL As String
+    Private JokenIndex As Integer = -1
     Public Property mySQL As String
     Public Property ExtractSQL As String
 
@@ -80,12 +81,11 @@ Public Class frmSearchItakuMei
 
             '伝票番号
             If Not SlipNo1 = "" Then
-                ' Ten-digit slip numbers can exceed the Int32 range. Then the exception is caught
-                ' below and the whole clause becomes Nothing, so no filter is applied at all.
-                WhereStr = WhereStr & "AND 伝票番号>=" & Convert.ToInt32(SlipNo1) & " "
+                ' Ten-digit slip numbers can exceed the Int32 range, so the bounds are read as Long.
+                WhereStr = WhereStr & "AND 伝票番号>=" & Convert.ToInt64(SlipNo1) & " "
             End If
             If Not SlipNo2 = "" Then
-                WhereStr = WhereStr & "AND 伝票番号<=" & Convert.ToInt32(SlipNo2) & " "
+                WhereStr = WhereStr & "AND 伝票番号<=" & Convert.ToInt64(SlipNo2) & " "
             End If
             '商品コード
             If Not SyohinCode1 = "" Then
@@ -501,6 +501,7 @@ Public Class frmSearchItakuMei
         txtKingaku1.Text = Kingaku1
         txtKingaku2.Text = Kingaku2
         txtBikou.Text = Bikou
+        cmbJoken.SelectedIndex = JokenIndex
 
         mTxtEditDate1.Text = If(EditDate1, "")
         mTxtEditDate2.Text = If(EditDate2, "")
@@ -519,6 +520,7 @@ Public Class frmSearchItakuMei
         Kingaku1 = txtKingaku1.Text
         Kingaku2 = txtKingaku2.Text
         Bikou = txtBikou.Text
+        JokenIndex = cmbJoken.SelectedIndex
 
         SyohinCode1 = txtSyohin1.Text
         SyohinCode2 = txtSyohin2.Text

@@ -19,6 +19,7 @@ Public Class frmSearchJyucyuuMei
 
     ''' <summary>検索条件をクリアする前のＳＱＬ。クリアボタンでのみ使用する。</summary>
     Dim OrgSQL As String
+    Private JokenIndex As Integer = -1
 
 
     ''' <summary>Property MySQL property</summary>
@@ -275,13 +276,12 @@ Public Class frmSearchJyucyuuMei
             strAnd = ""
 
             If Me.SlipNo1 <> "" Then
-                ' A slip number that is not numeric or is outside the Int32 range throws here. The
-                ' Catch then makes Extract return Nothing, so the entire condition is dropped, not
-                ' just this bound.
-                strAnd = strAnd & "AND 伝票番号>=" & Convert.ToInt32(Me.SlipNo1) & " "
+                ' The bounds are read as Long, so a ten-digit slip number above the Int32 range
+                ' still gives its range.
+                strAnd = strAnd & "AND 伝票番号>=" & Convert.ToInt64(Me.SlipNo1) & " "
             End If
             If Me.SlipNo2 <> "" Then
-                strAnd = strAnd & "AND 伝票番号<=" & Convert.ToInt32(Me.SlipNo2) & " "
+                strAnd = strAnd & "AND 伝票番号<=" & Convert.ToInt64(Me.SlipNo2) & " "
             End If
 
             If Me.SyohinCode1 <> "" Then
@@ -683,6 +683,7 @@ Public Class frmSearchJyucyuuMei
         Me.txtKingaku1.Text = Me.Kingaku1
         Me.txtKingaku2.Text = Me.Kingaku2
         Me.txtBikou.Text = Me.Bikou
+        Me.cmbJoken.SelectedIndex = Me.JokenIndex
         Me.mTxtEditDate1.Text = If(Me.EditDate1, "")
         Me.mTxtEditDate2.Text = If(Me.EditDate2, "")
         Me.mTxtAddDate1.Text = If(Me.AddDate1, "")
@@ -699,6 +700,7 @@ Public Class frmSearchJyucyuuMei
         Me.Kingaku1 = Me.txtKingaku1.Text
         Me.Kingaku2 = Me.txtKingaku2.Text
         Me.Bikou = Me.txtBikou.Text
+        Me.JokenIndex = Me.cmbJoken.SelectedIndex
         Me.SyohinCode1 = Me.txtSyohin1.Text
         Me.SyohinCode2 = Me.txtSyohin2.Text
         Me.SyohinLabel1 = Me.lblSyohin1.Text

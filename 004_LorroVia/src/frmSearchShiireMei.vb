@@ -40,6 +40,7 @@ Public Class frmSearchShiireMei
     Dim ErrProvider As New ErrorProvider()
     '条件指定をしない場合用に、未条件指定のSQLが必要
     Dim OrgSQL As String
+    Dim JokenIndex As Integer = -1
 #End Region
 
 
@@ -112,12 +113,12 @@ Public Class frmSearchShiireMei
             '条件設定
             '伝票番号
             If SlipNo1 <> "" Then
-                ' A slip number above 2147483647 makes Convert.ToInt32 throw, so the whole filter
-                ' becomes Nothing. Leading zeros go away, so "0000000123" compares as 123.
-                strSQL += "AND 伝票番号>=" & Convert.ToInt32(SlipNo1) & " "
+                ' The bounds are read as Long, as a ten-digit slip number can exceed 2147483647.
+                ' Leading zeros go away, so "0000000123" compares as 123.
+                strSQL += "AND 伝票番号>=" & Convert.ToInt64(SlipNo1) & " "
             End If
             If SlipNo2 <> "" Then
-                strSQL += "AND 伝票番号<=" & Convert.ToInt32(SlipNo2) & " "
+                strSQL += "AND 伝票番号<=" & Convert.ToInt64(SlipNo2) & " "
             End If
             '商品コード
             If SyohinCode1 <> "" Then
@@ -539,6 +540,7 @@ Public Class frmSearchShiireMei
         Me.txtKingaku1.Text = Me.Kingaku1
         Me.txtKingaku2.Text = Me.Kingaku2
         Me.txtBikou.Text = Me.Bikou
+        Me.cmbJoken.SelectedIndex = JokenIndex
         Me.mTxtEditDate1.Text = If(Me.EditDate1, "")
         Me.mTxtEditDate2.Text = If(Me.EditDate2, "")
         Me.mTxtAddDate1.Text = If(Me.AddDate1, "")
@@ -561,6 +563,7 @@ Public Class frmSearchShiireMei
         Me.Kingaku1 = Me.txtKingaku1.Text
         Me.Kingaku2 = Me.txtKingaku2.Text
         Me.Bikou = Me.txtBikou.Text
+        JokenIndex = Me.cmbJoken.SelectedIndex
         Me.SyohinCode1 = Me.txtSyohin1.Text
         Me.SyohinCode2 = Me.txtSyohin2.Text
         Me.SyohinLabel1 = Me.lblSyohin1.Text

@@ -297,6 +297,41 @@ Public Class LocalSlipTests
     End Sub
 
     <Fact>
+    Public Sub DetailConditionsTakeATenDigitSlipNumberAndOutliveClearAndCancel()
+        For Each dlg As Form In New Form() {New frmSearchJyucyuuMei, New frmSearchShiireMei, New frmSearchItakuMei}
+            Using dlg
+                ' ShowDialog as SetCondition does, with the dialog's buttons clicked in turn
+                Dim answer = Sub(slipNo As String, buttons() As String)
+                                 Using t As New Windows.Forms.Timer With {.Interval = 100}
+                                     AddHandler t.Tick, Sub()
+                                                            If Not dlg.Visible Then Return
+                                                            t.Stop()
+                                                            If slipNo IsNot Nothing Then
+                                                                dlg.Controls.Find("txtSlipNo2", True)(0).Text = slipNo
+                                                                dlg.Controls.Find("txtBikou", True)(0).Text = "A"
+                                                                DirectCast(dlg.Controls.Find("cmbJoken", True)(0), ComboBox).SelectedIndex = 1
+                                                            End If
+                                                            For Each b As String In buttons
+                                                                DirectCast(dlg.Controls.Find(b, True)(0), Button).PerformClick()
+                                                            Next
+                                                        End Sub
+                                     t.Start()
+                                     dlg.ShowDialog()
+                                 End Using
+                             End Sub
+                ' a slip number above the Int32 maximum
+                answer("9999999999", {"btnOK"})
+                Dim sql As String = CStr(Member(dlg, "ExtractSQL"))
+                Assert.NotNull(sql)
+                Assert.Contains("9999999999", sql)
+                Assert.Contains("Like", sql)
+                answer(Nothing, {"btnClear", "btnCancel"})
+                Assert.Equal(sql, CStr(Member(dlg, "ExtractSQL")))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ProductSearchMatchesAnUnderscoreAndKeepsItsFilterWhenSortedByProductCode()
         Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('3001', '3001', 'box_a')")
         Exec("INSERT INTO MST_SYOHIN(コード, 商品コード, 名称1) VALUES('3002', '3002', 'box_b')")
