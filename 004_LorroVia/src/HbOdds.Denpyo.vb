@@ -393,9 +393,10 @@ Partial Public Class HbOdds
 
                 End If
                 myDb.CommitTransaction()
+                Return True
 
             Catch ex As Exception
-                ' Errors are rolled back and not rethrown.
+                ' Errors are rolled back and not rethrown; False is returned.
                 myDb.RollbackTransaction()
             End Try
         End Using
@@ -427,12 +428,14 @@ Partial Public Class HbOdds
                 ' 商品コードマスタ
                 Dim dtTemp As DataTable
                 Dim dtTemp2 As DataTable
+                Dim dtTemp3 As DataTable
                 Using msSql As New MsSql(Me.HbSqlServerConnectionString)
-                    ' Only SHOHIN rows with ICODE above 0 and DATETIME2 at or after the last
-                    ' recorded sync time are read.
+                    ' For changed codes, only SHOHIN rows with ICODE above 0 and DATETIME2 at or
+                    ' after the last recorded sync time are read; for missing codes, all IDs above 0.
                     Dim lastDateStr As String = Common.HbMstLastDate.Setting.SyoMstLastDate.ToString("yyyy/MM/dd HH:mm:ss")
                     SQL = "SELECT ICODE, RTRIM(CODE) AS CODE FROM SHOHIN WHERE DATETIME2 >='" & lastDateStr & "' AND ICODE >0 ORDER BY ICODE"
                     dtTemp = msSql.GetDataTable(SQL, "")
+                    dtTemp3 = msSql.GetDataTable("SELECT ICODE FROM SHOHIN WHERE ICODE >0", "")
                 End Using
                 ' Access側の変換用コードマスタを読む
                 Using myDb As New MsMdb(Common.SettingsMain.Setting.strConnectLink)
@@ -458,9 +461,9 @@ Partial Public Class HbOdds
                     Next
                 End If
                 ' 二番目のループ　店舗にないコードを探す
-                If dtTemp.Rows.Count > 0 Then
+                If dtTemp3.Rows.Count > 0 Then
                     For Each row As DataRow In dtTemp2.Rows
-                        Dim cRow() As DataRow = dtTemp.Select("ICODE=" & System.Convert.ToInt32(Nz(row("識別コード"), Nothing)))
+                        Dim cRow() As DataRow = dtTemp3.Select("ICODE=" & System.Convert.ToInt32(Nz(row("識別コード"), Nothing)))
                         If cRow.Length = 0 Then
                             ' 店舗にないので変換コードに登録する
                             dtChange.NewRow()

@@ -253,7 +253,7 @@ Partial Public Class HbOdds
                                         "識別コード=" & CStr(iShikibetsuCode) & ", " & _
                                         "商品コード ='" & sCode & "', " & _
                                         "検索コード ='" & sKCode & "', " & _
-                                        "商品分類１コード =" & CStr(iBun1) & ", " & _
+                                        "商品分類1コード =" & CStr(iBun1) & ", " & _
                                         "商品分類2コード =" & CStr(iBun2) & ", " & _
                                         "仕入先コード ='" & sSyohinShiCode & "', " & _
                                         "名称1 ='" & sName1 & "', " & _
@@ -647,7 +647,7 @@ Partial Public Class HbOdds
                     iCode = Convert.ToInt32(RTrim(RTrim(row("CODE").ToString)))
                     sName1 = RTrim(Convert.ToString(row("NAME"))).Replace("'", "''")                      '名称
 
-                    sqlCommand = "SELECT COUNT(*) FROM MST_TANTOBUN WHERE コード ='" & sCodeFixed & "'"
+                    sqlCommand = "SELECT COUNT(*) FROM MST_TANTOBUN WHERE コード =" & CStr(iCode)
                     If Convert.ToInt32(Nz(DB.ExecuteScalar(sqlCommand), Nothing)) = 0 Then
                         ' Insert
                         sSQL = "INSERT INTO MST_TANTOBUN"

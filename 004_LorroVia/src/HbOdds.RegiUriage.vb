@@ -69,8 +69,8 @@ Partial Public Class HbOdds
                                         ' when the section has an entry. It is reset before each
                                         ' section.
                                         If Not bNeedsMerge Then buf.Add("[商品]" & vbCrLf)
-                                        ' buf.Contains searches the whole list, across all
-                                        ' sections, so an identical line is written only once.
+                                        ' The product section comes first, so buf.Contains
+                                        ' checks only its lines: an identical line is written once.
                                         If Not buf.Contains(rcode & "," & wName & vbCrLf) Then buf.Add(rcode & "," & wName & vbCrLf)
                                         bNeedsMerge = True
                                     End If
@@ -143,7 +143,7 @@ Partial Public Class HbOdds
                             If Not ExistTantoData(tanto) Then
                                 If tanto > 0 Then
                                     If Not bNeedsMerge Then buf.Add("[担当者]" & vbCrLf)
-                                    If Not buf.Contains(tanto & vbCrLf) Then buf.Add(tanto & vbCrLf)
+                                    If buf.IndexOf(tanto & vbCrLf, buf.LastIndexOf("[担当者]" & vbCrLf)) < 0 Then buf.Add(tanto & vbCrLf)
                                     bNeedsMerge = True
                                 End If
                             End If
@@ -168,7 +168,7 @@ Partial Public Class HbOdds
                             If Not ExistNounyuData(nounyu) Then
                                 If nounyu > 0 Then
                                     If Not bNeedsMerge Then buf.Add("[納入先]" & vbCrLf)
-                                    If Not buf.Contains(nounyu & vbCrLf) Then buf.Add(nounyu & vbCrLf)
+                                    If buf.IndexOf(nounyu & vbCrLf, buf.LastIndexOf("[納入先]" & vbCrLf)) < 0 Then buf.Add(nounyu & vbCrLf)
                                     bNeedsMerge = True
                                 End If
                             End If

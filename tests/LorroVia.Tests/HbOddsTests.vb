@@ -78,9 +78,16 @@ Public Class HbOddsTests
         JetTests.Sqlite3(_dataPath, "INSERT INTO TANBUN(ICODE, CODE, NAME) VALUES(5, 5, '営業')")
         Using odds As HbOdds = Connected()
             Assert.Equal(1, odds.GetHbMaster(CommonValue.MasterType.TantoBun1, True, 0))
+            Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
+                Assert.Equal("営業", db.ExecuteScalar("SELECT 名称 FROM MST_TANTOBUN WHERE コード=5"))
+            End Using
+            ' A second import updates the category it copied before.
+            JetTests.Sqlite3(_dataPath, "UPDATE TANBUN SET NAME='総務' WHERE ICODE=5")
+            Assert.Equal(1, odds.GetHbMaster(CommonValue.MasterType.TantoBun1, True, 0))
         End Using
         Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
-            Assert.Equal("営業", db.ExecuteScalar("SELECT 名称 FROM MST_TANTOBUN WHERE コード=5"))
+            Assert.Equal("総務", db.ExecuteScalar("SELECT 名称 FROM MST_TANTOBUN WHERE コード=5"))
+            Assert.Equal(1, Convert.ToInt32(db.ExecuteScalar("SELECT COUNT(*) FROM MST_TANTOBUN WHERE コード=5")))
         End Using
     End Sub
 
@@ -96,6 +103,9 @@ Public Class HbOddsTests
             Dim count As Integer
             Assert.Equal(1, odds.GetHbMaster(CommonValue.MasterType.Syohin, True, count))
             Assert.Equal(1, count)
+            Dim codes As New DataTable
+            codes.Columns.Add("CODE")
+            Assert.True(odds.GetHbMaseterDAO(codes.Rows.Add("124"), CommonValue.MasterType.Syohin))
         End Using
         Using db As New MsMdb(SettingsMain.Setting().strConnectLink)
             Assert.Equal("りんご", db.ExecuteScalar("SELECT 名称1 FROM MST_SYOHIN WHERE 商品コード='123'"))
@@ -124,6 +134,20 @@ Public Class HbOddsTests
         Finally
             SettingsMain.Setting().GetSyoMstCheck = False
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub MissingStaffCodeIsListedThoughAMissingCustomerHasTheSameCode()
+        ' The start sets the host's customer code type; only a numeric one lists missing customers.
+        HbInfo.TokuiCodeType = HbInfo.CodeType.Numeric
+        Dim ds As New DataSet
+        ds.Tables.Add("Tokui").Columns.Add("得意先コード")
+        ds.Tables("Tokui").Rows.Add("5")
+        ds.Tables.Add("Tanto").Columns.Add("担当者コード", GetType(Integer))
+        ds.Tables("Tanto").Rows.Add(5)
+        Using odds As HbOdds = Connected()
+            Assert.EndsWith("[得意先]" & vbCrLf & "5" & vbCrLf & "[担当者]" & vbCrLf & "5", odds.RegiToHbMasterCheck(ds))
+        End Using
     End Sub
 
     <Fact>
@@ -168,7 +192,13 @@ Public Class HbOddsTests
             sho.strCode = "123"
             sho.strNm1 = "りんご"
             sho.AddNew()
+            sho.ClearBuffer()
+            sho.strCode = "125"
+            sho.AddNew()
             odds.GetHbMaster(CommonValue.MasterType.Syohin, True, 0)
+            ' 125 is not touched after the sync (which may fall in the same second as its adding).
+            Dim company As New CompanyDb(_dataPath)
+            company.Exec("UPDATE SHOHIN SET DATETIME2 = @p0 WHERE CODE = '125'", #1/1/2024#)
             sho.ClearJoken()
             sho.GetByCode("123")
             sho.strCode = "124"
