@@ -217,12 +217,12 @@ Public Class StartProgram
 
                             frm.VersionList = GetHbVersionList()
                             ' With one or more installs the user picks from the list; tmp holds
-                            ' the chosen entry.
+                            ' the chosen entry. An empty list asks whether to skip the error.
                             Select Case frm.VersionList.Count
                                 Case Is > 0
                                     frm.ShowDialog(splash)
                                     tmp = frm.SelectVersion
-                                Case Is = 0
+                                Case Is = 1
                                     tmp = frm.VersionList.Item(0)
                                 Case Else
                                     If MessageBox.Show("販売大臣のインストール情報が取得できません。1" & vbCrLf & _

@@ -381,6 +381,21 @@ Public Class StartupTests
         Assert.False(Exists(Of SettingsHbVer)())
     End Sub
 
+    ' With no host install in the registry, the start asks whether to skip the error; No ends it
+    ' without a version saved.
+    <Fact>
+    Public Sub NoInstallAsksToSkipAndNoEndsTheStart()
+        SaveSettings()
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\TALREZA\" & HostSetup.VersionKey)
+        RunMain(New Dialogs().
+                Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").Click("", "OK").
+                Click("販売大臣情報取得エラー", "Yes").
+                Click("情報", "OK").
+                Click("情報取得エラー", "No"))
+
+        Assert.False(Exists(Of SettingsHbVer)())
+    End Sub
+
 End Class
 
 ''' <summary>
