@@ -185,6 +185,8 @@ Partial Friend Class frmSettings
                 Else
                     st.PosCsvMasterFolder2 = Me.txtRegiTextMaster2.Text & "\"
                 End If
+            Else
+                st.PosCsvMasterFolder2 = ""
             End If
 
             ' ｷｰ 商品マスタ設定 **************************************************************************

@@ -99,17 +99,21 @@ Public Class SettingsTests
         Assert.Equal(New Object() {folder & "Recv\", 3D, True, False, 1, True, 2, True}, shown.ToArray())
     End Sub
 
-    ' ゴミ箱に移動する chosen after 削除する was saved is saved in its turn.
+    ' ゴミ箱に移動する chosen after 削除する was saved is saved in its turn, and the second
+    ' register master folder that was saved is saved empty once its box is cleared.
     <Fact>
     Public Sub RecycleBinChoiceIsSaved()
         SettingsMain.Setting().SendToRecycle = FileIO.RecycleOption.DeletePermanently
+        SettingsMain.Setting().PosCsvMasterFolder2 = folder & "Pos2\"
         RunSettings(New Dialogs().
                     Act("環境設定", Sub(f)
                                        Dialogs.Find(Of RadioButton)(f, "rbtnTrash").Checked = True
+                                       Dialogs.Find(Of TextBox)(f, "txtRegiTextMaster2").Text = ""
                                        Dialogs.Press(f, "btnOK")
                                    End Sub))
         SettingsMain.Load()
         Assert.Equal(FileIO.RecycleOption.SendToRecycleBin, SettingsMain.Setting().SendToRecycle)
+        Assert.Equal("", SettingsMain.Setting().PosCsvMasterFolder2)
     End Sub
 
     ' A user and password given for the start are checked with the host first; a wrong
