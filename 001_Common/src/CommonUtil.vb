@@ -402,6 +402,17 @@ ByVal prm1 As String _
 
     End Function
 
+    '数字の文字列を数値に変換（空白はNothing：DBのNULLを0と区別する）
+    Shared Function NullableDouble(ByVal str As String) As Double?
+        If String.IsNullOrEmpty(str) Then Return Nothing
+        Return CDbl(str)
+    End Function
+
+    Shared Function NullableDecimal(ByVal str As String) As Decimal?
+        If String.IsNullOrEmpty(str) Then Return Nothing
+        Return CDec(str)
+    End Function
+
     '引数の値が空白のときに任意の値を返す
     Shared Function Nz(ByVal p_val As String) As Object
 

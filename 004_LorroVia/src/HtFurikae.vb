@@ -269,8 +269,7 @@ Public Class HtFurikae
         Me.SyuSoukoCode = db.GetValue("出庫倉庫CD")
         Me.NyuSoukoCode = db.GetValue("入庫倉庫CD")
         Me.SyohinCode = db.GetValue("商品CD")
-        Dim suryoText As String = db.GetValue("数量")
-        Me.Suryo = If(String.IsNullOrEmpty(suryoText), CType(Nothing, Nullable(Of Double)), CDbl(suryoText))
+        Me.Suryo = Common.CommonUtil.NullableDouble(db.GetValue("数量"))
       End If
       If String.IsNullOrEmpty(db.myError) Then
         Return True

@@ -281,10 +281,8 @@ Public Class HtItaku
         Me.SyuSoukoCode = db.GetValue("出庫倉庫CD")
         Me.NyuSoukoCode = db.GetValue("入庫倉庫CD")
         Me.SyohinCode = db.GetValue("商品CD")
-        Dim suryoText As String = db.GetValue("数量")
-        Me.Suryo = If(String.IsNullOrEmpty(suryoText), New Nullable(Of Double)(), CDbl(suryoText))
-        Dim tankaText As String = db.GetValue("単価")
-        Me.Tanka = If(String.IsNullOrEmpty(tankaText), New Nullable(Of Decimal)(), CDec(tankaText))
+        Me.Suryo = Common.CommonUtil.NullableDouble(db.GetValue("数量"))
+        Me.Tanka = Common.CommonUtil.NullableDecimal(db.GetValue("単価"))
       End If
       If String.IsNullOrEmpty(db.myError) Then
         Return True

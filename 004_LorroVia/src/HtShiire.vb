@@ -185,9 +185,9 @@ Public Class HtShiire
                     SoukoCode = db.GetValue("倉庫CD")
                     ShiireCode = db.GetValue("仕入先CD")
                     SyohinCode = db.GetValue("商品CD")
-                    Suryo = ToNullableDouble(db.GetValue("数量"))
-                    Tanka = ToNullableDecimal(db.GetValue("単価"))
-                    Kingaku = ToNullableDecimal(db.GetValue("金額"))
+                    Suryo = CommonUtil.NullableDouble(db.GetValue("数量"))
+                    Tanka = CommonUtil.NullableDecimal(db.GetValue("単価"))
+                    Kingaku = CommonUtil.NullableDecimal(db.GetValue("金額"))
                 End If
                 If String.IsNullOrEmpty(db.myError) Then
                     Return True
@@ -200,18 +200,6 @@ Public Class HtShiire
         Else
             Throw New Exception("指定されたIDが不正です。(Delete)")
         End If
-    End Function
-
-    Private Shared Function ToNullableDouble(ByVal v As Object) As Nullable(Of Double)
-        Dim s As String = Convert.ToString(v)
-        If String.IsNullOrEmpty(s) Then Return Nothing
-        Return Double.Parse(s, Globalization.NumberStyles.Float)
-    End Function
-
-    Private Shared Function ToNullableDecimal(ByVal v As Object) As Nullable(Of Decimal)
-        Dim s As String = Convert.ToString(v)
-        If String.IsNullOrEmpty(s) Then Return Nothing
-        Return Decimal.Parse(s, Globalization.NumberStyles.Float)
     End Function
 
     Function Read() As DataTable

@@ -160,8 +160,7 @@ Public Class HtTana
                     TantoCode = db.GetValue("担当CD")
                     SoukoCode = db.GetValue("倉庫CD")
                     SyohinCode = db.GetValue("商品CD")
-                    Dim suryoValue = db.GetValue("数量")
-                    Suryo = If(suryoValue Is Nothing OrElse suryoValue.ToString = "", 0, CDbl(suryoValue))
+                    Suryo = db.GetDouble("数量")
                 End If
                 If String.IsNullOrEmpty(db.myError) Then
                     Return True

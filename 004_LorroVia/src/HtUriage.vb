@@ -206,9 +206,9 @@ Public Class HtUriage
                     Me.SoukoCode = db.GetValue("倉庫CD")
                     Me.TokuiCode = db.GetValue("得意先CD")
                     Me.SyohinCode = db.GetValue("商品CD")
-                    Me.Suryo = ToNullableDouble(db.GetValue("数量"))
-                    Me.Tanka = ToNullableDecimal(db.GetValue("単価"))
-                    Me.Kingaku = ToNullableDecimal(db.GetValue("金額"))
+                    Me.Suryo = Common.CommonUtil.NullableDouble(db.GetValue("数量"))
+                    Me.Tanka = Common.CommonUtil.NullableDecimal(db.GetValue("単価"))
+                    Me.Kingaku = Common.CommonUtil.NullableDecimal(db.GetValue("金額"))
                 End If
                 If String.IsNullOrEmpty(db.myError) Then
                     Return True
@@ -236,16 +236,6 @@ Public Class HtUriage
             Throw
         End Try
 
-    End Function
-
-    Private Function ToNullableDouble(ByVal v As Object) As Nullable(Of Double)
-        If v Is Nothing OrElse IsDBNull(v) OrElse v.ToString() = "" Then Return Nothing
-        Return CDbl(v)
-    End Function
-
-    Private Function ToNullableDecimal(ByVal v As Object) As Nullable(Of Decimal)
-        If v Is Nothing OrElse IsDBNull(v) OrElse v.ToString() = "" Then Return Nothing
-        Return CDec(v)
     End Function
 
     ''' <summary>
