@@ -446,13 +446,8 @@ Public Class frmMain
     Private Sub MenuItemExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemExit.Click
         ' Application.Exit still raises FormClosing, so the confirmation prompts there run and can
         ' stop the exit.
-        NotifyIcon1.Visible = False
         Me.Visible = True
-        Dim ce As New System.ComponentModel.CancelEventArgs()
-        Application.Exit(ce)
-        If ce.Cancel Then
-            NotifyIcon1.Visible = True
-        End If
+        AppClose()
     End Sub
 
     Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
